@@ -1,0 +1,53 @@
+Partial Public Class BeamControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents RTFuSteel As System.Windows.Forms.TextBox
+    Friend WithEvents LBFuSteel As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents LTDuanDianLen As System.Windows.Forms.TextBox
+    Friend WithEvents LBDuanDianLen As System.Windows.Forms.TextBox
+    Friend WithEvents RTDuanDianLen As System.Windows.Forms.TextBox
+    Friend WithEvents RBDuanDianLen As System.Windows.Forms.TextBox
+    Friend WithEvents BOTSteelZZDis As System.Windows.Forms.TextBox
+    Friend WithEvents GJJiaMiLen As System.Windows.Forms.TextBox
+    Friend WithEvents RXBH As System.Windows.Forms.TextBox
+    Friend WithEvents LXBH As System.Windows.Forms.TextBox
+    Friend WithEvents RZZW As System.Windows.Forms.TextBox
+    Friend WithEvents LZZW As System.Windows.Forms.TextBox
+    Friend WithEvents SpanLen As System.Windows.Forms.TextBox
+    Friend WithEvents SectW As System.Windows.Forms.TextBox
+    Friend WithEvents SectH As System.Windows.Forms.TextBox
+    Friend WithEvents TxtEditJH As System.Windows.Forms.TextBox
+    Friend WithEvents HookVBar As System.Windows.Forms.VScrollBar
+    Friend WithEvents TBoxHookSteel As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents HK1NumTxt As System.Windows.Forms.TextBox
+    Friend WithEvents HK2NumTxt As System.Windows.Forms.TextBox
+    Friend WithEvents GenShu2Lab As System.Windows.Forms.Label
+    Friend WithEvents GenShu1Lab As System.Windows.Forms.Label
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenAddLXB As System.Windows.Forms.MenuItem
+    Friend WithEvents MenAddRXB As System.Windows.Forms.MenuItem
+    Friend WithEvents MenCopyXB As System.Windows.Forms.MenuItem
+    Friend WithEvents MenInsrtSpan As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenDeleSpan As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenMovePic As System.Windows.Forms.MenuItem
+End Class

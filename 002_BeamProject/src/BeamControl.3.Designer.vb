@@ -1,0 +1,56 @@
+Partial Class BeamControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents MenZoom As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenReduce As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenCountSteel As System.Windows.Forms.MenuItem
+    Friend WithEvents MenInit As System.Windows.Forms.MenuItem
+    Friend WithEvents PanelData As System.Windows.Forms.Panel
+    Friend WithEvents txtYaoLa As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtBFuJin As System.Windows.Forms.TextBox
+    Friend WithEvents txtTFuJin As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtYaoJin As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtJiaLi As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtTFull As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtHookType As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtSectHW As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents MenSpanLab As System.Windows.Forms.MenuItem
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents txtBAnSteel As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txtBSteel As System.Windows.Forms.TextBox
+    Friend WithEvents PromptLabel As System.Windows.Forms.Label
+    Friend WithEvents conMenReCountPara As System.Windows.Forms.MenuItem
+    Friend WithEvents AppendTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents GBoxAppendSteel As System.Windows.Forms.GroupBox
+    Friend WithEvents GBoxAppend As System.Windows.Forms.GroupBox
+    Friend WithEvents VbarAppend As System.Windows.Forms.VScrollBar
+    Friend WithEvents VbarSelAppend As System.Windows.Forms.VScrollBar
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents txtEndSpan1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtStaSpan1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAppSteel1 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents txtEndSpan2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents txtStaSpan2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtAppSteel2 As System.Windows.Forms.TextBox
+    Friend WithEvents CBoxEnd2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBoxSta2 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,7 @@
+Imports SteelProject
+
+Partial Public Class SectEditTypeB
+    Inherits System.Windows.Forms.UserControl
+
+
+End Class

@@ -1,0 +1,47 @@
+Namespace ClassGraphics
+''' <summary>
+''' Stamp tool. Each left click places one filled circle of radius mRadius at the cursor, and it
+''' keeps no multi-click state.
+''' </summary>
+Public Class CCreateSolidCir
+    Implements ICommand
+    ''' <summary>
+    ''' Shared, so the size carries over between tool instances.
+    ''' </summary>
+    Public Shared mRadius As Single = 5
+    Private newRadius As EditRadius
+    Private PrePos As PointF
+    Public Sub LButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.LButtonDown
+        Dim newEllise As CSolidCir
+        newEllise = New CSolidCir(aPos, mRadius)
+        newEllise.Draw(g, CElement.GraphicDrawMode.Normal, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+        newEllise.Fill(g)
+        CShared.NormalElements.Add(newEllise)
+        CShared.ReDrawBoard()
+    End Sub
+    Public Sub MouseMove(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseButtons) Implements ICommand.MouseMove
+        ' Repainting first keeps the preview that follows the cursor from leaving trails.
+        CShared.ReDrawBoard()
+        Dim newEllise As CSolidCir
+        newEllise = New CSolidCir(aPos, mRadius)
+        newEllise.Draw(g, CElement.GraphicDrawMode.Drag, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+        newEllise.Fill(g)
+        newEllise = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A right click opens a modal size dialog instead of cancelling anything.
+    ''' </summary>
+    Public Sub RButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.RButtonDown
+        newRadius = New EditRadius
+        newRadius.StartPosition = FormStartPosition.CenterScreen
+        newRadius.ShowDialog()
+    End Sub
+    Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ICommand.Click
+    End Sub
+    Public Sub DoubleClick(ByVal aPos As System.Drawing.PointF) Implements ICommand.DoubleClick
+    End Sub
+    Public Sub MouseUp(ByRef e As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseEventArgs) Implements ICommand.MouseUp
+    End Sub
+End Class
+End Namespace

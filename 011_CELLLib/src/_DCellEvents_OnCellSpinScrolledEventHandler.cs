@@ -1,0 +1,11 @@
+using System;
+using System.Runtime.InteropServices;
+
+namespace CELLLib
+{
+	/// <summary>
+	/// Event handler delegate for _DCellEvents_OnCellSpinScrolledEventHandler
+	/// </summary>
+	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	public delegate void _DCellEvents_OnCellSpinScrolledEventHandler(System.Int32 col, System.Int32 row);
+}

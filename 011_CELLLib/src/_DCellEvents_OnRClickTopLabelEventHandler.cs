@@ -1,0 +1,11 @@
+using System;
+using System.Runtime.InteropServices;
+
+namespace CELLLib
+{
+	/// <summary>
+	/// Event handler delegate for _DCellEvents_OnRClickTopLabelEventHandler
+	/// </summary>
+	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	public delegate void _DCellEvents_OnRClickTopLabelEventHandler(System.Int32 col, System.Boolean updn);
+}
