@@ -470,18 +470,15 @@ namespace CELLLib
     /// managed subscribers, and COM never calls them directly.
     /// </summary>
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DCellEvents_ClickEventHandler();
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DCellEvents_DblClickEventHandler();
 
     /// <summary>
     /// Each delegate's parameter list must match its interface member exactly, ref modifiers and
     /// marshalling included. Otherwise forwarding the event will not compile.
     /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DCellEvents_OnAllowChartGuideEventHandler(
         int col,
@@ -492,7 +489,6 @@ namespace CELLLib
     /// The MarshalAs on allow mirrors OnAllowChartGuideVBS, so the value keeps its VARIANT form
     /// when forwarded.
     /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DCellEvents_OnAllowChartGuideVBSEventHandler(
         int col,
@@ -500,7 +496,6 @@ namespace CELLLib
         [MarshalAs(UnmanagedType.Struct)] ref object allow);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DCellEvents_OnAllowComeToPage2EventHandler(
         int pageno,
         ref bool allow);
@@ -509,7 +504,6 @@ namespace CELLLib
     /// page here matches the first argument of OnAllowComeToPage. The ref VARIANT keeps the host's
     /// answer returnable.
     /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DCellEvents_OnAllowComeToPageEventHandler(
         int page,
@@ -518,7 +512,6 @@ namespace CELLLib
     /// <summary>
     /// A ref bool is used, matching OnAllowDeleteCell2 rather than the VARIANT form.
     /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DCellEvents_OnAllowDeleteCell2EventHandler(
         int col,
@@ -529,7 +522,6 @@ namespace CELLLib
     /// This delegate matches OnAllowDeleteCell, where allow is a ref VARIANT.
     /// </summary>
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DCellEvents_OnAllowDeleteCellEventHandler(
         int col,
         int row,
@@ -538,7 +530,6 @@ namespace CELLLib
     /// <summary>
     /// A ref bool is used, matching OnAllowEditCell.
     /// </summary>
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DCellEvents_OnAllowEditCellEventHandler(
         int col,
@@ -549,7 +540,6 @@ namespace CELLLib
     /// allow is a ref VARIANT, matching OnAllowEditCellVBS.
     /// </summary>
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DCellEvents_OnAllowEditCellVBSEventHandler(
         int col,
         int row,

@@ -20,7 +20,7 @@ namespace CELLLib
 	[ComImport()]
 	[TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
 	[ClassInterface(ClassInterfaceType.None)]
-	public class CellClass : Cell, CELLLib._DCell, _DCellEvents_Event
+	public partial class CellClass : Cell, CELLLib._DCell, _DCellEvents_Event
 	{
 		
 		/// <summary>

@@ -4082,11 +4082,10 @@ namespace CELLLib {
         }
 
         /// <summary>
-        /// Calls Finalize directly, then tells the runtime not to finalize this object again, so
-        /// the finalizer body runs once, here, rather than a second time during garbage collection.
+        /// Tells the runtime not to finalize this object; the class declares no finalizer of its own,
+        /// and C# does not let Dispose call object.Finalize directly.
         /// </summary>
         public void Dispose() {
-            Finalize();
             System.GC.SuppressFinalize(this);
         }
     }

@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnAllowSizeSideLabelEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnAllowSizeSideLabelEventHandler([In, Out] ref System.Boolean allow);
 }

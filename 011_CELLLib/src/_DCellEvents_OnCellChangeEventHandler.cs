@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnCellChangeEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnCellChangeEventHandler(System.Int32 oldcol, System.Int32 oldrow, System.Int32 newcol, System.Int32 newrow);
 }

@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnCharDownEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnCharDownEventHandler([In, Out] ref System.Int32 charcode);
 }

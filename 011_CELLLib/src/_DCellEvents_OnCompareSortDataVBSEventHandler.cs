@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnCompareSortDataVBSEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnCompareSortDataVBSEventHandler([MarshalAs(UnmanagedType.Struct)] System.Object data1, [MarshalAs(UnmanagedType.Struct)] System.Object data2, [MarshalAs(UnmanagedType.Struct), In, Out] ref System.Object compareresult);
 }

@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnInputFormula2EventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnInputFormula2EventHandler([In, Out] ref System.Int16 processed);
 }

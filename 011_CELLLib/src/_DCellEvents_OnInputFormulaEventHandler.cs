@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnInputFormulaEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnInputFormulaEventHandler([MarshalAs(UnmanagedType.Struct), In, Out] ref System.Object processed);
 }

@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnKeyDownVBSEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnKeyDownVBSEventHandler([MarshalAs(UnmanagedType.Struct), In, Out] ref System.Object keycode);
 }

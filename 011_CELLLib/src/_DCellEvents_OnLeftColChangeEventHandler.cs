@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnLeftColChangeEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnLeftColChangeEventHandler(System.Int32 oldcol, System.Int32 newcol);
 }

@@ -6,6 +6,6 @@ namespace CELLLib
 	/// <summary>
 	/// Event handler delegate for _DCellEvents_OnUserFuncGuideEventHandler
 	/// </summary>
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _DCellEvents_OnUserFuncGuideEventHandler(System.Int32 parent, [MarshalAs(UnmanagedType.BStr)] System.String funcname, [MarshalAs(UnmanagedType.Struct), In, Out] ref System.Object guidestring);
 }
