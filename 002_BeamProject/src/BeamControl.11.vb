@@ -21,7 +21,7 @@ Partial Public Class BeamControl
                 Me.clsBeamInfor.clsAppendSteel.Add(clsT)
                 ' Recalculates only the bar just added, which is the last item in the list.
                 Me.clsBeamInfor.CountAppendSteel(Me.clsBeamInfor.clsAppendSteel(Me.clsBeamInfor.clsAppendSteel.Count - 1))
-                Me.ParentBeamClass.clsPara.SetVBarValue(Me.VbarAppend, Me.clsBeamInfor.clsAppendSteel.Count)
+                ParentBeamClass.clsPara.SetVBarValue(Me.VbarAppend, Me.clsBeamInfor.clsAppendSteel.Count)
 
                 ' Jumps to the scroll bar's maximum after it has been set from the new count, so
                 ' the new bar is on screen.

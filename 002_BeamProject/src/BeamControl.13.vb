@@ -129,12 +129,13 @@ Partial Public Class BeamControl
                     HookSteel.lLs.Item("L7") = clsSteelData.lngL7
                     HookSteel.lLs.Item("L8") = clsSteelData.lngL8
                     HookSteel.lLs.Item("L9") = clsSteelData.lngL9
-                    ' Diameter and grade are read back from each span just before SetHookSteel.
-                    ' Each span keeps its own values after the pass above.
+                    ' Each span gets its own copy, with its own diameter and grade from the pass above.
                     For Each vaKey In clsBeamInfor.clsBeamSpans.Keys
-                        HookSteel.sngDiameter = CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).sngHookDiameter
-                        HookSteel.iGrade = CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).iHookGrade
-                        CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).SetHookSteel(HookSteel)
+                        Dim SpanHook As New SteelClass
+                        HookSteel.CopySteelData(SpanHook)
+                        SpanHook.sngDiameter = CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).sngHookDiameter
+                        SpanHook.iGrade = CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).iHookGrade
+                        CType(clsBeamInfor.clsBeamSpans(vaKey), BeamSpanClass).SetHookSteel(SpanHook)
                     Next
                     HookSteel = Nothing
                 Next

@@ -102,6 +102,7 @@ Partial Public Class BeamControl
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim Clicki As Object
         Dim CurrCab As Rectangle
+        ClickE = e
 
         If blnMove Then
             sngMoveX = e.X
@@ -197,10 +198,6 @@ Partial Public Class BeamControl
             ' A press outside every editable rectangle hides the in-place editor.
             Me.TxtEditJH.Visible = False
         End If
-
-        ' Reached only in move mode or when no rectangle was hit, because every hit returns early,
-        ' so ClickE keeps the previous press after a hit.
-        ClickE = e
     End Sub
 
 End Class

@@ -359,12 +359,12 @@ Partial Public Class BeamControl
             clsBeamInfor.sTTFullSteel = CType(clsBeamInfor.clsBeamSpans.Item(1), BeamSpanClass).sTTFullSteel
             clsBeamInfor.sTBFullSteel = CType(clsBeamInfor.clsBeamSpans.Item(1), BeamSpanClass).sTBFullSteel
 
-            If clsBeamInfor.blnMBSteelEqual = True Then
+            If clsBeamInfor.blnMTSteelEqual = True Then
                 MTFullSteel.Text = CType(clsBeamInfor.clsBeamSpans.Item(1), BeamSpanClass).sMTFullSteel
             Else
                 MTFullSteel.Text = ""
             End If
-            If clsBeamInfor.blnMTSteelEqual = True Then
+            If clsBeamInfor.blnMBSteelEqual = True Then
                 MBFullSteel.Text = CType(clsBeamInfor.clsBeamSpans.Item(1), BeamSpanClass).sMBFullSteel
             Else
                 MBFullSteel.Text = ""

@@ -617,7 +617,9 @@ Partial Public Class BeamControl
     End Sub
 
     Private Sub HookVBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HookVBar.ValueChanged
-        ' Before Minimum is raised to 1 the bar can report 0, which is passed on as 1.
+        ' Before Minimum is raised to 1 the bar can report 0, which is passed on as 1. Mono raises
+        ' this already while the designer sets Minimum, before any span exists.
+        If clsBeamInfor.clsBeamSpans.Count = 0 Then Exit Sub
         If HookVBar.Value > 0 Then
             SetHookInFor(CurSelSpanID, HookVBar.Value)
         Else

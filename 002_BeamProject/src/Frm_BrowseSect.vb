@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Imports CompEditControl
 Public Class Frm_BrowseSect
     Inherits System.Windows.Forms.Form
     Private clsHookLib As New cls_HookLib

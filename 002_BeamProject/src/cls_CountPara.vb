@@ -579,13 +579,13 @@ Public Class cls_CountPara
         End Try
     End Sub
     ''' <summary>
-    ''' iDir returns the text before the last backslash, and iFile the name between that backslash
-    ''' and the last dot. "C:\App\Beam.exe" gives "C:\App" or "Beam". Text without a backslash
+    ''' iDir returns the text before the last backslash or slash, and iFile the name between that one
+    ''' and the last dot. "C:\App\Beam.exe" gives "C:\App" or "Beam". Text without either
     ''' returns an empty string.
     ''' </summary>
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim sRef As String = ""
-        Dim i As Integer = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        Dim i As Integer = Math.Max(InStrRev(sDirFile, "\", -1, CompareMethod.Text), InStrRev(sDirFile, "/"))
         If i <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, i - 1)

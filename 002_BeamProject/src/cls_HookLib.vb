@@ -19,13 +19,13 @@ Public Class cls_HookLib
         ctlHookEdit = ctlCompEdit
     End Sub
     ''' <summary>
-    ''' The control is cleared first, so a Nothing name leaves it blank. A name that is not an
+    ''' The control is cleared first, so a Nothing or empty name leaves it blank. A name that is not an
     ''' existing file becomes "&lt;exe folder&gt;\CompLib\&lt;name&gt;_7.CLib". An existing path is
     ''' shown as given.
     ''' </summary>
     Public Sub ShowHookLib(ByVal sLibName As String)
         ctlHookEdit.Clear()
-        If sLibName Is Nothing Then Exit Sub
+        If sLibName Is Nothing OrElse sLibName.Length = 0 Then Exit Sub
         Dim sFullname As String = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLib"
         If Dir(sLibName).Length <= 0 Then
             ctlHookEdit.ShowCompDebug(sFullname)
@@ -57,12 +57,12 @@ Public Class cls_HookLib
         ctlHookEdit.Refresh()
     End Sub
     ''' <summary>
-    ''' Splits the same way as in cls_CountPara: the folder before the last backslash, or the file
+    ''' Splits the same way as in cls_CountPara: the folder before the last backslash or slash, or the file
     ''' name without extension.
     ''' </summary>
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim sRef As String = ""
-        Dim i As Integer = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        Dim i As Integer = Math.Max(InStrRev(sDirFile, "\", -1, CompareMethod.Text), InStrRev(sDirFile, "/"))
         If i <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, i - 1)

@@ -31,6 +31,47 @@ Public Class CSteelClass
     Public clrText As Color = Color.GreenYellow
     Public clrCodeText As Color = Color.AntiqueWhite
     Public clrBKColor As Color = Color.Black
+    '颜色设置窗体frm_Color所用的名称
+    Public Property colorSteelLine() As Color
+        Get
+            Return clrLine1
+        End Get
+        Set(ByVal value As Color)
+            clrLine1 = value : clrLine2 = value
+        End Set
+    End Property
+    Public Property colorAssistLine() As Color
+        Get
+            Return clrLine11
+        End Get
+        Set(ByVal value As Color)
+            clrLine11 = value : clrLine12 = value
+        End Set
+    End Property
+    Public Property colorEditText() As Color
+        Get
+            Return clrText
+        End Get
+        Set(ByVal value As Color)
+            clrText = value
+        End Set
+    End Property
+    Public Property colorCodeText() As Color
+        Get
+            Return clrCodeText
+        End Get
+        Set(ByVal value As Color)
+            clrCodeText = value
+        End Set
+    End Property
+    Public Property colorBack() As Color
+        Get
+            Return clrBKColor
+        End Get
+        Set(ByVal value As Color)
+            clrBKColor = value
+        End Set
+    End Property
 
     Public bytDrawPicType As Byte = 1   '绘制图形的种类。0表示图,1表示添加名称、直径、数量、长度等的图。
     ''' <summary>

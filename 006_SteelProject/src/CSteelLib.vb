@@ -18,7 +18,7 @@ Public Class CSteelLib
 
     Public StBarTypeNum As Long  '钢筋库类型数
 
-    Public CurLibDir As String '当前打开的钢筋库全路径文件名
+    Public CurLibDir As String = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") '当前打开的钢筋库全路径文件名
     '单根钢筋的信息
     Public ArrSteelRouW As New ArrayList
     Enum DirOrFile
@@ -27,6 +27,9 @@ Public Class CSteelLib
     End Enum
 
     Public strVar As String = "Var=1.0"
+    Public Sub New()
+        If System.IO.Directory.Exists(CurLibDir) Then LoadSteelLib()
+    End Sub
     Public Sub OLDLoadSteelLib()
         Dim oneLine As CLine
         Dim oneText As CText
@@ -197,9 +200,11 @@ Public Class CSteelLib
             Me.CLTInfos.Clear()
             Me.CurLibDir = sLibDir
 
-            For Each fiInfo In fInfo.GetFiles("*.SLIB")
+            SteelPicMaxX = 8000 : SteelPicMaxY = 6000 : SteelScaleXY = SteelPicMaxX / SteelPicMaxY '钢筋编辑器800x600画板,坐标x10
+            For Each fiInfo In fInfo.GetFiles()
+                If UCase(fiInfo.Extension) <> ".SLIB" Then Continue For
                 '反串行化封装的文件
-                fs = System.IO.File.OpenRead(sLibDir & fiInfo.Name)
+                fs = System.IO.File.OpenRead(fiInfo.FullName)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 ltis = formatter.Deserialize(fs)
@@ -243,9 +248,11 @@ Public Class CSteelLib
             ltis = New ArrayList
 
             Me.CLTInfos.Clear()
-            For Each fiInfo In fInfo.GetFiles("*.SLIB")
+            SteelPicMaxX = 8000 : SteelPicMaxY = 6000 : SteelScaleXY = SteelPicMaxX / SteelPicMaxY '钢筋编辑器800x600画板,坐标x10
+            For Each fiInfo In fInfo.GetFiles()
+                If UCase(fiInfo.Extension) <> ".SLIB" Then Continue For
                 '反串行化封装的文件
-                fs = System.IO.File.OpenRead(CurLibDir & fiInfo.Name)
+                fs = System.IO.File.OpenRead(fiInfo.FullName)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
                 ltis = formatter.Deserialize(fs)
@@ -287,7 +294,7 @@ Public Class CSteelLib
                 sSTCode = ltikey
                 lti.sCode = ltikey
                 sSTCode = sSTCode.Replace(".", "_")
-                strFile = sLibFile & sSTCode & ".SLIB"
+                strFile = System.IO.Path.Combine(sLibFile, sSTCode & ".SLIB")
                 fs = System.IO.File.OpenWrite(strFile)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 '把lti对象序列化到文件中
@@ -321,7 +328,7 @@ Public Class CSteelLib
                 sSTCode = ltikey
                 lti.sCode = ltikey
                 sSTCode = sSTCode.Replace(".", "_")
-                strFile = CurLibDir & sSTCode & ".SLIB"
+                strFile = System.IO.Path.Combine(CurLibDir, sSTCode & ".SLIB")
                 fs = System.IO.File.OpenWrite(strFile)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 '把lti对象序列化到文件中
@@ -484,7 +491,7 @@ Public Class CSteelLib
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim lSlash, lPoint As Integer
         Dim sResult As String = ""
-        lSlash = InStrRev(sDirFile, "\", , CompareMethod.Text)
+        lSlash = InStrRev(sDirFile.Replace("/", "\"), "\", , CompareMethod.Text)
         If lSlash <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, lSlash - 1)

@@ -3,7 +3,7 @@ Partial Class SteelControl
 
     'UserControl 重写 Dispose，以清理组件列表。
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
-        If blnWriteSteel = True Then Call CForebearClass.CSteelLib.WriteSteelLib() '只写入一次
+        If blnWriteSteel = True Then Call CForebearClass.CSteelLib.WriteSteelLib() : blnWriteSteel = False '只写入一次
         CForebearClass.CSteelLib.WriteLoadRouW()
         If disposing Then
             If Not (components Is Nothing) Then

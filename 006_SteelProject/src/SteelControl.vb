@@ -97,7 +97,7 @@ Public Class SteelControl
     Public Sub GetLEditFocus(ByVal iEditL As Integer)
         If Not CSteel.bytDrawPicType = 2 Then Exit Sub
         If CSteel.FindClickL(SetLTxt, iEditL) <> 0 Then
-            SetLTxt.Text = CType(CSteel.lLs.Item(CSteel.GetLString(1)), String)
+            SetLTxt.Text = CType(CSteel.lLs.Item(CSteel.GetLString(iEditL)), String)
             SetLTxt.Visible = True
             SetLTxt.Focus()
             SetLTxt.Select(0, Len(SetLTxt.Text))

@@ -91,7 +91,7 @@ Partial Class Frm_SelSectLib
         'ImageList1
         '
         Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16)})
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Splitter1

@@ -513,7 +513,7 @@ Public Class Frm_SelSectLib
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim sGetFile As String = ""
         Dim iPos As Integer
-        iPos = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        iPos = Math.Max(InStrRev(sDirFile, "\", -1, CompareMethod.Text), InStrRev(sDirFile, "/", -1, CompareMethod.Text))
         If iPos <= 0 Then
             Return ""
         End If

@@ -221,6 +221,10 @@ Public Class SectEditType
                     clsPara = aryTemp(i)
                     blnSave = False
                 End If
+                If aryTemp(i).GetType() Is GetType(clsSectCoutPara) Then
+                    clsSectPara = aryTemp(i)
+                    blnSave = False
+                End If
                 If aryTemp(i).GetType() Is GetType(String) Then
                     strCurVar = CStr(aryTemp(i))
                     blnSave = False
@@ -253,8 +257,8 @@ Public Class SectEditType
                     CSharedSect.CurrentIndex = CType(aryTemp(i), CScrollBarValue).MaxIndex
                     blnSave = False
                 End If
-                If aryTemp(i).GetType() Is GetType(CLine) Then
-                    CreateLineGrapPath(CType(aryTemp(i), CLine))
+                If aryTemp(i).GetType() Is GetType(ClassGraphics.ClassGraphics.CLine) Then
+                    CreateLineGrapPath(CType(aryTemp(i), ClassGraphics.ClassGraphics.CLine))
                 End If
                 If aryTemp(i).GetType() Is GetType(CCurve) Then
                     CreateCurveGrapPath(CType(aryTemp(i), CCurve))
@@ -330,7 +334,7 @@ Public Class SectEditType
     Private Sub CreateCurveGrapPath(ByRef clsCurve As CCurve)
         clsCurve.CreateGrapPath()
     End Sub
-    Private Sub CreateLineGrapPath(ByRef clsLine As CLine)
+    Private Sub CreateLineGrapPath(ByRef clsLine As ClassGraphics.ClassGraphics.CLine)
         clsLine.CreateGrapPath()
     End Sub
 
@@ -359,7 +363,7 @@ Public Class SectEditType
         For i = 0 To CSharedSect.NormalElements.Count - 1
             If CSharedSect.NormalElements(i).GetType Is GetType(CDynamicText) Then
                 clsDy = CType(CSharedSect.NormalElements(i), CDynamicText)
-                If clsDy.PickTwo(New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value), HScrollBar1.Value, VScrollBar1.Value) Then
+                If clsDy.PickTwo(New PointF(e.X, e.Y)) Then
                     txtCompEdit.Visible = True
                     txtCompEdit.Left = CInt(clsDy.Position.X - HScrollBar1.Value)
                     txtCompEdit.Top = CInt(clsDy.Position.Y - VScrollBar1.Value)
@@ -475,11 +479,11 @@ Public Class SectEditType
         If Len(Steel) > 0 Then
             If Len(Steel) > 4 Then '"<<++地方不能这样的+2B8,就可以求了
                 '产生一个解析钢筋的思路吧，先抽取出++和<前面的数据,在做为二个钢筋数组
-                intBreakpos = InStr(Steel, "+", 1)
+                intBreakpos = InStr(Steel, "+", CompareMethod.Text)
                 Do While intBreakpos > 0
                     steels.Add((Mid(Steel, 1, intBreakpos - 1)))
                     Steel = Mid(Steel, intBreakpos + 1, Len(Steel))
-                    intBreakpos = InStr(Steel, "+", 1)
+                    intBreakpos = InStr(Steel, "+", CompareMethod.Text)
                 Loop
             End If
             steels.Add((Steel))
@@ -543,7 +547,7 @@ Public Class SectEditType
                         MsgBox("输入钢筋数据格式错误", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
                         Exit Function
                     End If
-                    iPos = InStr(sSingerSteel, "-", 1)
+                    iPos = InStr(sSingerSteel, "-", CompareMethod.Text)
                     Dim sFirst As String = Mid(sSingerSteel, 1, 1)
                     Dim iNum As Integer = 0
                     If iPos >= 1 And IsNumeric(sFirst) = True Then
@@ -752,8 +756,8 @@ Public Class SectEditType
         Dim sngRouWDia As Single = CSng(sSteelDia)
         Try
             '在这个钢筋过程中检查是不是钢筋库中存在这个直径。
-            For j = 0 To CSteelLib.ArrSteelRouW.Count
-                If CType(CSteelLib.ArrSteelRouW.Item(j), CRouW).sngDia = sngRouWDia Then
+            For j = 0 To CForebearClass.CSteelLib.ArrSteelRouW.Count
+                If CType(CForebearClass.CSteelLib.ArrSteelRouW.Item(j), CRouW).sngDia = sngRouWDia Then
                     Return True
                 End If
             Next
@@ -1004,7 +1008,7 @@ Public Class SectEditType
             Zj = 0
             Dis = 0
             Steel = UCase(Trim(Steel))
-            i = InStr(Steel, "-", 1)
+            i = InStr(Steel, "-", CompareMethod.Text)
             If i > 0 Then
                 sDis = Mid(Steel, i + 1, Steel.Length - i)
                 If IsNumeric(sDis) Then
@@ -1110,7 +1114,7 @@ Public Class SectEditType
                 clsDy = CType(arrTxts(i), CDynamicText)
                 '检查是不是在要查找的哈希表中
                 If clsDy.arrInitData.Contains(sArrName) Then
-                    clsDy.sDebugText = CType(clsDy.arrInitData(sArrName), CInitData).sData()
+                    clsDy.sDebugText = CType(clsDy.arrInitData(sArrName), CInitData).sData
                 End If
             Next
             Me.Refresh()
@@ -1153,12 +1157,12 @@ Public Class SectEditType
                 Exit Sub
             End If
             strSel = CStr(frm.LBoxInitData.SelectedItem)
-            sCurGetArrName = Mid(strSel, 1, InStr(strSel.Trim(), " ", 1) - 1)
+            sCurGetArrName = Mid(strSel, 1, InStr(strSel.Trim(), " ", CompareMethod.Text) - 1)
             For i = 0 To arrTxts.Count - 1
                 clsDy = CType(arrTxts(i), CDynamicText)
                 '检查是不是在要查找的哈希表中
                 If clsDy.arrInitData.Contains(sCurGetArrName) Then
-                    clsDy.sDebugText = CType(clsDy.arrInitData(sCurGetArrName), CInitData).sData()
+                    clsDy.sDebugText = CType(clsDy.arrInitData(sCurGetArrName), CInitData).sData
                 End If
             Next
             Me.Refresh()
@@ -1320,7 +1324,7 @@ Public Class SectEditType
                 clsDy = CType(arrTxts(i), CDynamicText)
                 '检查是不是在要查找的哈希表中
                 If clsDy.arrInitData.Contains(sArrName) Then
-                    clsDy.sDebugText = CType(clsDy.arrInitData(sArrName), CInitData).sData()
+                    clsDy.sDebugText = CType(clsDy.arrInitData(sArrName), CInitData).sData
                 End If
             Next
             sCurGetArrName = sArrName

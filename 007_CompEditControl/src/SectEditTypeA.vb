@@ -423,7 +423,7 @@ Public Class SectEditTypeA
                 sDir = sLibDir
             End If
 
-            sSelSectFile = sDir & "\" & Frm_SelSectLib1.sSelSectLibName & "_7.CLib"
+            sSelSectFile = sDir & "\" & Frm_SelSectLib1.sSelSectLibName & "_7.CLIB"
             CType(Me.SectEditType, SectEditType).ShowCompDebug(sSelSectFile)
             If sHookLibName <> Frm_SelSectLib1.sSelSectLibName Then
                 sHookLibName = Frm_SelSectLib1.sSelSectLibName

@@ -285,7 +285,7 @@ Partial Public Class SectEditTypeB
             Else
                 sTmpLibDir = Me.sLibDir
             End If
-            sTmpLibDir = sTmpLibDir & Frm_SessSectLib.sSelSectLibName & "_7.CLib"
+            sTmpLibDir = sTmpLibDir & Frm_SessSectLib.sSelSectLibName & "_7.CLIB"
             Me.SectEditType.ShowCompDebug(sTmpLibDir)
             ' Dynamic data is cleared only when a different library is chosen, so picking the same
             ' one again keeps the entered values.

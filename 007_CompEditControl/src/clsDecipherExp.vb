@@ -13,7 +13,7 @@ Public Class clsDecipherExp
     Public ctlExp As New AxMSScriptControl.AxScriptControl '解表达式控件MSScriptControl 1.0
     Dim blnExpOK As Boolean '解表达式是否成功
     Public iGrade As Integer = 2
-    Public sngDia As Integer = 18
+    Public sngDia As Single = 18
     Public iSYSBHCDeep As Integer = 25
     Public iSYSFloorH As Integer = 3300
     Public iSYSHNT As Integer = 30
@@ -61,6 +61,20 @@ Public Class clsDecipherExp
                 Return 3
             Case Else
                 Return 3
+        End Select
+    End Function
+    '按iCountGsFs的取整方法计算范围内的根数,间距为0时没有钢筋
+    Public Function CountGJNum(ByVal iBound As Integer, ByVal iDis As Integer) As Integer
+        If iDis <= 0 Then Return 0
+        Select Case iCountGsFs
+            Case 0
+                Return CInt(iBound / iDis)
+            Case 1
+                Return Math.Ceiling(iBound / iDis)
+            Case 2
+                Return Math.Floor(iBound / iDis)
+            Case Else
+                Return Math.Ceiling(iBound / iDis) + IIf(iBound Mod iDis = 0, 1, 0)
         End Select
     End Function
     Public Function CountSteelExpData(ByVal sExp As String, ByVal iNo As Integer) As Long

@@ -200,4 +200,53 @@ Public Class clsSteelExpData
         Next
 
     End Sub
+
+    '按每组根数拆分钢筋组(每组的L长度按Lxdx递增),并用钢筋控件计算长度和重量
+    Public Sub CountSteelData(ByRef ctlSteel As SteelProject.SteelControl)
+        Dim arrL() As Long = {lngL1Leng, lngL2Leng, lngL3Leng, lngL4Leng, lngL5Leng, lngL6Leng, lngL7Leng, lngL8Leng, lngL9Leng}
+        Dim arrDx() As Long = {lngL1dx, lngL2dx, lngL3dx, lngL4dx, lngL5dx, lngL6dx, lngL7dx, lngL8dx, lngL9dx}
+        Dim iGroupNum As Integer = 1, k As Integer, n As Integer
+        Dim clsData As clsSteelData
+
+        arrSteelData.Clear()
+        If iSteelGroup > 0 And Array.Exists(arrDx, Function(d As Long) d <> 0) Then
+            iGroupNum = Math.Ceiling(iSteelTotal / iSteelGroup)
+        End If
+        For k = 0 To iGroupNum - 1
+            clsData = New clsSteelData
+            clsData.sSteelCode = sSteelCode
+            clsData.sSteelName = sSteelName
+            clsData.iSteelType = iSteelType
+            clsData.iSteelGrade = iSteelGrade
+            clsData.sngSteelDia = sngSteelDia
+            clsData.iSteelJ = iSteelJ
+            clsData.iSteelJ1 = iSteelJ1
+            clsData.iSteelNum = IIf(iGroupNum = 1, iSteelTotal, Math.Min(iSteelGroup, iSteelTotal - k * iSteelGroup))
+
+            ctlSteel.CSteel.SetSteelInfoData(sSteelCode, clsData.iSteelNum, iSteelGrade, sngSteelDia)
+            For n = 0 To 8
+                ctlSteel.CSteel.lLs("L" & (n + 1)) = arrL(n) + k * arrDx(n)
+            Next
+            clsData.lngL1 = ctlSteel.CSteel.lLs("L1")
+            clsData.lngL2 = ctlSteel.CSteel.lLs("L2")
+            clsData.lngL3 = ctlSteel.CSteel.lLs("L3")
+            clsData.lngL4 = ctlSteel.CSteel.lLs("L4")
+            clsData.lngL5 = ctlSteel.CSteel.lLs("L5")
+            clsData.lngL6 = ctlSteel.CSteel.lLs("L6")
+            clsData.lngL7 = ctlSteel.CSteel.lLs("L7")
+            clsData.lngL8 = ctlSteel.CSteel.lLs("L8")
+            clsData.lngL9 = ctlSteel.CSteel.lLs("L9")
+
+            ctlSteel.CountSteelData()
+            clsData.lGeoLeng = ctlSteel.lGeoLength
+            clsData.lAeoLeng = ctlSteel.lActLength
+            clsData.sngGeoWeight = ctlSteel.sngGeoWeight
+            clsData.sngAeoWeight = ctlSteel.sngActWeight
+            clsData.iConnectNum = ctlSteel.iGeoConnectN
+            clsData.lConnectLen = ctlSteel.iGeoConnectLen
+            clsData.sGeoExpress = ctlSteel.CSteel.sGeoFormula
+            clsData.sAeoExpress = ctlSteel.CSteel.sActFormula
+            arrSteelData.Add(clsData)
+        Next
+    End Sub
 End Class

@@ -411,7 +411,7 @@ Public Class cls_CountPara
         GetDirOrFile = ""
         ' Same split as in cls_HookLib: the directory without its trailing backslash, or the file
         ' name without its extension.
-        i = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        i = Math.Max(InStrRev(sDirFile, "\", -1, CompareMethod.Text), InStrRev(sDirFile, "/", -1, CompareMethod.Text))
         If i <= 0 Then
             GetDirOrFile = ""
         Else

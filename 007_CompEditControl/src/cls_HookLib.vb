@@ -26,10 +26,10 @@ Public Class cls_HookLib
             If sLibDir.Length <= 0 Then
                 ' CurExeDir holds the assembly file path, so its directory part is taken before
                 ' "\CompLib\" is appended.
-                strLibPath = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLib"
+                strLibPath = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLIB"
             Else
                 ' sLibDir is joined with no separator, so it must end with a backslash.
-                strLibPath = sLibDir & sLibName & "_7.CLib"
+                strLibPath = sLibDir & sLibName & "_7.CLIB"
             End If
         End If
 
@@ -77,7 +77,7 @@ Public Class cls_HookLib
         Dim lIndex As Integer
 
         GetDirOrFile = ""
-        i = InStrRev(sDirFile, "\")
+        i = Math.Max(InStrRev(sDirFile, "\"), InStrRev(sDirFile, "/"))
         If i <= 0 Then
             GetDirOrFile = ""
         Else

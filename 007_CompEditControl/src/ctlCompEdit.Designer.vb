@@ -108,7 +108,6 @@ Partial Class ctlCompEdit
         Me.AxScriptControl1.Enabled = True
         Me.AxScriptControl1.Location = New System.Drawing.Point(80, 120)
         Me.AxScriptControl1.Name = "AxScriptControl1"
-        Me.AxScriptControl1.OcxState = CType(resources.GetObject("AxScriptControl1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxScriptControl1.Size = New System.Drawing.Size(38, 38)
         Me.AxScriptControl1.TabIndex = 4
         '

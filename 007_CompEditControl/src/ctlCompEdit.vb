@@ -566,7 +566,7 @@ Partial Public Class ctlCompEdit
             If i.GetType Is GetType(ClassGraphics.ClassGraphics.CDynamicText) Then
                 Dim clsDynamic As ClassGraphics.ClassGraphics.CDynamicText = i
 
-                If clsDynamic.PickTwo(New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value), HScrollBar1.Value, VScrollBar1.Value) Then
+                If clsDynamic.PickTwo(New PointF(e.X, e.Y)) Then
                     txtCompEdit.Visible = True
                     txtCompEdit.Left = clsDynamic.Position.X - HScrollBar1.Value
                     txtCompEdit.Top = clsDynamic.Position.Y - VScrollBar1.Value
@@ -1107,7 +1107,7 @@ Partial Public Class ctlCompEdit
                         clsData.iSteelType = clsSteel.iSteelType
 
                         sStr = clsExp.CountSteelExpData(clsSteel.sSteelGrade, iNum)
-                        sL3 = clsExp.CountSteelExpData(clsSteel.sSteelDia, iNum)
+                        sL3 = clsExp.EqVariable(clsSteel.sSteelDia, iNum)
                         sJ = clsExp.CountSteelExpData(clsSteel.sSteelJ, iNum)
                         sJ1 = clsExp.CountSteelExpData(clsSteel.sSteelJ1, iNum)
 
@@ -1265,6 +1265,69 @@ Partial Public Class ctlCompEdit
         End Try
 
     End Sub
+    '截面A:所有箍筋用统一的等级、直径和间距
+    Private Sub CountSectTypeA(ByVal iAppend As Integer)
+        clsSectParaValue.byeBaoHuCengDeep = SectEditTypeA.byeComBaoHuCengDeep
+        clsSectParaValue.byeHunNiTuNo = SectEditTypeA.byeComHunNiTuNo
+        CountSectHook(SectEditTypeA.clsHook, iAppend, True)
+    End Sub
+
+    '截面B:每个箍筋用自己的等级、直径和间距
+    Private Sub CountSectTypeB(ByVal iAppend As Integer)
+        clsSectParaValue.byeBaoHuCengDeep = SectEditTypeB.byeComBaoHuCengDeep
+        clsSectParaValue.byeHunNiTuNo = SectEditTypeB.byeComHunNiTuNo
+        CountSectHook(SectEditTypeB.clsHook, iAppend, False)
+    End Sub
+
+    '箍筋根数 = 每截面根数 * (加密区根数 + 非加密区根数 + 附加根数),加入钢筋数据组
+    Private Sub CountSectHook(ByVal clsHook As ArrayList, ByVal iAppend As Integer, ByVal blnCommon As Boolean)
+        Dim hk As cls_Steel, clsData As clsSteelExpData
+        Dim iJMDis As Integer, iDis As Integer, iNum As Integer, iBound As Object
+
+        clsSectParaValue.iAppendNum = iAppend
+        For Each hk In clsHook
+            clsData = New clsSteelExpData
+            clsData.sSteelCode = hk.sSteelCode
+            clsData.sSteelName = hk.sSteelName
+            clsData.iSteelType = 0
+            If blnCommon Then
+                clsData.iSteelGrade = SectEditTypeA.iHookGrade
+                clsData.sngSteelDia = SectEditTypeA.sngHookDiameter
+                iJMDis = SectEditTypeA.iHookJMDis
+                iDis = SectEditTypeA.iHookDis
+            Else
+                clsData.iSteelGrade = hk.iGrade
+                clsData.sngSteelDia = hk.sngDiameter
+                iJMDis = hk.iJMDis
+                iDis = hk.iDis
+            End If
+            clsData.iSteelJ = iJMDis
+            clsData.iSteelJ1 = iDis
+
+            iNum = iAppend
+            For Each iBound In clsSectParaValue.arrJMBound
+                iNum += clsExp.CountGJNum(iBound, iJMDis)
+            Next
+            For Each iBound In clsSectParaValue.arrBound
+                iNum += clsExp.CountGJNum(iBound, iDis)
+            Next
+            clsData.iSteelTotal = hk.iHookNum * iNum
+
+            clsData.lngL1Leng = hk.lLs("L1")
+            clsData.lngL2Leng = hk.lLs("L2")
+            clsData.lngL3Leng = hk.lLs("L3")
+            clsData.lngL4Leng = hk.lLs("L4")
+            clsData.lngL5Leng = hk.lLs("L5")
+            clsData.lngL6Leng = hk.lLs("L6")
+            clsData.lngL7Leng = hk.lLs("L7")
+            clsData.lngL8Leng = hk.lLs("L8")
+            clsData.lngL9Leng = hk.lLs("L9")
+
+            clsData.CountSteelData(ctlSteel)
+            arrSteelExpData.Add(clsData)
+        Next
+    End Sub
+
     Public Function JoinSteel(ByVal sSteel As String) As String
         If sSteel.Length < 0 Then Return ""
 

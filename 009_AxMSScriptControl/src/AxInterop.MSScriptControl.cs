@@ -17,6 +17,14 @@ namespace AxMSScriptControl {
             // Sends the designer's About box request to _AboutBox, which calls into the control
             // and therefore also needs ocx to be set.
             this.SetAboutBoxDelegate(new System.Windows.Forms.AxHost.AboutBoxDelegate(this._AboutBox));
+            // Off Windows there is no COM: the stand-in's class is the control, with no window.
+            if (offWindows) this.ocx = new MSScriptControl.ScriptControlClass();
+        }
+
+        private static readonly bool offWindows = System.Environment.OSVersion.Platform != System.PlatformID.Win32NT;
+
+        protected override void CreateHandle() {
+            if (!offWindows) base.CreateHandle();
         }
         
         [System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)]

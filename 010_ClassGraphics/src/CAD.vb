@@ -6,12 +6,26 @@ Partial Public Class CAD
     Dim PG As New ClassGraphics.cGraphics
 
     ''' <summary>
+    ''' Raised when a click picks a dynamic text on the board, with Nothing when it picks none.
+    ''' </summary>
+    Public Event cadDyTxt(ByVal sender As ClassGraphics.CDynamicText)
+
+    ''' <summary>
     ''' InitializeComponent must run first, because it creates ImageList1, which is passed on to
     ''' PG.Show.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ' The toolbar art is missing: 20 blank 16x16 placeholders stand for images 0-19.
+        Do While ImageList1.Images.Count < 20
+            ImageList1.Images.Add(New Bitmap(16, 16))
+        Loop
         PG.Show(Me, ImageList1)
+        AddHandler CCreateDynamicText.GetFocus, AddressOf DyTxt_GetFocus
+    End Sub
+
+    Private Sub DyTxt_GetFocus(ByVal sender As ClassGraphics.CDynamicText)
+        RaiseEvent cadDyTxt(sender)
     End Sub
 
 #Region "Thuoc tinh ve"
@@ -288,6 +302,8 @@ Partial Public Class CAD
     End Sub
 End Class
 
+' A second copy of CCircle (ClassGraphics/CCircle.vb is the one built); VB names ignore case.
+#If False Then
 Namespace ClassGraphics
 ''' <summary>
 ''' A circle is stored as a center plus one point on its edge. The radius is always derived from
@@ -459,3 +475,4 @@ Public Class cCircle
 
 End Class
 End Namespace
+#End If

@@ -17,11 +17,17 @@ Public Class CCreateDynamicText
 
 
     Public Shared curPos As PointF
+    ''' <summary>
+    ''' Raised with the dynamic text that a click picks, or Nothing when a click misses every text.
+    ''' CAD passes it on as cadDyTxt.
+    ''' </summary>
+    Public Shared Event GetFocus(ByVal sender As CDynamicText)
     Public Sub LButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.LButtonDown
         ' A click that hits an existing label goes to editing instead of opening a new box.
         If CheckIsClickTxt(aPos) Then
             Return
         End If
+        newText_GetFocus(Nothing)
         curPos = aPos
         If Not sText Is Nothing Then
             sText.Dispose()
@@ -61,9 +67,11 @@ Public Class CCreateDynamicText
                     ' next label.
                     newText.Index = CShared.CurrentIndex
                     CShared.CurrentIndex += 1
-                    AddHandler newText.GetFocus, AddressOf newText_GetFocus
                     Dim g As Graphics = CShared.DrawBoard.CreateGraphics
                     newText.Draw(g, CElement.GraphicDrawMode.Normal, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+                    ' A new text gets a unique variable name, which is also its first debug value.
+                    newText.sName = CSharedSect.GetDynamicTxtName(newText.Content)
+                    newText.sDebugText = newText.sName
                     CShared.NormalElements.Add(newText)
                     sText.Dispose()
                 End If
@@ -80,7 +88,7 @@ Public Class CCreateDynamicText
     Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ICommand.Click
 
     End Sub
-    Private Function CheckIsClickTxt(ByVal aPos As PointF) As Boolean
+    Public Function CheckIsClickTxt(ByVal aPos As PointF) As Boolean
         Dim tmpType As Type = GetType(CDynamicText)
         Dim i As Integer
         For i = 0 To CShared.NormalElements.Count - 1
@@ -107,6 +115,7 @@ Public Class CCreateDynamicText
                     If Not sText Is Nothing Then
                         sText.Dispose()
                     End If
+                    newText_GetFocus(CurrentText)
                     Return True
                 End If
             End If
@@ -114,7 +123,7 @@ Public Class CCreateDynamicText
         Return False
     End Function
     Public Shared Sub newText_GetFocus(ByRef sender As Object)
-
+        RaiseEvent GetFocus(sender)
     End Sub
 
     Private Shared Sub eText_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eText.KeyDown
@@ -122,19 +131,25 @@ Public Class CCreateDynamicText
         Select Case e.KeyCode
             Case Keys.Enter
                 If eText.Text <> "" Then
-                    ' The replacement keeps the old Index so the walk order stays the same. It is
-                    ' built from content and position only.
-                    Dim oldIndex As Integer = CurrentText.Index
+                    ' The replacement keeps the old Index so the walk order stays the same, and
+                    ' the name, kind, colour, help, debug text and data groups of the old text.
+                    Dim oldText As CDynamicText = CurrentText
                     CShared.NormalElements.Remove(CurrentText)
                     CurrentText = New CDynamicText(eText.Text.ToUpper().Trim, CurrentText.Position)
-                    CurrentText.Index = oldIndex
+                    CurrentText.Index = oldText.Index
+                    CurrentText.sName = oldText.sName
+                    CurrentText.iType = oldText.iType
+                    CurrentText.LineColor = oldText.LineColor
+                    CurrentText.ContentHelp = oldText.ContentHelp
+                    CurrentText.sDebugText = oldText.sDebugText
+                    CurrentText.arrInitData = oldText.arrInitData
                     CShared.NormalElements.Add(CurrentText)
                     eText.Dispose()
                     CShared.ReDrawBoard()
                 End If
 
                 ' After Enter, even with an empty box, the editor moves to the label with the next
-                ' higher Index. When none is left, the box closes.
+                ' higher Index, or wraps round to Index 0. When there is none, the box closes.
                 Dim al As New ArrayList
                 Dim tmpType As Type = GetType(CDynamicText)
 
@@ -145,6 +160,11 @@ Public Class CCreateDynamicText
                         End If
                     End If
                 Next
+                If al.Count = 0 Then
+                    For i = 0 To CShared.NormalElements.Count - 1
+                        If CShared.NormalElements(i).GetType Is tmpType AndAlso CShared.NormalElements(i).Index = 0 Then al.Add(CShared.NormalElements(i))
+                    Next
+                End If
                 If al.Count = 0 Then
                     eText.Dispose()
                     Exit Sub
@@ -181,6 +201,7 @@ Public Class CCreateDynamicText
                                 eText.ImeMode = Windows.Forms.ImeMode.On
                                 eText.SelectAll()
                                 eText.Focus()
+                                newText_GetFocus(CurrentText)
                             End If
                         End If
                     End If

@@ -55,7 +55,7 @@ Public Class CCreateGirdLine
             frm.cmboxLineW.Text = m_iLineWidth
             frm.cboxAutoFous.Checked = m_blnAuto
             frm.cboxShowGirdLine.Checked = m_blnShowGirdLine
-            If frm.ShowDialog <> DialogResult.None Then
+            If frm.ShowDialog = DialogResult.OK Then
                 m_LineColor = frm.picLineColor.BackColor
                 m_iGirdHeigth = Val(frm.cmboxLineGirdH.Text)
                 m_iGirdWidth = Val(frm.cmboxLineGirdW.Text)
@@ -76,7 +76,7 @@ Public Class CCreateGirdLine
             Dim stream As IO.FileStream
             ' One value per line, in the same order LoadGirdLine reads them. Changing the order
             ' here needs the same change there.
-            stream = New IO.FileStream(GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\GIRDLINE.INI", IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            stream = New IO.FileStream(IO.Path.Combine(GetDirOrFile(CurExeDir, DirOrFile.iDir), "GIRDLINE.INI"), IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
             Dim writer As IO.StreamWriter
             writer = New IO.StreamWriter(stream)
             writer.BaseStream.Seek(0, IO.SeekOrigin.Begin)
@@ -97,9 +97,9 @@ Public Class CCreateGirdLine
     Public Sub LoadGirdLine() '»ñÈ¡·ÅÖÃÓÚini ÎÄ¼þÖÐµÄ°Ù¶È³¬Á´½Ó.
         Try
             ' With no settings file, the defaults declared above stay in force.
-            If Dir(GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\GIRDLINE.INI") = "" Then Exit Sub
+            If Dir(IO.Path.Combine(GetDirOrFile(CurExeDir, DirOrFile.iDir), "GIRDLINE.INI")) = "" Then Exit Sub
             Dim stream As IO.FileStream
-            stream = New IO.FileStream(GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\GIRDLINE.INI", IO.FileMode.Open, IO.FileAccess.Read)
+            stream = New IO.FileStream(IO.Path.Combine(GetDirOrFile(CurExeDir, DirOrFile.iDir), "GIRDLINE.INI"), IO.FileMode.Open, IO.FileAccess.Read)
             Dim reader As IO.StreamReader
             Dim r As Byte, g As Byte, b As Byte
             reader = New IO.StreamReader(stream)
@@ -123,13 +123,13 @@ Public Class CCreateGirdLine
         End Try
     End Sub
     ''' <summary>
-    ''' Splits a path at its last backslash. For "C:\App\Draw.exe", iDir gives "C:\App" and iFile
-    ''' gives "Draw". A path with no backslash gives "".
+    ''' Splits a path at its last backslash or slash. For "C:\App\Draw.exe", iDir gives "C:\App"
+    ''' and iFile gives "Draw". A path with neither gives "".
     ''' </summary>
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim i As Integer, ii As Integer
         Dim sTemp As String = ""
-        ii = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        ii = Math.Max(InStrRev(sDirFile, "\", -1, CompareMethod.Text), InStrRev(sDirFile, "/", -1, CompareMethod.Text))
         If ii <= 0 Then Return ""
         If iType = DirOrFile.iDir Then Return Mid(sDirFile, 1, ii - 1)
         sTemp = Mid(sDirFile, ii + 1, sDirFile.Length - ii)

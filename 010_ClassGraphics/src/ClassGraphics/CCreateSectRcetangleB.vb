@@ -18,7 +18,7 @@ Public Class CCreateSectRcetangleB
     ''' </summary>
     Private iSectW As Integer = 452
     Private iSectH As Integer = 220
-    Public Sub LButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ClassGraphics.ClassGraphics.ICommand.LButtonDown
+    Public Sub LButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.LButtonDown
         Dim mPStart As New PointF
         Dim aSectionRectangleB As CSectRectangleB
         Dim obj As Object
@@ -56,11 +56,11 @@ Public Class CCreateSectRcetangleB
 
     End Sub
 
-    Public Sub MouseMove(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseButtons) Implements ClassGraphics.ClassGraphics.ICommand.MouseMove
+    Public Sub MouseMove(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseButtons) Implements ICommand.MouseMove
 
     End Sub
 
-    Public Sub RButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ClassGraphics.ClassGraphics.ICommand.RButtonDown
+    Public Sub RButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.RButtonDown
         If m_Step = 1 Then
             ReDrawBoard()
         End If
@@ -68,16 +68,16 @@ Public Class CCreateSectRcetangleB
     End Sub
 
 
-    Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ClassGraphics.ClassGraphics.ICommand.Click
+    Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ICommand.Click
 
     End Sub
 
-    Public Sub DoubleClick(ByVal aPos As System.Drawing.PointF) Implements ClassGraphics.ClassGraphics.ICommand.DoubleClick
+    Public Sub DoubleClick(ByVal aPos As System.Drawing.PointF) Implements ICommand.DoubleClick
 
     End Sub
 
 
-    Public Sub MouseUp(ByRef e As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseEventArgs) Implements ClassGraphics.ClassGraphics.ICommand.MouseUp
+    Public Sub MouseUp(ByRef e As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF, ByVal keyDown As System.Windows.Forms.MouseEventArgs) Implements ICommand.MouseUp
 
     End Sub
 

@@ -7,9 +7,9 @@ Namespace ClassGraphics
 ''' Cardinal curve through mFormPoint, which is held in drawing coordinates. GPath returns whichever
 ''' path was built last and is used for picking.
 ''' </summary>
-Public Class CCurve
+<Serializable()> Public Class CCurve
     Inherits CElement
-    Private mCurveGrapPath As New Drawing2D.GraphicsPath
+    <NonSerialized()> Private mCurveGrapPath As New Drawing2D.GraphicsPath
     Private mFormPoint() As PointF
     Public Overrides ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
         Get
@@ -36,6 +36,14 @@ Public Class CCurve
     ''' x and y are scroll offsets. After Draw the path is in screen coordinates, which matches Pick
     ''' subtracting the same offsets from the mouse point.
     ''' </summary>
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mCurveGrapPath = New GraphicsPath
+        mCurveGrapPath.AddCurve(mFormPoint, 0, mFormPoint.GetUpperBound(0) - 1, 0.5)
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal gDrawMode As CElement.GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim p As Pen
         Dim newP() As PointF

@@ -7,18 +7,29 @@ Namespace ClassGraphics
 ''' Text label with its own font. PickTwo hit-tests the padded BackRect and raises GetFocus, while
 ''' Pick tests the glyph outline.
 ''' </summary>
-Public Class CDynamicText
+<Serializable()> Public Class CDynamicText
     Inherits CElement
 
     Private mIndex As Integer
     Private mPosition As PointF
     Private mContent As String
-    Private mFontName As FontFamily
+    <NonSerialized()> Private mFontName As FontFamily
+    ' FontFamily can't be serialized: its name is kept for CreateGrapPath.
+    Private mFontFamilyName As String
     Private mStyle As FontStyle
     Private mSize As Single
-    Private mDynamicTextGrapPath As New Drawing2D.GraphicsPath
+    <NonSerialized()> Private mDynamicTextGrapPath As New Drawing2D.GraphicsPath
+    ''' <summary>
+    ''' Variable name (e.g. "L1"), value shown in the debug view, kind (0 text, 1 formula, 2 bar
+    ''' spec), help text and the data groups (CInitData keyed by group name).
+    ''' </summary>
+    Public sName As String
+    Public sDebugText As String
+    Public iType As Integer
+    Public ContentHelp As String
+    Public arrInitData As New Hashtable
 
-    Public Event GetFocus(ByRef sender As Object)
+    <NonSerialized()> Public Event GetFocus(ByRef sender As Object)
     Public Overrides ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
         Get
             GPath = mDynamicTextGrapPath
@@ -135,6 +146,19 @@ Public Class CDynamicText
         mDynamicTextGrapPath.AddString(mContent, mFontName, CInt(mStyle), mSize, mPosition, s)
     End Sub
    
+    <System.Runtime.Serialization.OnSerializing()> Private Sub KeepFontName(ByVal context As System.Runtime.Serialization.StreamingContext)
+        mFontFamilyName = mFontName.Name
+    End Sub
+
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        If mFontName Is Nothing Then mFontName = New FontFamily(mFontFamilyName)
+        mDynamicTextGrapPath = New Drawing2D.GraphicsPath
+        mDynamicTextGrapPath.AddString(IIf(mContent Is Nothing, "", mContent), mFontName, CInt(mStyle), mSize, mPosition, New StringFormat(StringFormatFlags.NoWrap))
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal aDrawMode As CElement.GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim gPos As PointF = New PointF(mPosition.X - x, mPosition.Y - y)
         Dim aFont As Font
@@ -158,9 +182,11 @@ Public Class CDynamicText
         ' last drawn, which is what lets Move clear the old spot before the path is rebuilt.
         g.FillRectangle(New SolidBrush(BackColor), BackRect)
         mDynamicTextGrapPath = New Drawing2D.GraphicsPath
-        ' A Nothing content is passed as an empty string so the path can still be built.
-        mDynamicTextGrapPath.AddString(IIf(mContent Is Nothing, "", mContent), FontName, CInt(aStyle), mSize, gPos, Sf)
-        g.DrawString(mContent, aFont, aBrush, gPos.X, gPos.Y, Sf)
+        ' The debug view (blnDrawState) shows sDebugText in place of Content.
+        Dim sShow As String = IIf(CShared.blnDrawState Or CSharedSect.blnDrawState, sDebugText, mContent)
+        ' A Nothing text is passed as an empty string so the path can still be built.
+        mDynamicTextGrapPath.AddString(IIf(sShow Is Nothing, "", sShow), FontName, CInt(mStyle), mSize, gPos, Sf)
+        g.DrawString(sShow, aFont, aBrush, gPos.X, gPos.Y, Sf)
     End Sub
 
     ''' <summary>

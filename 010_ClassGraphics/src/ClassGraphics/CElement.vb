@@ -7,7 +7,7 @@ Namespace ClassGraphics
 ''' path and the geometry operations. Draw receives scroll offsets that it subtracts from drawing
 ''' coordinates.
 ''' </summary>
-Public MustInherit Class CElement
+<Serializable()> Public MustInherit Class CElement
     '-----------------------公有主要接口------------------------------
     Public MustOverride ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
     ''' <summary>

@@ -8,11 +8,11 @@ Namespace ClassGraphics
 ''' <summary>
 ''' °üÀ¨ÔÚmscldgridÓÚÄÚ³Ì³ÌÐò´úÂëÖÐ
 ''' </summary>
-Public Class CEllipse
+<Serializable()> Public Class CEllipse
     Inherits CElement
     ' ¹ØÓÚÓÃGraphicsPath.AddEllipseº¯Êý
     ' µ÷ÓÃGraphics.DrawPathº¯Êý»ñµÃÓ²¼þ¼ÓËÙÐÎ×´¹Ì»¯º¯Êý
-    Private mEllipseGrapPath As New GraphicsPath
+    <NonSerialized()> Private mEllipseGrapPath As New GraphicsPath
     Public mStartP As PointF
     Public mEndP As PointF
 

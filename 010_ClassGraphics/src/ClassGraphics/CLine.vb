@@ -17,14 +17,14 @@ Namespace ClassGraphics
 ''' A straight line element. Every change to the endpoints rebuilds mLineGrapPath so GPath stays in
 ''' step with them, except Draw, which stores the shifted path.
 ''' </summary>
-Public Class CLine
+<Serializable()> Public Class CLine
     Inherits CElement
 
 #Region "定义变量"
 
     Private mStartP As PointF
     Private mEndP As PointF
-    Private mLineGrapPath As GraphicsPath
+    <NonSerialized()> Private mLineGrapPath As GraphicsPath
 
 #End Region
 
@@ -99,6 +99,14 @@ Public Class CLine
     ''' </summary>
     ''' <param name="g">GDI绘画板</param>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mLineGrapPath = New GraphicsPath()
+        mLineGrapPath.AddLine(mStartP, mEndP)
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal gDrawMode As GraphicDrawMode, ByVal x As Long, _
                             ByVal y As Long)
         ' The line is drawn offset by (x, y). A start of (50, 40) with x = 10 and y = 5 is drawn

@@ -1,10 +1,10 @@
 Imports System.Drawing.Drawing2D
 
 Namespace ClassGraphics
-Public Class CRoundRect
+<Serializable()> Public Class CRoundRect
     Inherits CElement
 
-    Private mRoundRectGrapPath As New GraphicsPath
+    <NonSerialized()> Private mRoundRectGrapPath As New GraphicsPath
     Private mStartP As PointF
     Private mEndP As PointF
     Private mRoundRadius As Integer
@@ -71,6 +71,14 @@ Public Class CRoundRect
         mRoundRadius = pRadius
         Call AddPath()
     End Sub
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mRoundRectGrapPath = New GraphicsPath
+        Call AddPath()
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal gDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim _Color As Color
         Dim _Penwidth As Integer

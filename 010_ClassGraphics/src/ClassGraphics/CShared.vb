@@ -72,6 +72,10 @@ Namespace ClassGraphics
         Public Shared SolidRect As New CCreateSolidRect
 
         Public Shared blnChange As Boolean = False
+        ''' <summary>
+        ''' True in the debug view: dynamic texts draw sDebugText instead of Content.
+        ''' </summary>
+        Public Shared blnDrawState As Boolean = False
 
         'Type Operation
         Public Shared CurTypeOp As TypeOp

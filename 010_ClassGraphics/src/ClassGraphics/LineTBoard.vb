@@ -45,9 +45,9 @@ Public Class LineTBoard
 
 #End Region
 
-    Public LineBoxs As ArrayList
-    Public RectSize As Size
-    Public boxSpacing As Integer
+    Public LineBoxs As New ArrayList
+    Public RectSize As New Size(40, 10)
+    Public boxSpacing As Integer = 2
 
     ''' <summary>
     ''' Last clicked box in each group, kept so its state can be reset to None when another box of
@@ -55,7 +55,7 @@ Public Class LineTBoard
     ''' </summary>
     Private CurSelSize As clsLineBox
     Private CurSelStyle As clsLineBox
-    Public ShowSelLine As clsLineBox
+    Public ShowSelLine As New clsLineBox(DashStyle.Solid, 1)
 
     Public Sub New()
         MyBase.New()

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports System.Drawing.Drawing2D
 Namespace ClassGraphics
-Public Class CSolidCir
+<Serializable()> Public Class CSolidCir
     Inherits CElement
 
     ' 圆心的坐标
@@ -10,7 +10,7 @@ Public Class CSolidCir
     ' 圆的半径
     Private mRadius As Single
     ' 圆的路径表示
-    Private mSolidCirGrapPath As New GraphicsPath
+    <NonSerialized()> Private mSolidCirGrapPath As New GraphicsPath
 
 
     Public Overrides ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
@@ -74,6 +74,14 @@ Public Class CSolidCir
         mSolidCirGrapPath.AddEllipse(rect)
     End Sub
     ' 绘制空心圆
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mSolidCirGrapPath = New GraphicsPath
+        mSolidCirGrapPath.AddEllipse(New Rectangle(mPointCenter.X - mRadius, mPointCenter.Y - mRadius, 2 * mRadius, 2 * mRadius))
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim cColor As Color
         Dim sDashStyle As DashStyle
@@ -147,7 +155,7 @@ Public Class CSolidCir
     End Sub
 End Class
 
-Public Class CSolidRect
+<Serializable()> Public Class CSolidRect
     Inherits CElement
 
     ' 矩形的中心
@@ -155,7 +163,7 @@ Public Class CSolidRect
     ' 矩形的半边长
     Private mDistance As Single
     ' 矩形的路径表示
-    Private mSolidRectGrapPath As New GraphicsPath
+    <NonSerialized()> Private mSolidRectGrapPath As New GraphicsPath
 
     Public Overrides ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
         Get
@@ -214,6 +222,14 @@ Public Class CSolidRect
     End Sub
 
     ' 绘制矩形
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mSolidRectGrapPath = New GraphicsPath
+        mSolidRectGrapPath.AddRectangle(New Rectangle(mCenter.X - mDistance, mCenter.Y - mDistance, 2 * mDistance, 2 * mDistance))
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim cColor As Color
         Dim sDashStyle As DashStyle
@@ -283,7 +299,7 @@ Public Class CSolidRect
     End Sub
 End Class
 
-Public Class CStaticText
+<Serializable()> Public Class CStaticText
     Inherits CElement
 
     ' 左上角坐标
@@ -291,15 +307,17 @@ Public Class CStaticText
     ' 内容
     Private mContent As String
     ' 字体
-    Private mFontName As FontFamily
+    <NonSerialized()> Private mFontName As FontFamily
+    ' FontFamily can't be serialized: its name is kept for CreateGrapPath.
+    Private mFontFamilyName As String
     ' 样式
     Private mStyle As FontStyle
     ' 尺寸
     Private mSize As Single
     ' 文字的路径
-    Private mStaticTextGrapPath As New GraphicsPath
+    <NonSerialized()> Private mStaticTextGrapPath As New GraphicsPath
 
-    Public Event GetFocus(ByRef sender As Object)
+    <NonSerialized()> Public Event GetFocus(ByRef sender As Object)
 
     Public Overrides ReadOnly Property GPath() As System.Drawing.Drawing2D.GraphicsPath
         Get
@@ -416,6 +434,19 @@ Public Class CStaticText
         ' 将字符串添加到路径中
         Dim sf As New StringFormat(&H1000)
         mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, sf)
+    End Sub
+
+    <System.Runtime.Serialization.OnSerializing()> Private Sub KeepFontName(ByVal context As System.Runtime.Serialization.StreamingContext)
+        mFontFamilyName = mFontName.Name
+    End Sub
+
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        If mFontName Is Nothing Then mFontName = New FontFamily(mFontFamilyName)
+        mStaticTextGrapPath = New GraphicsPath
+        mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, New StringFormat(&H1000))
     End Sub
 
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)

@@ -3,14 +3,14 @@ Namespace ClassGraphics
 ''' An arc is stored as a center, a start point and an end point. The radius comes from the start
 ''' point, and the sweep runs from the start angle to the end angle.
 ''' </summary>
-Public Class cArc
+<Serializable()> Public Class cArc
     Inherits CElement
 
 #Region "Varables"
     Public mPointCenter As PointF
     Public mStartP As PointF
     Public mEndP As PointF
-    Private mArcGrapPath As System.Drawing.Drawing2D.GraphicsPath
+    <NonSerialized()> Private mArcGrapPath As System.Drawing.Drawing2D.GraphicsPath
 #End Region
 
 #Region "Properties"
@@ -124,11 +124,20 @@ Public Class cArc
 #End Region
 
 #Region "Functions"
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mArcGrapPath = New System.Drawing.Drawing2D.GraphicsPath
+        Dim aR As New Rectangle(mPointCenter.X - Radius, mPointCenter.Y - Radius, 2 * Radius, 2 * Radius)
+        mArcGrapPath.AddArc(aR, AngleBegin, AngleEnd - AngleBegin)
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal aDrawMode As ClassGraphics.CElement.GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim aColor As Color = New Color
         Dim aPenSize As Integer
         Dim aDrawStyle As Drawing2D.DashStyle
-        Dim aDraw() = DrawSetting(aDrawMode)
+        Dim aDraw() As Object = DrawSetting(aDrawMode)
         aColor = aDraw(0)
         aPenSize = aDraw(1)
         aDrawStyle = aDraw(2)

@@ -294,7 +294,7 @@ Public Class cGraphics
             Next
 
             e.Button.Pushed = True
-            If Not sText Is Nothing Then sText.Dispose()
+            If Not CCreateDynamicText.sText Is Nothing Then CCreateDynamicText.sText.Dispose()
         End If
 
         Select Case e.Button.ToolTipText
@@ -325,7 +325,7 @@ Public Class cGraphics
                 DrawBoard.Cursor = Cursors.Cross
 
             Case "矩形"
-                CurrentCommand = Rectangle
+                CurrentCommand = CShared.Rectangle
                 CurTypeOp = TypeOp.Rectangle
                 DrawBoard.Cursor = Cursors.Cross
 

@@ -8,10 +8,10 @@ Namespace ClassGraphics
 ''' Polygon kept as its vertex array; GPath is rebuilt from the vertices after every Draw, Move,
 ''' Rotate and Scale.
 ''' </summary>
-Public Class CPolygon
+<Serializable()> Public Class CPolygon
     Inherits CElement
     Private mFormPoint() As System.Drawing.PointF
-    Private mPolygonGrapPath As GraphicsPath = New GraphicsPath
+    <NonSerialized()> Private mPolygonGrapPath As GraphicsPath = New GraphicsPath
     Public Overrides ReadOnly Property GPath() As GraphicsPath
         Get
             GPath = mPolygonGrapPath
@@ -34,6 +34,14 @@ Public Class CPolygon
         mFormPoint = FormP
         mPolygonGrapPath.AddPolygon(FormP)
     End Sub
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        Me.mPolygonGrapPath = New GraphicsPath
+        mPolygonGrapPath.AddPolygon(mFormPoint)
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal gDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim aPen As Pen
         Dim aDrawPoint() As PointF

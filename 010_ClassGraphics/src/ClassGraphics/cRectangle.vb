@@ -8,10 +8,10 @@ Namespace ClassGraphics
 ''' Rectangle kept as two opposite corners in drag order; its path is always rebuilt as an
 ''' axis-aligned box between them.
 ''' </summary>
-Public Class CRectangle
+<Serializable()> Public Class CRectangle
     Inherits CElement
     Private mStartP, mEndP As PointF
-    Private mRectangleGrapPath As GraphicsPath = New GraphicsPath
+    <NonSerialized()> Private mRectangleGrapPath As GraphicsPath = New GraphicsPath
     Public Overrides ReadOnly Property GPath() As GraphicsPath
         Get
             Return mRectangleGrapPath
@@ -80,6 +80,14 @@ Public Class CRectangle
         aRect = New Rectangle(pointLT.X, pointLT.Y, pointRB.X - pointLT.X, pointRB.Y - pointLT.Y)
         mRectangleGrapPath.AddRectangle(aRect)
     End Sub
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        Me.mRectangleGrapPath = New GraphicsPath
+        mRectangleGrapPath.AddRectangle(New Rectangle(pointLT.X, pointLT.Y, pointRB.X - pointLT.X, pointRB.Y - pointLT.Y))
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim aPen As Pen
         Dim aColor As Color
