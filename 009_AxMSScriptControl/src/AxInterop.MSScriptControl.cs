@@ -4,7 +4,7 @@ namespace AxMSScriptControl {
     [System.Windows.Forms.AxHost.ClsidAttribute("{0e59f1d5-1fbe-11d0-8ff2-00a0d10038bc}")]
     public class AxScriptControl : System.Windows.Forms.AxHost {
         /// <summary>
-        /// Null until AttachInterfaces succeeds. Each member checks it first, so calls made before
+        /// Null until AttachInterfaces succeeds (off Windows it is set in the constructor). Each member checks it first, so calls made before
         /// the control is created fail with a clear ActiveX state error rather than a
         /// NullReferenceException.
         /// </summary>
@@ -301,8 +301,8 @@ namespace AxMSScriptControl {
         }
         
         /// <summary>
-        /// Called by AxHost after the COM object is created. This is the only place ocx is
-        /// assigned.
+        /// Called by AxHost after the COM object is created. On Windows this is the only place
+        /// ocx is assigned.
         /// </summary>
         protected override void AttachInterfaces() {
             try {
