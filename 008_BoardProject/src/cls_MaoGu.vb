@@ -3253,7 +3253,7 @@
 
         ' InStrRev with start -1 searches from the end. Positions are 1-based, and 0 means not
         ' found.
-        FIndex = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        FIndex = InStrRev(sDirFile, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)
         If FIndex <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             ' The folder comes back without a trailing backslash, so callers append "\" before the

@@ -128,11 +128,11 @@ Partial Public Class CAD
     Public Function GetAllEllipse() As ClassGraphics.CEllipse()
         Dim aEllipses() As ClassGraphics.CEllipse
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CEllipse) Then
                 ReDim Preserve aEllipses(k)
-                aEllipses(k - 1) = CShared.NormalElements(i)
+                aEllipses(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -142,11 +142,11 @@ Partial Public Class CAD
     Public Function GetAllCircle() As ClassGraphics.cCircle()
         Dim aCircle() As ClassGraphics.cCircle
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(cCircle) Then
                 ReDim Preserve aCircle(k)
-                aCircle(k - 1) = CShared.NormalElements(i)
+                aCircle(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -174,11 +174,11 @@ Partial Public Class CAD
     Public Function GetAllPolygon() As ClassGraphics.CPolygon()
         Dim aPolygon() As ClassGraphics.CPolygon
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CPolygon) Then
                 ReDim Preserve aPolygon(k)
-                aPolygon(k - 1) = CShared.NormalElements(i)
+                aPolygon(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -188,11 +188,11 @@ Partial Public Class CAD
     Public Function GetAllCurve() As ClassGraphics.CCurve()
         Dim aCurve() As ClassGraphics.CCurve
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CCurve) Then
                 ReDim Preserve aCurve(k)
-                aCurve(k - 1) = CShared.NormalElements(i)
+                aCurve(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -220,11 +220,11 @@ Partial Public Class CAD
     Public Function GetAllStaticText() As ClassGraphics.CStaticText()
         Dim aStaticText() As ClassGraphics.CStaticText
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CStaticText) Then
                 ReDim Preserve aStaticText(k)
-                aStaticText(k - 1) = CShared.NormalElements(i)
+                aStaticText(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -234,11 +234,11 @@ Partial Public Class CAD
     Public Function GetAllSolidCir() As ClassGraphics.CSolidCir()
         Dim aSolidCir() As ClassGraphics.CSolidCir
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CSolidCir) Then
                 ReDim Preserve aSolidCir(k)
-                aSolidCir(k - 1) = CShared.NormalElements(i)
+                aSolidCir(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next
@@ -248,11 +248,11 @@ Partial Public Class CAD
     Public Function GetAllSolidRect() As ClassGraphics.CSolidRect()
         Dim aSolidRect() As ClassGraphics.CSolidRect
         Dim i As Integer
-        Dim k As Integer = 1
+        Dim k As Integer = 0
         For i = 0 To CShared.NormalElements.Count - 1
             If CShared.NormalElements(i).GetType Is GetType(CSolidRect) Then
                 ReDim Preserve aSolidRect(k)
-                aSolidRect(k - 1) = CShared.NormalElements(i)
+                aSolidRect(k) = CShared.NormalElements(i)
                 k += 1
             End If
         Next

@@ -241,11 +241,8 @@ Namespace ClassGraphics
 
         Private Shared Function OnSegment(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Boolean
 
-            If Math.Min(Pi.X, Pj.X) <= pk.X <= Math.Max(Pi.X, Pj.X) And Math.Min(Pi.X, Pj.X) <= pk.Y <= Math.Max(Pi.Y, Pj.Y) Then
-                Return False
-            Else
-                Return True
-            End If
+            Return Math.Min(Pi.X, Pj.X) <= pk.X AndAlso pk.X <= Math.Max(Pi.X, Pj.X) AndAlso
+                Math.Min(Pi.Y, Pj.Y) <= pk.Y AndAlso pk.Y <= Math.Max(Pi.Y, Pj.Y)
         End Function
         'draw all elements 
         Public Shared Sub DrawAll(ByRef g As Graphics)
@@ -409,36 +406,22 @@ Namespace ClassGraphics
             SelectedElements.Clear()
             ReDrawBoard()
         End Sub
-        Private Shared Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar1.Scroll
-            Dim g As Graphics
-            Dim m As Integer
-            g = DrawBoard.CreateGraphics()
-            ' The old scroll position is kept before both bar values are read, so elements receive
-            ' the new and previous positions. Before the first scroll both start at (0,0).
+        Private Shared Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar1.ValueChanged
+            ' Draw and the mouse handlers take the scroll values off and on, so a scroll only
+            ' redraws. The new and previous positions are kept. Before the first scroll both are (0,0).
             desPosBar = prePosBar
             prePosBar.X = HScrollBar1.Value
             prePosBar.Y = VScrollBar1.Value
-            For m = 0 To NormalElements.Count - 1
-                NormalElements.Item(m).move(g, prePosBar, desPosBar)
-            Next
-
             ReDrawBoard()
         End Sub
         Public Shared prePosBar As PointF
         Public Shared desPosBar As PointF
-        Private Shared Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
-            Dim g As Graphics
-            Dim m As Integer
-            g = DrawBoard.CreateGraphics()
+        Private Shared Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
             ' Same update as the horizontal handler; both bars are read so either scroll keeps the
             ' stored pair current.
             desPosBar = prePosBar
             prePosBar.X = HScrollBar1.Value
             prePosBar.Y = VScrollBar1.Value
-
-            For m = 0 To NormalElements.Count - 1
-                NormalElements.Item(m).move(g, prePosBar, desPosBar)
-            Next
             ReDrawBoard()
         End Sub
 
