@@ -163,8 +163,8 @@ Partial Public Class BeamControl
         ' A result of 1 is DialogResult.OK. Any other result is handled as cancel.
         If frmSelSectLib.ShowDialog = 1 Then
             ' The library file is the CompLib folder under the directory returned for sCurExeDir,
-            ' plus the chosen name with the suffix "_7.CLib".
-            sCompLibFileName = frmSelSectLib.GetDirOrFile(sCurExeDir, Frm_SelBeamSectLib.DirOrFile.iDir) & "\CompLib\" & frmSelSectLib.sSelSectLibName & "_7.CLib"
+            ' plus the chosen name with the suffix "_7.CLIB".
+            sCompLibFileName = frmSelSectLib.GetDirOrFile(sCurExeDir, Frm_SelBeamSectLib.DirOrFile.iDir) & "\CompLib\" & frmSelSectLib.sSelSectLibName & "_7.CLIB"
             Me.CtlCompEdit.ShowCompDebug(sCompLibFileName)
             ' A span number above zero applies the library to that span only. Zero or below
             ' applies it to every span.

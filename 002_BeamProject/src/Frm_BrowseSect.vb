@@ -39,7 +39,7 @@ Public Class Frm_BrowseSect
                     sectimageGraph = System.Drawing.Graphics.FromImage(sectImage)
                     ceshiImage = New System.Drawing.Bitmap(CtlCompEdit.Width \ 2, CtlCompEdit.Height)
                     ceshiImageGraph = System.Drawing.Graphics.FromImage(ceshiImage)
-                    sCfgPaht = Application.StartupPath & "\CompLib\" & sHkLib & "_7.CLib"
+                    sCfgPaht = Application.StartupPath & "\CompLib\" & sHkLib & "_7.CLIB"
                     If GetCompLibData(sCfgPaht) = False Then Exit Sub
                     SetDynamicArrayData(CType(clsBeamInfor.clsBeamSpans(iSpanNo), BeamSpanClass).arrDyData)
                     ClassGraphics.ClassGraphics.CShared.DrawAll(ceshiImageGraph)
@@ -464,7 +464,7 @@ Public Class Frm_BrowseSect
             Dim OldRow As Integer, iCurSpan As Integer, Frm As Frm_SelBeamSectLib, sSelLib As String
             OldRow = cfgSectLib.Row : iCurSpan = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData) : Frm = New Frm_SelBeamSectLib
             If Frm.ShowDialog = DialogResult.OK Then
-                sSelLib = Application.StartupPath & "\CompLib\" & Frm.sSelSectLibName & "_7.CLib"
+                sSelLib = Application.StartupPath & "\CompLib\" & Frm.sSelSectLibName & "_7.CLIB"
                 CtlCompEdit.ShowCompDebug(sSelLib)
                 If iCurSpan > 0 Then
                     If CType(clsBeamInfor.clsBeamSpans(iCurSpan), BeamSpanClass).sHookLibName <> Frm.sSelSectLibName Then

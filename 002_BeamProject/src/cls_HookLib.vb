@@ -20,13 +20,13 @@ Public Class cls_HookLib
     End Sub
     ''' <summary>
     ''' The control is cleared first, so a Nothing or empty name leaves it blank. A name that is not an
-    ''' existing file becomes "&lt;exe folder&gt;\CompLib\&lt;name&gt;_7.CLib". An existing path is
+    ''' existing file becomes "&lt;exe folder&gt;\CompLib\&lt;name&gt;_7.CLIB". An existing path is
     ''' shown as given.
     ''' </summary>
     Public Sub ShowHookLib(ByVal sLibName As String)
         ctlHookEdit.Clear()
         If sLibName Is Nothing OrElse sLibName.Length = 0 Then Exit Sub
-        Dim sFullname As String = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLib"
+        Dim sFullname As String = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLIB"
         If Dir(sLibName).Length <= 0 Then
             ctlHookEdit.ShowCompDebug(sFullname)
         Else

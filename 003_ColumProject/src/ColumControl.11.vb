@@ -286,7 +286,7 @@ Partial Public Class ColumControl
     '出口参数：
     '功能：显示提示
     '-------------------------------------------------------------------------------------
-    Private Sub txtDownAnchorLen_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtTopAnchorLen.MouseMove
+    Private Sub txtDownAnchorLen_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtBaseAnchorLen.MouseMove
         DrawPromptTxt("输入柱底端基础的纵向钢筋水平锚固的长度，如 15*D(直径) 或 400  ")
     End Sub
     '-------------------------------------------------------------------------------------
@@ -541,10 +541,9 @@ Partial Public Class ColumControl
                     clsSteelHook.lLs.Item("L7") = clsSteelData.lngL7
                     clsSteelHook.lLs.Item("L8") = clsSteelData.lngL8
                     clsSteelHook.lLs.Item("L9") = clsSteelData.lngL9
-                    ' One hook object is built per computed steel and handed to SetHookSteel once
-                    ' for every span. Grade, diameter and spacing are re-resolved against each
-                    ' span just before that span's call, because the fallback values differ from
-                    ' span to span.
+                    ' Each span gets its own copy of the hook, with grade, diameter and spacing
+                    ' resolved against that span, because the fallback values differ from span to
+                    ' span.
                     For Each obj In Me.clsColumInfor.clsColumSpans.Keys
                         If clsSteelData.iSteelGrade > 0 Then
                             clsSteelHook.iGrade = clsSteelData.iSteelGrade
@@ -566,7 +565,9 @@ Partial Public Class ColumControl
                         Else
                             clsSteelHook.iDis = 0
                         End If
-                        DirectCast(Me.clsColumInfor.clsColumSpans.Item(obj), cls_ColumSpan).SetHookSteel(clsSteelHook)
+                        Dim clsSpanHook As New cls_SteelHookType
+                        clsSteelHook.CopySteelHookType(clsSpanHook)
+                        DirectCast(Me.clsColumInfor.clsColumSpans.Item(obj), cls_ColumSpan).SetHookSteel(clsSpanHook)
                     Next
                     clsSteelHook = Nothing
                 Next

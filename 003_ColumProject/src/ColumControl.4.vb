@@ -324,7 +324,7 @@ Partial Public Class ColumControl
     End Sub
 
     Private Sub conMenCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenCopy.Click
-        Dim FC As New Frm_EditSpan("请在下面输入将要拷贝插入跨跨号,及其跨数", "拷贝跨号", "跨数")
+        Dim FC As New BeamProject.FrmEditSpan("请在下面输入将要拷贝插入跨跨号,及其跨数", "拷贝跨号", "跨数")
         ' Cancel leaves the spans unchanged and skips the redraw.
         If FC.ShowDialog = DialogResult.OK Then
             ' Both boxes must hold numbers. Their text is passed on as strings and converted by
@@ -341,7 +341,7 @@ Partial Public Class ColumControl
     End Sub
 
     Private Sub conMenDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenDel.Click
-        Dim FC As New Frm_EditSpan("请在下面输入将要删除的柱起始跨跨号,及其删除的跨数", "起始跨号", "跨数")
+        Dim FC As New BeamProject.FrmEditSpan("请在下面输入将要删除的柱起始跨跨号,及其删除的跨数", "起始跨号", "跨数")
         If FC.ShowDialog = DialogResult.OK Then
             ' The delete command uses the same rules as copy: both values must be numeric, and the
             ' change flag is set only when the delete runs.

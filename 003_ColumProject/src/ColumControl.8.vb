@@ -293,6 +293,8 @@ Partial Public Class ColumControl
     End Sub
 
     Private Sub HookVBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HookVBar.ValueChanged
+        ' Mono raises this while the designer sets Minimum, before there is any storey.
+        If clsColumInfor.clsColumSpans.Count = 0 Then Exit Sub
         ' Values 0 and 1 both show hook 1, so the lowest two bar positions show the same hook.
         If HookVBar.Value > 0 Then
             SetHookInFor(CurSelSpanID, HookVBar.Value)

@@ -303,7 +303,7 @@ Partial Public Class FrmSelHookLib
         GetDirOrFile = ""
         Dim strDir As String
         Dim Index As Integer
-        Index = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        Index = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If Index <= 0 Then
             GetDirOrFile = ""
             Exit Function

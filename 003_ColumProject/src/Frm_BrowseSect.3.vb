@@ -197,7 +197,7 @@ Partial Public Class Frm_BrowseSect
     Private Function IsInCompLibFolder(ByVal sCompPath As String) As Boolean
         Dim sBase As String = Path.GetFullPath(Path.Combine(Application.StartupPath, "CompLib"))
         If Not sBase.EndsWith(Path.DirectorySeparatorChar) Then sBase = sBase & Path.DirectorySeparatorChar
-        Dim sFull As String = Path.GetFullPath(sCompPath)
+        Dim sFull As String = Path.GetFullPath(sCompPath.Replace("\", Path.DirectorySeparatorChar))
         Return sFull.StartsWith(sBase, StringComparison.OrdinalIgnoreCase)
     End Function
 

@@ -127,10 +127,9 @@ Partial Public Class Frm_BrowseSect
                     StlFind.lLs.Item("L7") = Steel.lngL7
                     StlFind.lLs.Item("L8") = Steel.lngL8
                     StlFind.lLs.Item("L9") = Steel.lngL9
-                    ' The lengths above do not depend on the span and are set once per bar. Grade,
-                    ' diameter and both spacings are reassigned on the same StlFind instance
-                    ' before each span's SetHookSteel call, because their fallbacks come from that
-                    ' span.
+                    ' The lengths above do not depend on the span and are set once per bar. Each
+                    ' span gets its own copy, with grade, diameter and both spacings from that
+                    ' span's fallbacks.
                     For Each RetKey In clsColumInfor.clsColumSpans.Keys
                         If Steel.iSteelGrade > 0 Then
                             StlFind.iGrade = Steel.iSteelGrade
@@ -156,7 +155,9 @@ Partial Public Class Frm_BrowseSect
                             StlFind.iDis = 0
                         End If
 
-                        clsColumInfor.clsColumSpans.Item(RetKey).SetHookSteel(StlFind)
+                        Dim StlSpan As New cls_SteelHookType
+                        StlFind.CopySteelHookType(StlSpan)
+                        clsColumInfor.clsColumSpans.Item(RetKey).SetHookSteel(StlSpan)
                     Next
                     StlFind = Nothing
                 Next

@@ -504,7 +504,7 @@ Public Class Frm_SelColumSectLib
         '包括：库－－类型－－名称
         arrSectLib.Clear()
 
-        For Each f In CompLibSect.GetFiles("*.CLIB")
+        For Each f In CompLibSect.GetFiles("*.CLib")
             ' For example, "Lib1_Box_200x200_7.CLIB" gives the stem "Lib1_Box_200x200".
             Dim sSectLibName As String = GetCompName(f.Name, iFlag)    '获取单个截面库名称
             Dim sSectName As String
@@ -720,7 +720,7 @@ Public Class Frm_SelColumSectLib
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim iPos As Integer, i As Integer
         Dim sFile As String = ""
-        iPos = InStrRev(sDirFile, "\", -1, CompareMethod.Text)         '小路径
+        iPos = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)         '小路径
         If iPos <= 0 Then Return ""   '不存在异常
 
         If iType = DirOrFile.iDir Then     '返回目录

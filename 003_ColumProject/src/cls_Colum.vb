@@ -666,6 +666,8 @@ Public Class cls_Colum
             clsSpan.sCornerSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).sCornerSteel
             clsSpan.sHSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).sHSteel
             clsSpan.sBSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).sBSteel
+            clsSpan.sOtherSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).sOtherSteel
+            clsSpan.blnShowOtherSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).blnShowOtherSteel
             clsSpan.blnShowHSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).blnShowHSteel
             clsSpan.blnShowBSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).blnShowBSteel
             clsSpan.blnShowCornerSteel = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).blnShowCornerSteel

@@ -5,32 +5,6 @@ Imports SteelProject.PublicVar
 Partial Public Class cls_ColumSpan
     Inherits cls_ParentColum
 
-#Region "全局变量定义"
-    ''' <summary>
-    ''' Clear span length. Every L1 below starts from it, and nothing clamps the result, so a span
-    ''' shorter than the deductions gives a negative length.
-    ''' </summary>
-    Public Property lSpanLen As Long
-
-    ''' <summary>
-    ''' Lap length, added once per stagger step. Each later upper group loses it, and each later
-    ''' dowel gains it.
-    ''' </summary>
-    Public Property lDownDaJieLen As Long   '下部搭接长度
-    ''' <summary>
-    ''' Lap offset text, turned into a length through GetDaJieLen with grade and diameter, so it can
-    ''' differ per bar size.
-    ''' </summary>
-    Public Property sDownDaJieDis As String '下部错开距离
-
-
-    ''' <summary>
-    ''' Anchorage length text, turned into a length through GetDaJieLen. It always becomes L2, the
-    ''' bent leg of shape 1003.
-    ''' </summary>
-    Public Property sDownBaseAnchorLen As String '下梁中锚入长度
-
-#End Region
 
 #Region "第六大类钢筋的计算"
 

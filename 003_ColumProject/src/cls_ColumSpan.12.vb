@@ -464,7 +464,7 @@ Partial Public Class cls_ColumSpan
     ''' per entry. Down types other than 1, 2, 3, 5, 8 and 9 add no record.
     ''' </summary>
     Private Function CountNodeType10Steel()
-        Dim iGs As Integer, iDj As Integer = 0, iZj As Integer = 0
+        Dim iGs As Integer, iDj As Integer = 0, iZj As Single = 0
         Dim arr10 As New ArrayList, str1 As String = "", objSteel As New cls_Steel
 
         'name: sTMaoGuSteel
@@ -527,7 +527,7 @@ Partial Public Class cls_ColumSpan
     ''' 10 and any other pair add nothing here.
     ''' </summary>
     Private Function CountSteel(ByVal strSteel As String) As ArrayList
-        Dim iGs As Integer, iDj As Integer = 0, iZj As Integer = 0
+        Dim iGs As Integer, iDj As Integer = 0, iZj As Single = 0
         Dim arr10 As New ArrayList, str1 As String = "", objSteel As New cls_Steel
 
         'name: strSteel

@@ -7,14 +7,6 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
     Inherits cls_ParentColum
 
 
-    ''' <summary>
-    ''' This value is printed as label text, while the matching lDraw fields set only the drawn
-    ''' length, so the number shown and the length drawn are independent.
-    ''' </summary>
-    Public Property lDownDaJieLen As Int64 '本节点与下节点箍筋加密区域的实际值(mm)
-    Public Property sDownDaJieDis As String
-    Public Property lTopDaJieLen As Int64 '本节点顶部加密区的实际值(mm)
-    Public Property sTopDaJieDis As String
 
     '线颜色
     '文字颜色

@@ -70,7 +70,7 @@ Public Class cls_HookLib
         Dim sTmp As String
         Dim sRead As String
         sTmp = ""
-        i = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        i = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If i <= 0 Then Return ""
         If iType = DirOrFile.iDir Then Return Mid(sDirFile, 1, i - 1)
         '文件名

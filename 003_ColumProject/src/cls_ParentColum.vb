@@ -18,7 +18,7 @@ Public Class cls_ParentColum
     Public Shared sComDaJieDis As String = "300"   '搭接距离
     Public Shared iDaJieType As Integer = 1
     Public Shared sComHookJMLen As String = "1/3"   '弯钩锚固长度
-    Public Shared sComTHookJMLen As String = "Max{500，柱长边尺寸，Hn/6}"   '弯钩锚固长度
+    Public Shared sComTHookJMLen As String = "Max{500,柱长边尺寸,Hn/6}"   '弯钩锚固长度
     Public Shared sComBaseAppLen As String = "Max{10*D,200mm}"
     Public Shared lComDaJieLen As Long = 150    '柱子基础/套筒的长度
     Public Shared sComDaJieJianDis As String = "1/3"   '每个搭接点间距
@@ -30,7 +30,7 @@ Public Class cls_ParentColum
     ''' Shared fields have one copy for all instances, so a change through one object is seen by
     ''' every other.
     ''' </summary>
-    Public Shared clsColumSteel As New cls_ColumSteel           '柱子的钢筋信息
+    Public Shared clsColumSteel As New cls_WallSteel           '柱子的钢筋信息
     Public Shared clsPara As New cls_CountPara                  '算量所需要的信息
     Public Shared blnKCoat As Boolean = False               '可涂层
     Public Shared blnkDisturb As Boolean = False            '可扰动
@@ -400,7 +400,7 @@ AGAIN:
         byeComKangZhenGrade = 7
         blnKCoat = False
         blnkDisturb = False
-        sComTHookJMLen = "Max{500，柱长边尺寸，Hn/6}"
+        sComTHookJMLen = "Max{500,柱长边尺寸,Hn/6}"
         sComBaseAppLen = "Max{10*D,200mm}"
     End Sub
     Public Sub WriteColumPara()

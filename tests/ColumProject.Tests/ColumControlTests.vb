@@ -1,0 +1,137 @@
+' One test a job of ColumControl, driven through the control's own menus, boxes and dialogs.
+Public Class ColumControlTests
+    Implements IDisposable
+
+    Private frm As Form
+    Private ctl As ColumControl
+
+    Public Sub New()
+        ctl = NewColum(frm)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DrawsEveryStoreyWithItsLabels()
+        For i As Integer = 1 To 3
+            Assert.True(Span(ctl, i).RectSpan.Height > 0)
+            Assert.True(Span(ctl, i).RectSpanLenTxt.Width > 0)
+        Next
+        Assert.True(Span(ctl, 1).RectSpan.Top > Span(ctl, 2).RectSpan.Top)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomsReducesResetsAndSwitchesScale()
+        Dim lLen As Long = Span(ctl, 1).lDrawSpanLen
+        ctl.Zoom()
+        Assert.True(Span(ctl, 1).lDrawSpanLen > lLen)
+        ctl.Reduce()
+        Assert.Equal(lLen, Span(ctl, 1).lDrawSpanLen)
+        Field(ctl, "conMenDefSize").PerformClick()
+        Assert.Equal(200L, Span(ctl, 1).lDrawSpanLen)
+        Field(ctl, "conMenShowAllData").PerformClick()
+        Assert.NotEqual(Span(ctl, 1).blnSelColumSpan, Field(ctl, "conMenShowAllData").Checked = False)
+    End Sub
+
+    <Fact>
+    Public Sub EditsTheGeometryOfThePickedStorey()
+        ctl.SetSpanDataToDlg(2)
+        KeyIn(ctl, "txtSpanLen", "3900")
+        Assert.Equal(3900L, Span(ctl, 2).lSpanLen)
+        Assert.Equal(3600L, Span(ctl, 1).lSpanLen)
+    End Sub
+
+    <Fact>
+    Public Sub EditsADimensionLabelOnThePicture()
+        Dim r As Rectangle = Span(ctl, 1).RectSpanLenTxt
+        Dim m As MethodInfo = GetType(ColumControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        m.Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+        KeyIn(ctl, "txtEditColum", "3300")
+        Assert.Equal(3300L, Span(ctl, 1).lSpanLen)
+    End Sub
+
+    <Fact>
+    Public Sub TakesBarStringsAndRefusesMalformedOnes()
+        ctl.SetSpanDataToDlg(1)
+        KeyIn(ctl, "txtCornerSteel", "4C28")
+        Assert.Equal("4C28", Span(ctl, 1).sCornerSteel)
+        Dim seen = Answering(Sub() KeyIn(ctl, "txtHSteel", "2Q20"), Sub(f) f.Close())
+        Assert.NotEmpty(seen)
+        Assert.Equal("2B20", Span(ctl, 1).sHSteel)
+    End Sub
+
+    <Fact>
+    Public Sub SetsParametersOfTheStorey()
+        ctl.SetSpanDataToDlg(1)
+        ClickOn(ctl, "CBoxHookAllJM")
+        Assert.True(Span(ctl, 1).blnHookAllJM)
+        ClickOn(ctl, "ShowAllSteel")
+        ClickOn(ctl, "HideAllSteel")
+        Assert.False(Span(ctl, 1).blnShowCornerSteel)
+    End Sub
+
+    <Fact>
+    Public Sub AddsAndCountsAStirrup()
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../006_SteelProject/SteelLib/"))
+        ctl.SetSpanDataToDlg(2)
+        KeyIn(ctl, "HK1NumTxt", "3,3009")
+        Dim hook As cls_SteelHookType = Span(ctl, 2).clsHook(0)
+        Assert.Equal("3009", hook.sSteelCode)
+        hook.iDis = 200
+        ctl.CountColumSteel()
+        ' clear height 3480: dense 600 + 600 at 100 (7 + 7), middle 2280 at 200 (12); 3 a set
+        Assert.Equal(3 * 26, FindSteel("箍筋", "3009").iNum)
+    End Sub
+
+    <Fact>
+    Public Sub CopiesAndDeletesStoreysThroughTheSpanDialog()
+        Answering(Sub() Field(ctl, "conMenCopy").PerformClick(), AddressOf Answer12)
+        Assert.Equal(5, cls_ParentColum.iSpanNos)
+        Assert.Equal("2B20", Span(ctl, 3).sHSteel)
+        Assert.Equal(Color.Red, Span(ctl, 3).corSteelColor)
+        Answering(Sub() Field(ctl, "conMenDel").PerformClick(), AddressOf Answer12)
+        Assert.Equal(3, cls_ParentColum.iSpanNos)
+        Assert.Equal(4, Span(ctl, 3).iTopNodeType)
+    End Sub
+
+    <Fact>
+    Public Sub RecountsFromTheGlobalParameters()
+        ' Max{500,柱长边尺寸,Hn/6}: the 600 wide side beats 500 and (3600-120)/6
+        Assert.Equal(600L, Span(ctl, 2).lTopHookJMLen)
+        cls_ParentColum.lComDaJieLen = 500
+        Try
+            Field(ctl, "conMenCountPara").PerformClick()
+            Assert.Equal(500L, Span(ctl, 2).lTopDaJieLen)
+        Finally
+            cls_ParentColum.lComDaJieLen = 150
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExtractsTheBarsAndRaisesCountSteel()
+        Dim raised As Boolean
+        AddHandler ctl.clk_CountSteel, Sub(s) raised = True
+        Field(ctl, "conMenCountSteel").PerformClick()
+        Assert.True(raised)
+        ' storeys 1 and 2 lap: 3600 - 300 + 300 + 150; the foundation piece 1000 + 300 + 150 + 10*25
+        Assert.Equal(3750, CInt(FindSteel("纵筋", "0001", 25).lLs("L1")))
+        Assert.Equal(8, FindSteel("纵筋", "0001", 25).iNum)
+        Assert.Equal(1700, CInt(FindSteel("基础纵筋", "1003", 25).lLs("L1")))
+    End Sub
+
+    Private Sub Answer12(ByVal f As Form)
+        CallByName(f, "TextBox1", CallType.Get).Text = "2"
+        CallByName(f, "TextBox2", CallType.Get).Text = "2"
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Function FindSteel(ByVal sName As String, ByVal sCode As String, Optional ByVal sngDia As Single = 0) As cls_Steel
+        For i As Integer = 0 To cls_ParentColum.clsColumSteel.Count() - 1
+            Dim s As cls_Steel = cls_ParentColum.clsColumSteel.GetclsSteel(i)
+            If s.sSteelName = sName And s.sSteelCode = sCode And (sngDia = 0 Or s.sngDiameter = sngDia) Then Return s
+        Next
+        Return Nothing
+    End Function
+End Class
