@@ -627,3 +627,13 @@ Public Class clsMGridSteel
     End Sub
 
 End Class
+
+Namespace Global.SteelProject
+    ''' <summary>
+    ''' Picture type of a SteelControl's bar (SetSteelInfoData's bytStelPicType): the standard
+    ''' picture, which the other callers pass as 2.
+    ''' </summary>
+    Public Enum eSteel As Byte
+        eStandardSteel = 2
+    End Enum
+End Namespace

@@ -4,7 +4,6 @@ Imports System.Data.OleDb
 Imports System.Web
 
 Imports ClassGraphics.ClassGraphics
-Imports ClassGraphics.ClassPublicVar
 
 Imports CompEditControl
 
@@ -22,8 +21,8 @@ Partial Public Class frmMain
         Dim iPos As Integer
         ' The component library is the "CompLib" folder beside the last folder of this path. For a
         ' directory of "C:\A\B", that gives "C:\A\CompLib\".
-        Dim sDir As String = GetDirOrFile(CurLibDir, DirOrFile.iDir)
-        iPos = sDir.LastIndexOf("\")
+        Dim sDir As String = IO.Path.GetDirectoryName(CurLibDir)
+        iPos = sDir.LastIndexOf(IO.Path.DirectorySeparatorChar)
         ' With no backslash, or one only at position 0, sLibDir is left unchanged. The steel
         ' library is still loaded by the call above.
         If iPos <= 0 Then Exit Sub
@@ -308,6 +307,22 @@ Partial Public Class frmMain
         End Try
 
 
+    End Sub
+
+    '粘贴构件库文件
+    Private Sub PasteCompLibFile()
+        Dim nodeCur As TreeNode = TVCompEdit.SelectedNode
+        If sCopyName.Length <= 0 OrElse Dir(sCopyName).Length <= 0 Then
+            MsgBox("请选择要复制的构件名称", MsgBoxStyle.OKOnly + MsgBoxStyle.Critical, "提示")
+            Exit Sub
+        End If
+        ' The name is asked and checked as for a new component, whose empty file then takes the
+        ' copied one.
+        NewCompLibFile()
+        If TVCompEdit.SelectedNode Is nodeCur Or sCurCompFile Is Nothing Then Exit Sub
+        System.IO.File.Copy(sCopyName, sCurCompFile, True)
+        TVCompEditSelect(TVCompEdit.SelectedNode)
+        AddSteelCodeList()
     End Sub
 
     '新建构件库文件

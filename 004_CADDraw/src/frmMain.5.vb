@@ -7,7 +7,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns the file name before the first "_N", where N is CompType 0 to 8. "Well_0.CLib" with
+    ''' Returns the file name before the last "_N.", where N is CompType 0 to 8. "Well_0.CLIB" with
     ''' type 0 gives "Well". Returns empty for a name without a dot, a type outside 0–8, or no
     ''' matching suffix.
     ''' </summary>
@@ -16,31 +16,31 @@ Partial Public Class frmMain
         If iIndex <= 0 Then Return ""
         Select Case CompType
             Case 0
-                iIndex = InStr(FileName, "_0")
+                iIndex = InStrRev(FileName, "_0.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 1
-                iIndex = InStr(FileName, "_1")
+                iIndex = InStrRev(FileName, "_1.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 2
-                iIndex = InStr(FileName, "_2")
+                iIndex = InStrRev(FileName, "_2.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 3
-                iIndex = InStr(FileName, "_3")
+                iIndex = InStrRev(FileName, "_3.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 4
-                iIndex = InStr(FileName, "_4")
+                iIndex = InStrRev(FileName, "_4.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 5
-                iIndex = InStr(FileName, "_5")
+                iIndex = InStrRev(FileName, "_5.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 6
-                iIndex = InStr(FileName, "_6")
+                iIndex = InStrRev(FileName, "_6.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 7
-                iIndex = InStr(FileName, "_7")
+                iIndex = InStrRev(FileName, "_7.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case 8
-                iIndex = InStr(FileName, "_8")
+                iIndex = InStrRev(FileName, "_8.")
                 If iIndex > 0 Then Return Mid(FileName, 1, iIndex - 1)
             Case Else
                 Return ""
@@ -318,6 +318,37 @@ Partial Public Class frmMain
         Call AsSaveCompLibFile()
     End Sub
 
+    Private Sub conMenPlast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenPlast.Click
+        Call PasteCompLibFile()
+    End Sub
+
+    Private Sub MenSetGird_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenSetGird.Click
+        Cad1.SetGirdLine()
+    End Sub
+
+    ' The item reads 退出 (exit): it closes as the toolbar's Exit does.
+    Private Sub MenAsSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenAsSave.Click
+        Me.Dispose()
+    End Sub
+
+    Private Sub CtlCompEdit_clk_CountSteel(ByVal sender As Object) Handles CtlCompEdit.clk_CountSteel
+        CountDebugSteel()
+    End Sub
+
+    Private Sub cfg_DyTxtEdit_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles cfg_DyTxtEdit.AfterEdit
+        If CurSelDynamicTxt Is Nothing Then Exit Sub
+        clsDynamicTxtEdit.cfg_DyTxtEdit_After(Cad1, CurSelDynamicTxt, cfg_DyTxtEdit)
+        Me.blnChange = True
+        ' Row 1 is the name: a renamed text shows in the name list.
+        If e.Row = 1 Then
+            Me.blnCBoxIndex = True
+            AddDyTextCombox()
+            Me.CBoxDyTxt.Text = CurSelDynamicTxt.sName
+            Me.blnCBoxIndex = False
+        End If
+        Me.Cad1.BoardRefresh()
+    End Sub
+
     Private Sub CBoxDyTxt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBoxDyTxt.SelectedIndexChanged
         Try
             ' Only user choices reach the lookup; text written from a drawing selection is
@@ -385,23 +416,23 @@ Partial Public Class frmMain
             '检测当前是什么类型的
             Select Case selTreeNode.Tag
                 Case 100    '集水井
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_0.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_0.CLIB"
                 Case 101    '盖板
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_1.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_1.CLIB"
                 Case 102    '井筒
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_2.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_2.CLIB"
                 Case 103    '垫层
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_3.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_3.CLIB"
                 Case 104    '流槽
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_4.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_4.CLIB"
                 Case 105    '雨水口
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_5.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_5.CLIB"
                 Case 106    '排水沟
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_6.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_6.CLIB"
                 Case 107    '合流井
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_7.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_7.CLIB"
                 Case 108    '排水检查井
-                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_8.CLib"
+                    Me.sCopyName = Me.sCurCompLibDir & "\" & selTreeNode.Text & "_8.CLIB"
                 Case Else
                     Me.sCopyName = ""
             End Select

@@ -75,7 +75,8 @@ Partial Public Class frmMain
 
         'Add any initialization after the InitializeComponent() call
 
-        Commands = Command().Trim
+        ' Mono puts quotes around an argument that holds spaces.
+        Commands = Command().Trim.Trim(""""c)
         ' Command() returns the command line after the executable name. When it is empty, no
         ' component is loaded and sCurCompFile is never set here, so closing will not ask to save.
         If Commands.Length > 0 Then

@@ -13,7 +13,8 @@ Public Class frmMain
         MyBase.New()
         InitializeComponent()
         ' A non-empty command line is taken as a library directory and opened at startup.
-        Commands = Command().Trim
+        ' Mono puts quotes around an argument that holds spaces.
+        Commands = Command().Trim.Trim(""""c)
         If Commands.Length > 0 Then
             OpenSteelLib(Commands)
         End If
@@ -131,9 +132,9 @@ Public Class frmMain
         Try
             Dim dlg As New frmFileSearch(CurLibDir)
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Library paths are kept with a trailing backslash because file names are appended
+                ' Library paths are kept with a trailing separator because file names are appended
                 ' directly.
-                sCurSteelLibDir = dlg.DirListBox1.Path & "\"
+                sCurSteelLibDir = dlg.DirListBox1.Path & IO.Path.DirectorySeparatorChar
                 With SteelProject.CForebearClass.CSteelLib
                     .LoadSteelLib(sCurSteelLibDir)
                     tvNode.Text = "钢筋编辑列表:"
@@ -158,7 +159,7 @@ Public Class frmMain
 
         Dim tvNode As New TreeNode
         Try
-            sCurSteelLibDir = strLibDir & "\"
+            sCurSteelLibDir = strLibDir.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
             With SteelProject.CForebearClass.CSteelLib
                 .LoadSteelLib(sCurSteelLibDir)
                 tvNode.Text = "钢筋编辑列表"
@@ -499,10 +500,10 @@ NewSteelCode:
                 If (MsgBox("你真的要删除钢筋编码 " + TVSteelCode.SelectedNode.Tag + " 吗?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "提示")) = MsgBoxResult.Yes Then
                     SteelProject.CForebearClass.CSteelLib.CLTInfos.Remove(sCode)
                     TVSteelCode.SelectedNode.Remove()
-                    ' The file on disk uses "_" in place of "." and the .SLib extension. The file
+                    ' The file on disk uses "_" in place of "." and the .SLIB extension. The file
                     ' is deleted at once, before any save.
                     sCode = sCode.Replace(".", "_")
-                    sFileName = sCurSteelLibDir & sCode & ".SLib"
+                    sFileName = sCurSteelLibDir & sCode & ".SLIB"
                     ' Any failure here, including a missing file, is ignored after the entry has
                     ' already left the tree and the library.
                     Kill(sFileName)

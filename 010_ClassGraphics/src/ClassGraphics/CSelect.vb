@@ -119,6 +119,7 @@ Public Class CSelect
         Dim I As Integer
 
         CShared.CurrentCommand = CShared.Move
+        CShared.CurTypeOp = CShared.TypeOp.Move
         CShared.DrawBoard.Cursor = Windows.Forms.Cursors.Hand
         ' Clear every button first so that exactly one stays pushed.
         For I = 0 To cGraphics.gToolbar.Buttons.Count - 1
@@ -177,6 +178,7 @@ Public Class CSelect
         Next
 
         CShared.CurrentCommand = CShared.Move
+        CShared.CurTypeOp = CShared.TypeOp.Move
         CShared.DrawBoard.Cursor = Windows.Forms.Cursors.Hand
         For I = 0 To cGraphics.gToolbar.Buttons.Count - 1
             cGraphics.gToolbar.Buttons(I).Pushed = False
@@ -194,6 +196,7 @@ Public Class CSelect
         Dim I As Integer
 
         CShared.CurrentCommand = CShared.Move
+        CShared.CurTypeOp = CShared.TypeOp.Move
         CShared.DrawBoard.Cursor = Windows.Forms.Cursors.Hand
         For I = 0 To cGraphics.gToolbar.Buttons.Count - 1
             cGraphics.gToolbar.Buttons(I).Pushed = False
@@ -210,6 +213,7 @@ Public Class CSelect
         ' The selection is cleared before the switch to no tool, so no highlighted shapes are
         ' left.
         CShared.CurrentCommand = CShared.None
+        CShared.CurTypeOp = CShared.TypeOp.None
         CShared.DrawBoard.Cursor = Windows.Forms.Cursors.Default
         For I = 0 To cGraphics.gToolbar.Buttons.Count - 1
             cGraphics.gToolbar.Buttons(I).Pushed = False

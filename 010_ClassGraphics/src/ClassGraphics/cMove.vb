@@ -37,6 +37,7 @@ Public Class CMove
         ' button 1 left pushed.
         ReduSelectElement()
         CurrentCommand = Selected
+        CurTypeOp = TypeOp.Selected
         DrawBoard.Cursor = Cursors.Cross
         Dim i As Integer
         For i = 0 To cGraphics.gToolbar.Buttons.Count - 1
