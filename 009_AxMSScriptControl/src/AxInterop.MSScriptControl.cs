@@ -26,6 +26,11 @@ namespace AxMSScriptControl {
         protected override void CreateHandle() {
             if (!offWindows) base.CreateHandle();
         }
+
+        // With no window off Windows, Mono's AxHost would fail on every key its form passes on.
+        protected override bool ProcessMnemonic(char charCode) {
+            return !offWindows && base.ProcessMnemonic(charCode);
+        }
         
         [System.ComponentModel.DesignerSerializationVisibilityAttribute(System.ComponentModel.DesignerSerializationVisibility.Hidden)]
         [System.Runtime.InteropServices.DispIdAttribute(1500)]

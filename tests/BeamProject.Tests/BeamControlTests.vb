@@ -1,0 +1,246 @@
+Imports System.Reflection
+Imports SteelProject
+
+' The jobs of 002's BeamControl, run the way a host runs them: a shown form holding the control
+' with three default spans (6000 long, 500*400, supports 200+200), handlers reached by name.
+Public Class BeamControlTests
+    Implements IDisposable
+
+    Private ReadOnly Frm As New Form With {.Size = New Size(1100, 760)}
+    Private ReadOnly Beam As New BeamControl With {.Dock = DockStyle.Fill}
+    Private WithEvents Answer As New Timer With {.Interval = 100}
+    Private AnswerWith As DialogResult = DialogResult.OK
+    Private Answered As Integer
+
+    Public Sub New()
+        BeamSpanClass.blnAXBSpan = False : BeamSpanClass.blnZXBSpan = False
+        For i As Integer = 1 To 3
+            Dim span As New BeamSpanClass
+            span.iSpanID = i
+            span.InitSpanData()
+            Beam.clsBeamInfor.clsBeamSpans.Add(i, span)
+        Next
+        Beam.clsBeamInfor.iBeamSpans = 3
+        Beam.clsBeamInfor.sngDrawScale = 1
+        Frm.Controls.Add(Beam)
+        Frm.Show()
+        Beam.Refurbish()
+        Answer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answer.Stop()
+        Frm.Close()
+    End Sub
+
+    ' Answers the message boxes the jobs raise, as a user would.
+    Private Sub Answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Answer.Tick
+        For Each f As Form In Application.OpenForms
+            If f IsNot Frm AndAlso f.Modal Then f.DialogResult = AnswerWith : Answered += 1 : Exit For
+        Next
+    End Sub
+
+    Private Function Member(ByVal sName As String) As Object
+        Dim t As Type = GetType(BeamControl)
+        Dim p As PropertyInfo = t.GetProperty(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If p IsNot Nothing Then Return p.GetValue(Beam)
+        Return t.GetField(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Beam)
+    End Function
+
+    Private Sub Run(ByVal sName As String, ByVal ParamArray args() As Object)
+        Dim types As Type() = Array.ConvertAll(args, Function(a) a.GetType())
+        GetType(BeamControl).GetMethod(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, types, Nothing).Invoke(Beam, args)
+    End Sub
+
+    Private Sub Key(ByVal sBox As String, ByVal sHandler As String, ByVal sText As String, Optional ByVal k As Keys = Keys.Enter)
+        CType(Member(sBox), TextBox).Text = sText
+        Run(sHandler, Member(sBox), New KeyEventArgs(k))
+    End Sub
+
+    Private Function Span(ByVal i As Integer) As BeamSpanClass
+        Return CType(Beam.clsBeamInfor.clsBeamSpans(i), BeamSpanClass)
+    End Function
+
+    <Fact>
+    Public Sub DrawsTheSpansWithTheirHitRectangles()
+        Dim bmp As New Bitmap(1100, 700)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            Beam.clsBeamInfor.DrawBeamPic(10, 400, g)
+        End Using
+        Dim lit As Integer = 0
+        For x As Integer = 0 To bmp.Width - 1 Step 2
+            For y As Integer = 0 To bmp.Height - 1 Step 2
+                If bmp.GetPixel(x, y).A <> 0 Then lit += 1
+            Next
+        Next
+        Assert.True(lit > 1000)
+        Assert.True(Span(1).RectSpan.Right <= Span(2).RectSpan.Left And Span(2).RectSpan.Width > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomReduceAndResetChangeTheScale()
+        Beam.Zoom()
+        Assert.Equal(1.1F, Beam.clsBeamInfor.sngDrawScale, 3)
+        Beam.reduce() : Beam.reduce()
+        Assert.Equal(0.9F, Beam.clsBeamInfor.sngDrawScale, 3)
+        Beam.PicDef()
+        Assert.Equal(1.0F, Beam.clsBeamInfor.sngDrawScale, 3)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickedSpanTakesTheGeometryAndDownMovesOn()
+        Dim r As Rectangle = Span(2).RectSpan
+        Run("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0))
+        Run("OnDoubleClick", EventArgs.Empty)
+        Assert.Equal(2, Member("CurSelSpanID"))
+        Key("SpanLen", "SpanLen_KeyDown", "6500", Keys.Down)
+        Assert.Equal(6500L, Span(2).lSpanLength)
+        Assert.Equal(6000L, Span(1).lSpanLength)
+        Assert.Equal(3, Member("CurSelSpanID"))
+    End Sub
+
+    <Fact>
+    Public Sub SteelTabStoresABarStringAndRefusesAMalformedOne()
+        Beam.SetSpanDataToDlg(0)
+        Key("TTFullSteel", "TTFullSteel_KeyDown", "4B22")
+        Assert.Equal("4B22", Span(3).sTTFullSteel)
+        Key("TTFullSteel", "TTFullSteel_KeyDown", "2X20")
+        Assert.Equal("4B22", Span(3).sTTFullSteel)
+        Assert.True(Answered > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ClickOnADimensionEditsItInPlace()
+        Dim r As Rectangle = Span(1).SpanLengthRect
+        Run("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+        Assert.True(CType(Member("TxtEditJH"), TextBox).Visible)
+        Key("TxtEditJH", "TxtEditJH_KeyDown", "7200")
+        Assert.Equal(7200L, Span(1).lSpanLength)
+        ' A double-click after a press on a dimension takes that press's place, not a stale one.
+        Run("OnDoubleClick", EventArgs.Empty)
+        Assert.Equal(0, Member("CurSelSpanID"))
+    End Sub
+
+    <Fact>
+    Public Sub SpanLabelPanelEditsTheShownSpan()
+        Beam.blnShowSpanLab = True
+        Dim r As Rectangle = Span(3).RectSpan
+        Run("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0))
+        Run("BeamControl_Click", Beam, EventArgs.Empty)
+        Assert.Equal("500*400", CType(Member("txtSectHW"), TextBox).Text)
+        Key("txtSectHW", "SectHW_KeyDown", "600*300")
+        Assert.Equal(600, Span(3).iSectHeight)
+        Assert.Equal(300, Span(3).iSectWidth)
+    End Sub
+
+    <Fact>
+    Public Sub AdditionalBarIsAddedCountedAndDeleted()
+        Beam.Refurbish()
+        Run("ctlSteelSelAppend1_DoubleClick", Member("ctlSteelSelAppend1"), EventArgs.Empty)
+        Assert.Equal(1, Beam.clsBeamInfor.clsAppendSteel.Count)
+        Dim bar As AppendSteelClass = Beam.clsBeamInfor.clsAppendSteel(0)
+        Assert.True(bar.lLs("L1") > 0)
+        AnswerWith = DialogResult.Yes
+        Run("ctlSteelAppend1_DoubleClick", Member("ctlSteelAppend1"), EventArgs.Empty)
+        Assert.Equal(0, Beam.clsBeamInfor.clsAppendSteel.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DisplayOptionHidesTheTopBars()
+        CType(Member("CBoxShowTTFullSteel"), CheckBox).Checked = True
+        CType(Member("CBoxShowTTFullSteel"), CheckBox).Checked = False
+        Assert.False(Beam.clsBeamInfor.blnShowTTFullSteel)
+    End Sub
+
+    <Fact>
+    Public Sub SpansAreAddedCopiedAndDeleted()
+        Beam.clsBeamInfor.AddLeftXBSpan()
+        Assert.Equal(4, Beam.clsBeamInfor.iBeamSpans)
+        Assert.True(BeamSpanClass.blnAXBSpan)
+        Beam.clsBeamInfor.AddSpans(2, 2)
+        Assert.Equal(6, Beam.clsBeamInfor.iBeamSpans)
+        Beam.clsBeamInfor.DeleSpans(3, 2)
+        Assert.Equal(4, Beam.clsBeamInfor.iBeamSpans)
+        Dim dlg As New FrmEditSpan("prompt", "count")
+        Assert.False(dlg.TextBox2.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub RecountTakesTheNewCutOffRule()
+        Dim sOld As String = ParentBeamClass.sComTDuanDian
+        ParentBeamClass.sComTDuanDian = "1/4"
+        Beam.ReCountPara()
+        ParentBeamClass.sComTDuanDian = sOld
+        Assert.Equal(1500L, Span(2).lLTDuanDianLenght)
+        Assert.Equal(750L, Span(2).lSpanHookJMLen)
+    End Sub
+
+    <Fact>
+    Public Sub TakeOffListsTheBarsOfTheBeam()
+        Dim counted As Boolean
+        AddHandler Beam.clk_CountSteel, Sub(o) counted = True
+        Run("MenCountSteel_Click", Member("MenCountSteel"), EventArgs.Empty)
+        Assert.True(counted)
+        Beam.CountBeamSteel()
+        Dim steels As cls_BeamSteel = Beam.clsBeamInfor.clsBeamSteel
+        Dim middle As SteelClass = Nothing
+        For i As Integer = 0 To steels.Count() - 1
+            If steels.GetclsSteel(i).sSteelCode = "0001" And steels.GetclsSteel(i).sSteelName = "梁底筋" Then middle = steels.GetclsSteel(i)
+        Next
+        ' The middle span's bottom bars: 6000 plus la = 0.14*300*20/1.43 = 587 at each end.
+        Assert.Equal(7174, CInt(middle.lLs("L1")))
+        Assert.Equal(2, middle.iGrade)
+        Assert.Equal(20.0F, middle.sngDiameter)
+    End Sub
+
+    <Fact>
+    Public Sub SectionTypeGivesEverySpanItsOwnStirrups()
+        ' All spans take the library's RECT section, as after 截面选择, then its inputs and 计算.
+        Beam.SetSpanDataToDlg(0)
+        For i As Integer = 1 To 3 : Span(i).sHookLibName = "RECT" : Next
+        Run("SetHookInFor", 0, 1)
+        Dim comp As CompEditControl.ctlCompEdit = Member("CtlCompEdit")
+        For Each dy As String() In {New String() {"B", "400"}, New String() {"H", "500"}, New String() {"GJ", "A8-100/200"}}
+            comp.SetDyTextData(dy(0), dy(1))
+            Run("ctlCompEdit_clk_clsDyTxtEnter", dy(0), CObj(dy(1)))
+        Next
+        Run("ButCountHook_Click", Member("ButCountHook"), EventArgs.Empty)
+        Dim hook As SteelClass = Span(1).clsHook(0)
+        Assert.Equal("4002", hook.sSteelCode)
+        Assert.Equal(8.0F, hook.sngDiameter)
+        Assert.Equal(350, CInt(hook.lLs("L1")))
+        Assert.Equal(450, CInt(hook.lLs("L2")))
+        Assert.NotSame(hook, Span(2).clsHook(0))
+        Assert.Equal("400", Span(3).arrDyData("B"))
+    End Sub
+
+    <Fact>
+    Public Sub BrowseListsTheSectionOfEverySpan()
+        Dim frmBrowse As New Frm_BrowseSect With {.clsBeamInfor = Beam.clsBeamInfor}
+        frmBrowse.Show()
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = GetType(Frm_BrowseSect).GetProperty("cfgSectLib", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frmBrowse)
+        Assert.Equal(6, grid.Rows.Count)
+        Assert.Equal("第 3 跨截面类型", CStr(grid.GetData(5, 0)))
+        frmBrowse.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AllSpansViewShowsEachMiddleBarRowByItsOwnAgreement()
+        Span(2).sMTFullSteel = "2B22"
+        Beam.SetSpanDataToDlg(0)
+        Assert.Equal("", CType(Member("MTFullSteel"), TextBox).Text)
+        Assert.Equal("2B18", CType(Member("MBFullSteel"), TextBox).Text)
+    End Sub
+
+    <Fact>
+    Public Sub SteelStringHelpersParseGroupsAndSpacings()
+        Dim p As New ParentBeamClass
+        Dim gs, dj As Integer, zj As Single, iDis As Integer
+        Assert.True(p.GetSteelGsDjZj("4C25", gs, dj, zj))
+        Assert.Equal({4, 3}, {gs, dj}) : Assert.Equal(25.0F, zj)
+        Assert.False(p.GetSteelGsDjZj("2B", gs, dj, zj))
+        Assert.Equal("A10", p.GetYaoLaSteelDis("A10-150", iDis)) : Assert.Equal(150, iDis)
+        Assert.Equal(0.25F, p.GetFractionValue("1/4"))
+        Assert.Equal(12.0F, p.GetZj("2B12+2B14"))
+    End Sub
+End Class
