@@ -353,9 +353,9 @@ Partial Public Class ColumControl
         If FrmSelSectLib.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim sFilePathName As String
             ' The library file name is the directory, then "\CompLib\", then the chosen name with
-            ' "_7.CLib" appended. For example, a library named Rect resolves to
+            ' "_7.CLIB" appended. For example, a library named Rect resolves to
             ' ...\CompLib\Rect_7.CLib.
-            sFilePathName = FrmSelSectLib.GetDirOrFile(Me.sCurExeDir, Frm_SelColumSectLib.DirOrFile.iDir) & "\CompLib\" & FrmSelSectLib.sSelSectLibName & "_7" & ".CLib"
+            sFilePathName = FrmSelSectLib.GetDirOrFile(Me.sCurExeDir, Frm_SelColumSectLib.DirOrFile.iDir) & "\CompLib\" & FrmSelSectLib.sSelSectLibName & "_7" & ".CLIB"
 
             ' The section file is shown in the editor before the span records are updated.
             Me.CtlCompEdit.ShowCompDebug(sFilePathName)

@@ -38,7 +38,7 @@ Partial Public Class FrmSelHookLib
             Dim sHookLibPath, sBmpFilename As String
             SelHookLibName = ""
             For Index = 0 To intTotal - 1
-                sHookLibPath = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" & arrHookLib(Index) & "_7.CLib"
+                sHookLibPath = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" & arrHookLib(Index) & "_7.CLIB"
                 GetCompLibData(sHookLibPath)
                 ClearDynamicArrayData()
                 CShared.DrawAll(g)
@@ -68,7 +68,7 @@ Partial Public Class FrmSelHookLib
             arrHookLib.Clear()
             For Index = 1 To intTotal
                 sHookLibName = CType(clsColum.clsColumSpans.Item(Index), cls_ColumSpan).sHookLibName
-                sHookLibPath = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" & sHookLibName & "_7.CLib"
+                sHookLibPath = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" & sHookLibName & "_7.CLIB"
                 GetCompLibData(sHookLibPath)
                 SetDynamicArrayData(CType(clsColum.clsColumSpans.Item(Index), cls_ColumSpan).arrDyData)
                 CShared.DrawAll(g)

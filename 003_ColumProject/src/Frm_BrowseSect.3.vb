@@ -50,7 +50,7 @@ Partial Public Class Frm_BrowseSect
                     graph = Graphics.FromImage(imgSection)
                     imgEdit = New Bitmap(CtlCompEdit.Width \ 2, CtlCompEdit.Height)
                     grapEdit = Graphics.FromImage(imgEdit)
-                    sCompPath = Application.StartupPath & "\CompLib\" & sHookName & "_7.CLib"
+                    sCompPath = Application.StartupPath & "\CompLib\" & sHookName & "_7.CLIB"
                     If GetCompLibData(sCompPath) = 0 Then Exit Sub
                     SetDynamicArrayData(clsColumInfor.clsColumSpans(intPos).arrDyData)
                     CShared.DrawAll(grapEdit)
@@ -299,7 +299,7 @@ Partial Public Class Frm_BrowseSect
             Dim sCompPath As String
             Dim frmSel As New Frm_SelColumSectLib
             If frmSel.ShowDialog = Windows.Forms.DialogResult.OK Then
-                sCompPath = Application.StartupPath & "\CompLib\" & frmSel.sSelSectLibName & "_7.CLib"
+                sCompPath = Application.StartupPath & "\CompLib\" & frmSel.sSelSectLibName & "_7.CLIB"
                 Call CtlCompEdit.ShowCompDebug(sCompPath)
                 If iSpan > 0 Then
                     If clsColumInfor.clsColumSpans(iSpan).sHookLibName <> frmSel.sSelSectLibName Then

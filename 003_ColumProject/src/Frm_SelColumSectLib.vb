@@ -292,7 +292,7 @@ Public Class Frm_SelColumSectLib
             Dim sBmpdir As String
             sSelSectLibName = ""
             For i As Integer = 0 To intName - 1
-                sCurDir = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\" & "CompLib\" & arrSectLib.Item(i) & "_8.CLib"
+                sCurDir = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\" & "CompLib\" & arrSectLib.Item(i) & "_8.CLIB"
                 GetCompLibData(sCurDir)
                 Call ClearDynamicArrayData()
                 Call ClassGraphics.ClassGraphics.CShared.DrawAll(gr_g)
@@ -504,7 +504,7 @@ Public Class Frm_SelColumSectLib
         '包括：库－－类型－－名称
         arrSectLib.Clear()
 
-        For Each f In CompLibSect.GetFiles("*.CLib")
+        For Each f In CompLibSect.GetFiles("*.CLIB")
             ' For example, "Lib1_Box_200x200_7.CLIB" gives the stem "Lib1_Box_200x200".
             Dim sSectLibName As String = GetCompName(f.Name, iFlag)    '获取单个截面库名称
             Dim sSectName As String

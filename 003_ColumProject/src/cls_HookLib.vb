@@ -23,8 +23,8 @@ Public Class cls_HookLib
         ctlHookEdit.Clear()
         If sLibName Is Nothing Then Exit Sub
         Dim sLib As String
-        ' For example, "H1" becomes "<assembly dir>\CompLib\H1_7.CLib".
-        sLib = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLib"
+        ' For example, "H1" becomes "<assembly dir>\CompLib\H1_7.CLIB".
+        sLib = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_7.CLIB"
         ' If sLibName names an existing file, it is shown as given. Otherwise the CompLib path is
         ' used. Dir resolves a relative name against the current directory, not the assembly's
         ' directory.

@@ -33,9 +33,9 @@ Public Class cls_HookLib
             End If
         End If
 
-        ' A name that is already an existing file is shown as given. Otherwise the built "_7.CLib"
+        ' A name that is already an existing file is shown as given. Otherwise the built "_7.CLIB"
         ' path is used.
-        If Dir(sLibName).Length <= 0 Then
+        If (Dir(sLibName) & "").Length <= 0 Then
             ctlHookEdit.ShowCompDebug(strLibPath)
         Else
             ctlHookEdit.ShowCompDebug(sLibName)

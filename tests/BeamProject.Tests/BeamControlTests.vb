@@ -197,7 +197,7 @@ Public Class BeamControlTests
     Public Sub SectionTypeGivesEverySpanItsOwnStirrups()
         ' All spans take the library's RECT section, as after 截面选择, then its inputs and 计算.
         Beam.SetSpanDataToDlg(0)
-        For i As Integer = 1 To 3 : Span(i).sHookLibName = "RECT" : Next
+        For i As Integer = 1 To 3 : Span(i).sHookLibName = "GB_RECT_A" : Next
         Run("SetHookInFor", 0, 1)
         Dim comp As CompEditControl.ctlCompEdit = Member("CtlCompEdit")
         For Each dy As String() In {New String() {"B", "400"}, New String() {"H", "500"}, New String() {"GJ", "A8-100/200"}}

@@ -5,7 +5,7 @@ Imports ClassGraphics.ClassGraphics
 
 ''' <summary>
 ''' The component editor's jobs, each through frmMain's own handlers, on a copy of the shipped
-''' component library (RECT_7.CLIB, WALL_8.CLIB) given as the program's command line.
+''' component library (GB_RECT_A_7.CLIB, GB_WALL_A_8.CLIB) given as the program's command line.
 ''' </summary>
 Public Class ComponentEditorTests
     Implements IDisposable
@@ -67,8 +67,8 @@ Public Class ComponentEditorTests
     <Fact>
     Public Sub Start_ListsTheNineGroupsWithTheFolderComponents()
         Assert.Equal(9, Tree().Nodes(0).Nodes.Count)
-        Assert.Equal("RECT", Group(7).Nodes(0).Text)
-        Assert.Equal("WALL", Group(8).Nodes(0).Text)
+        Assert.Equal("GB_RECT_A", Group(7).Nodes(0).Text)
+        Assert.Equal("GB_WALL_A", Group(8).Nodes(0).Text)
         Assert.Equal("L_1", Group(0).Nodes(0).Text)
         Assert.Equal(0, Group(1).Nodes.Count)
     End Sub
@@ -76,7 +76,7 @@ Public Class ComponentEditorTests
     <Fact>
     Public Sub Open_ListsTheFolderChosenInFrmFileSearch()
         Dim sOther As String = UI.NewFolder()
-        File.Copy(Path.Combine(sDir, "WALL_8.CLIB"), Path.Combine(sOther, "W2_8.CLIB"))
+        File.Copy(Path.Combine(sDir, "GB_WALL_A_8.CLIB"), Path.Combine(sOther, "W2_8.CLIB"))
         Using New Dialogs(sOther)
             UI.Call(frm, "MenOpen_Click", frm, EventArgs.Empty)
         End Using
@@ -87,7 +87,7 @@ Public Class ComponentEditorTests
     <Fact>
     Public Sub NewComponent_IsCheckedAndItsFileMade()
         Tree().SelectedNode = Group(1)
-        Using d As New Dialogs("rect", "普通梁", "abc")
+        Using d As New Dialogs("gb_rect_a", "普通梁", "abc")
             UI.Tool(frm, "New")
             Assert.Contains("名称重复", d.Seen(1))
             Assert.Contains("系统保留名称", d.Seen(2))
@@ -99,14 +99,14 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub Select_LoadsTheComponentAndAsksToSaveAChange()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Assert.Equal({"4002", "新钢筋"}, Steels().Items.Cast(Of String).ToArray())
         Assert.Equal({"", "B", "H", "GJ"}, CType(UI.Get(frm, "CBoxDyTxt"), ComboBox).Items.Cast(Of String).ToArray())
         Assert.Equal("500;500", Grid("cfg_HookPara").GetData(1, 2))
         Assert.Equal(3, CType(UI.Get(frm, "Cad1"), ClassGraphics.CAD).GetAllDynamicText().Length)
         EditCell("cfg_HookPara", 2, "H-800")
         Using d As New Dialogs("No")
-            SelectComp(8, "WALL")
+            SelectComp(8, "GB_WALL_A")
             Assert.Contains("保存", d.Seen.Single())
         End Using
         Assert.Equal("HD", Grid("cfg_SectPara").GetData(1, 2))
@@ -114,7 +114,7 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub DynamicText_FollowsTheComboTheBoardAndTheGrid()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Dim cbo As ComboBox = UI.Get(frm, "CBoxDyTxt")
         cbo.Text = "H"
         Assert.Equal("H", Grid("cfg_DyTxtEdit").GetData(1, 2))
@@ -128,7 +128,7 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub SteelExpression_IsAddedCheckedPreviewedAndDeleted()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Steels().SelectedIndex = 1
         Using d As New Dialogs("OK")
             EditCell("cfg_SteelExp", 1, "9999")
@@ -149,35 +149,35 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub Parameters_OfWallAndHookSectionsAreSaved()
-        SelectComp(8, "WALL")
+        SelectComp(8, "GB_WALL_A")
         EditCell("cfg_SectPara", 2, "WALLL-100")
         UI.Tool(frm, "Save")
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         EditCell("cfg_HookPara", 5, "2")
         UI.Call(frm, "MenSave_Click", frm, EventArgs.Empty)
-        Assert.Equal("WALLL-100", LoadFile("WALL_8.CLIB").OfType(Of CompEditControl.clsWallCoutPara).Single().sTongLenExp)
-        Assert.Equal("2", LoadFile("RECT_7.CLIB").OfType(Of CompEditControl.clsSectCoutPara).Single().sAppendHookNum)
+        Assert.Equal("WALLL-100", LoadFile("GB_WALL_A_8.CLIB").OfType(Of CompEditControl.clsWallCoutPara).Single().sTongLenExp)
+        Assert.Equal("2", LoadFile("GB_RECT_A_7.CLIB").OfType(Of CompEditControl.clsSectCoutPara).Single().sAppendHookNum)
     End Sub
 
     <Fact>
     Public Sub Save_DrawingLoadsBackTheSame()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Dim cad As ClassGraphics.CAD = UI.Get(frm, "Cad1")
         cad.GetAllElements().Add(New CLine(New PointF(10, 10), New PointF(200, 10)))
         UI.Tool(frm, "Save")
-        SelectComp(8, "WALL")
-        SelectComp(7, "RECT")
+        SelectComp(8, "GB_WALL_A")
+        SelectComp(7, "GB_RECT_A")
         Assert.Single(cad.GetAllLine())
         Assert.Equal(3, cad.GetAllDynamicText().Length)
     End Sub
 
     <Fact>
     Public Sub FileCommands_SaveAsCopyPasteAndDeleteFollowInTheFolder()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Using New Dialogs("RECT2")
             UI.Call(frm, "conMenAsSaveComp_Click", frm, EventArgs.Empty)
         End Using
-        Assert.Equal(File.ReadAllBytes(Path.Combine(sDir, "RECT_7.CLIB")), File.ReadAllBytes(Path.Combine(sDir, "RECT2_7.CLIB")))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(sDir, "GB_RECT_A_7.CLIB")), File.ReadAllBytes(Path.Combine(sDir, "RECT2_7.CLIB")))
         UI.Call(frm, "conMenCopy_Click", frm, EventArgs.Empty)
         Tree().SelectedNode = Group(2)
         Using New Dialogs("COL1")
@@ -194,7 +194,7 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub Count_ListsTheBarsOnTheResultsTab()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         Dim tabs As TabControl = UI.Get(frm, "TabControl3")
         tabs.SelectedIndex = 1
         Dim ctl As CompEditControl.ctlCompEdit = UI.Get(frm, "CtlCompEdit")
@@ -216,7 +216,7 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub View_HidesPanesSetsGridLinesAndExitAsksToSave()
-        SelectComp(7, "RECT")
+        SelectComp(7, "GB_RECT_A")
         UI.Call(frm, "MenuCompHide_Click", frm, EventArgs.Empty)
         UI.Call(frm, "MenExpHide_Click", frm, EventArgs.Empty)
         Assert.False(CType(UI.Get(frm, "TabControl1"), Control).Visible)
@@ -231,6 +231,6 @@ Public Class ComponentEditorTests
             UI.Call(frm, "MenAsSave_Click", frm, EventArgs.Empty)
             Assert.Contains("入库", d.Seen.Single())
         End Using
-        Assert.Equal("3", LoadFile("RECT_7.CLIB").OfType(Of CompEditControl.clsSectCoutPara).Single().sAppendHookNum)
+        Assert.Equal("3", LoadFile("GB_RECT_A_7.CLIB").OfType(Of CompEditControl.clsSectCoutPara).Single().sAppendHookNum)
     End Sub
 End Class
