@@ -366,7 +366,7 @@ Public Class cls_CountPara
         For i = 0 To clsArrFa.Count - 1 Step 1
             fa = clsArrFa.Item(i)
             If fa.iGrade = CInt(iGrade) Then
-                Return CSingle(fa.Fa)
+                Return CSng(fa.Fa)
             End If
         Next i
         Return 0.16
@@ -381,7 +381,7 @@ Public Class cls_CountPara
         For i = 0 To clsArrFy.Count - 1 Step 1
             fy = clsArrFy.Item(i)
             If fy.iGrade = CInt(iGrade) Then
-                Return CSingle(fy.Fy)
+                Return CSng(fy.Fy)
             End If
         Next i
         Return 300
@@ -394,7 +394,7 @@ Public Class cls_CountPara
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim disName As String = ""
         Dim iptr As Integer
-        iptr = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        iptr = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If iptr <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, iptr - 1)

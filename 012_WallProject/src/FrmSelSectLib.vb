@@ -27,7 +27,7 @@ Public Class FrmSelSectLib
         Try
             SelSectLibName = ""
             For j = 0 To SectLibNum - 1
-                FileName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) + "\CompLib\" + arrSectLib(j) + "_8.CLib"
+                FileName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) + "\CompLib\" + arrSectLib(j) + "_8.CLIB"
                 GetCompLibData(FileName)
                 ClearDynamicArrayData()
                 CShared.DrawAll(objGraphics)
@@ -53,7 +53,7 @@ Public Class FrmSelSectLib
             arrSectLib.Clear()
             For j = 1 To SectLibNum
                 FileContent = CType(clsWall.clsWallSpans(j), cls_WallSpan).sSectLibName
-                FileName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" + FileContent + "_8.CLib"
+                FileName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" + FileContent + "_8.CLIB"
                 GetCompLibData(FileName)
                 SetDynamicArrayData(CType(clsWall.clsWallSpans(j), cls_WallSpan).arrDyData)
                 CShared.DrawAll(objGraphics)

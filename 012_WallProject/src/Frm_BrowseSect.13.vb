@@ -40,7 +40,7 @@ Partial Public Class Frm_BrowseSect
                     ' Example: count 4, diameter 12 and spacing 200 give "4", then
                     ' GetGradeString's text, then "12-200". The diameter is a Single, so 12.5
                     ' shows as "12.5".
-                    txtLengthwaysSteelD1.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD1.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD1.Text = ""
                 End If
@@ -67,7 +67,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD2.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD2.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD2.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD2.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD2.Text = ""
                 End If
@@ -87,7 +87,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD3.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD3.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD3.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD3.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD3.Text = ""
                 End If
@@ -107,7 +107,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD4.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD4.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD4.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD4.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD4.Text = ""
                 End If
@@ -127,7 +127,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD5.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD5.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD5.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD5.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD5.Text = ""
                 End If
@@ -147,7 +147,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD6.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD6.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD6.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD6.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD6.Text = ""
                 End If
@@ -167,7 +167,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD7.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD7.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD7.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD7.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD7.Text = ""
                 End If
@@ -187,7 +187,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD8.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD8.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD8.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD8.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD8.Text = ""
                 End If
@@ -207,7 +207,7 @@ Partial Public Class Frm_BrowseSect
                 ctlLengthwaysD9.CSteel.lLs("L8") = clsOb.lLs("L8")
                 ctlLengthwaysD9.CSteel.lLs("L9") = clsOb.lLs("L9")
                 If (clsOb.iHookNum > 0 And clsOb.iGrade > 0 And clsOb.iSteelDis > 0 And clsOb.sngDiameter > 0) Then
-                    txtLengthwaysSteelD9.Text = clsOb.iHookNum & GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
+                    txtLengthwaysSteelD9.Text = clsOb.iHookNum & clsWallInfor.GetGradeString(clsOb.iGrade) & clsOb.sngDiameter & "-" & clsOb.iSteelDis
                 Else
                     txtLengthwaysSteelD9.Text = ""
                 End If

@@ -165,7 +165,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
             ' The entry is stored under a fresh number from GetSteelNewNo, not under iNo. The
             ' handlers for the bar, length and bound fields look entries up by the row's Tag, so
             ' they only find this entry when the two numbers are equal.
-            sections.iNo = GetSteelNewNo(CType(clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel)
+            sections.iNo = GetSteelNewNo(CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel)
             sections.sSteelCode = sCode
             ' The parse result is not checked. Any value left at zero or less falls back to 1 bar,
             ' grade 1 and diameter 18, the same defaults the code-field handler passes to the
@@ -176,11 +176,11 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
             sections.iBoundType = 3
             sections.lngBound = lngBound
 
-            If CType(clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Contains(sections.iNo) = True Then
-                CType(clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Remove(sections.iNo)
+            If CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Contains(sections.iNo) = True Then
+                CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Remove(sections.iNo)
             End If
 
-            CType(clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Add(sections.iNo, sections)
+            CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Add(sections.iNo, sections)
 
             sections = Nothing
         Catch ex
@@ -332,8 +332,8 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                     If GetSteelGsDjZjDis(sTmp, iHookNum, iGrade, sngDiameter, iDis) = False Then Exit Sub
                     ' Only an existing entry keyed by the row's Tag is updated. This handler never
                     ' creates one.
-                    If CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                        sections = CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+                    If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
+                        sections = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
                         sections.iHookNum = iHookNum
                         sections.iGrade = iGrade
                         sections.iSteelDis = iDis
@@ -394,8 +394,8 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                         ' value: 12.5 becomes 12 and 13.5 becomes 14.
                         lngBound = CLng(sTmp)
                     End If
-                    If CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                        sections = CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+                    If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
+                        sections = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
                         sections.lngBound = lngBound
                     End If
                     Select Case txtCom.Tag
@@ -450,8 +450,8 @@ ctlLevel3.LDataEditEnd, ctlLevel2.LDataEditEnd, ctlLevel1.LDataEditEnd
             txtCom = CType(Sender, SteelProject.SteelControl)
             ' With no entry stored under the control's Tag, the lengths are not kept, and only the
             ' focus move happens.
-            If CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                With CType(clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+            If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
+                With CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
 
                     .lLs("L1") = txtCom.CSteel.lLs("L1")
                     .lLs("L2") = txtCom.CSteel.lLs("L2")

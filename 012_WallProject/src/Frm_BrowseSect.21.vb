@@ -419,8 +419,8 @@ Partial Public Class Frm_BrowseSect
         iRow = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
         If frm_Sel.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim sLibPath As String
-            ' With library name "W1" the file is "<dir>\CompLib\W1_8.CLib".
-            sLibPath = frm_Sel.GetDirOrFile(sCurExeDir, Frm_SelWallSectLib.DirOrFile.iDir) & "\CompLib\" & frm_Sel.sSelSectLibName & "_8" & ".CLib"
+            ' With library name "W1" the file is "<dir>\CompLib\W1_8.CLIB".
+            sLibPath = frm_Sel.GetDirOrFile(sCurExeDir, Frm_SelWallSectLib.DirOrFile.iDir) & "\CompLib\" & frm_Sel.sSelSectLibName & "_8" & ".CLIB"
             CtlCompEdit.ShowCompDebug(sLibPath)
             If iRow > 0 Then
                 ' Only a change of library name clears the span's arrDyData; picking the same
@@ -618,6 +618,15 @@ Partial Public Class Frm_BrowseSect
 
         If iCurRow > 0 Then
             CType(clsWallInfor.clsWallSpans(iCurRow), cls_WallSpan).lSpanH = clsParaValue.lngWallDeep
+        End If
+        clsParaValue = Nothing
+    End Sub
+    Private Sub SetShuiPingJinData()
+        Dim iCurRow As Integer
+        Dim clsParaValue As clsWallParaData = CtlCompEdit.clsParaValue
+        iCurRow = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
+        If iCurRow > 0 Then
+            CType(clsWallInfor.clsWallSpans(iCurRow), cls_WallSpan).sLevelSteel = clsParaValue.sShuiPingJin
         End If
         clsParaValue = Nothing
     End Sub

@@ -40,7 +40,7 @@ Partial Public Class Frm_BrowseSect
                     Dim imgBig As New Bitmap(CtlCompEdit.Width \ 2, CtlCompEdit.Height)
                     Dim graphBig As Graphics = graphBig.FromImage(imgBig)
 
-                    sCompPath = Application.StartupPath & "\CompLib\" & sSecKey & "_8.CLib"
+                    sCompPath = Application.StartupPath & "\CompLib\" & sSecKey & "_8.CLIB"
                     If GetCompLibData(sCompPath) = False Then Exit Sub
                     SetDynamicArrayData(clsWallInfor.clsWallSpans.Item(iSpanNo).arrDyData)   ' 设置构件库的动态参数
                     CShared.DrawAll(graphBig)

@@ -169,27 +169,24 @@ Partial Public Class Frm_BrowseSect
     ''' </summary>
     Public sCurExeDir As String
     ''' <summary>
-    ''' Private, so only this class can set it. It stays Nothing until then, and any member call on
-    ''' it before that throws NullReferenceException.
+    ''' Private, so only this class can set it. Load hands it the form's CtlCompEdit.
     ''' </summary>
-    Private clsHookLib As cls_HookLib
+    Private clsHookLib As New cls_HookLib
     ''' <summary>
     ''' Public, so the caller can hand a wall to the form or read it back afterwards. It is Nothing
     ''' until assigned, and members that read it need it set first.
     ''' </summary>
     Public clsWallInfor As cls_Wall
     ''' <summary>
-    ''' Both sizes start at 0 as Integer fields and stay 0 until assigned. Any code that sizes grid
-    ''' cells from them, or divides by them, before that sees zero.
+    ''' Width and height of a grid cell and of each storey's thumbnail.
     ''' </summary>
-    Private cfgCellW As Integer
-    Private cfgCellH As Integer '网格
+    Private cfgCellW As Integer = 200
+    Private cfgCellH As Integer = 150 '网格
     ''' <summary>
     ''' An ArrayList stores every item as Object. Each read needs a cast, and an item of the wrong
-    ''' type only fails at run time, at the cast. The field is Nothing until a New ArrayList is
-    ''' assigned, so Count or Add before that throws NullReferenceException.
+    ''' type only fails at run time, at the cast.
     ''' </summary>
-    Private arrSectLib As ArrayList '截面库子向量
+    Private arrSectLib As New ArrayList '截面库子向量
     ''' <summary>
     ''' Byte holds only 0 to 255 and starts at 0. It cannot hold a negative value, so -1 cannot be
     ''' used as a marker. Under VB's default integer overflow checking, assigning a value outside 0

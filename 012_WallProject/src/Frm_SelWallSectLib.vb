@@ -263,7 +263,7 @@ Partial Public Class Frm_SelWallSectLib
             sSelSectLibName = ""             '所选择的截面图库构件名称
             For i = 0 To iNum - 1
 
-                sFilePathName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" + arrSectLib(i) + "_8.CLib"
+                sFilePathName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" + arrSectLib(i) + "_8.CLIB"
                 Call GetCompLibData(sFilePathName)
                 Call ClearDynamicArrayData()
                 CShared.DrawAll(grT)
@@ -640,7 +640,7 @@ Partial Public Class Frm_SelWallSectLib
         Dim sTemp As String = ""
         Dim ilpos As Integer
 
-        lpos = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        lpos = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If lpos <= 0 Then
             Return ""
         Else

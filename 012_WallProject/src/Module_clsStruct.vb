@@ -34,3 +34,13 @@ Public Class clsSectNameInif
         sFilePath = ""
     End Sub
 End Class
+''' <summary>
+''' Node types of a storey's top and bottom ends, the codes of WallControl.GetNodeTypeString
+''' (2 and 3 are the two changed-section middle types).
+''' </summary>
+Public Enum e_NodeType
+    Still = 1
+    HeChi = 4
+    Basement = 5
+    PaoMaBoard = 6
+End Enum

@@ -476,7 +476,7 @@ Public Class cls_SectLib
         If sLibName Is Nothing Then
         Else
             Dim name As String
-            name = GetDirOrFile(CurExeDir, DirOrFile.iDir) + "\CompLib\" + sLibName + "_8.CLib"
+            name = GetDirOrFile(CurExeDir, DirOrFile.iDir) + "\CompLib\" + sLibName + "_8.CLIB"
             ' A name that is not an existing file is taken as a library name, so "Wall" resolves
             ' to CompLib\Wall_8.CLib beside the executable.
             If Dir$(sLibName).Length <= 0 Then
@@ -516,7 +516,7 @@ Public Class cls_SectLib
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim i, iStart, iEnd As Integer
         Dim sFile As String = ""
-        i = InStrRev(sDirFile, "\")
+        i = InStrRev(sDirFile.Replace("/", "\"), "\")
         If i <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, i - 1)

@@ -10,50 +10,6 @@ Imports System.Drawing.Drawing2D
 Partial Public Class WallControl
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents txtSteelLevelL3 As System.Windows.Forms.TextBox
-    Friend WithEvents ctlSteelLevelL3 As SteelProject.SteelControl
-    Friend WithEvents ctlSteelLevelL2 As SteelProject.SteelControl
-    Friend WithEvents ctlSteelLevelL1 As SteelProject.SteelControl
-    Friend WithEvents txtSteelLevelL1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtSteelLevelL2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtSteelLevel3 As System.Windows.Forms.TextBox
-    Friend WithEvents txtSteelLevel2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtSteelLevel1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevelL1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevelL2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevelL3 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevel1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevel2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtBoundLevel3 As System.Windows.Forms.TextBox
-    Friend WithEvents txtLevelCodeL3 As System.Windows.Forms.TextBox
-    Friend WithEvents txtLevelCodeL2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtLevelCodeL1 As System.Windows.Forms.TextBox
-
-    Friend WithEvents labLevelL1 As System.Windows.Forms.Label
-    Friend WithEvents labLevelL2 As System.Windows.Forms.Label
-    Friend WithEvents labLevelL3 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' Scroll offset of the three editing rows. Row n shows the bar keyed n + Value - 1 in the
-    ''' selected span.
-    ''' </summary>
-    Friend WithEvents vsbarLevel As System.Windows.Forms.VScrollBar
-    Public clsWallInfor As cls_Wall
-    ''' <summary>
-    ''' Zero or less means no single span is selected, and bar edits and deletions then apply to
-    ''' every span of the wall.
-    ''' </summary>
-    Private CurSelSpanID As Integer
-    ''' <summary>
-    ''' Set to 1 after an edit or deletion so the owner can tell the wall data has changed. Nothing
-    ''' here resets it.
-    ''' </summary>
-    Public byeChange As Byte
-    ''' <summary>
-    ''' Bar number shown in row 1 when no span is selected. Rows 2 and 3 use the next two fields.
-    ''' </summary>
-    Private CurShowLevelID1 As Integer
-    Private CurShowLevelID2 As Integer
-    Private CurShowLevelID3 As Integer
 
     ''' <summary>
     ''' Runs when the shape lengths of a row's bar have been edited. Only L1 to L9 are copied, not

@@ -221,7 +221,7 @@ Partial Public Class WallControl
         End Try
     End Sub
     '''''在梁数据中传值输入长度值(控制钢筋是否锚入)
-    Private Sub txtBoundLengthwaysT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoundLengthwaysT1.KeyDown, txtBoundLengthwaysT2.KeyDown
+    Private Sub txtBoundLengthwaysT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoundLengthwaysT1.KeyDown, txtBoundLengthwaysT2.KeyDown, txtBoundLengthwaysT3.KeyDown
         Try
             If e.KeyCode = System.Windows.Forms.Keys.Enter Then
                 Me.byeChange = 1

@@ -161,7 +161,7 @@ Partial Public Class WallControl
         End Try
     End Sub
 
-    Private Sub txtBoundLengthwaysD_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoundLengthwaysD2.KeyDown, txtBoundLengthwaysD1.KeyDown
+    Private Sub txtBoundLengthwaysD_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoundLengthwaysD2.KeyDown, txtBoundLengthwaysD1.KeyDown, txtBoundLengthwaysD3.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
                 byeChange = 1

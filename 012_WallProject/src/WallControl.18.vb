@@ -287,7 +287,7 @@ Partial Public Class WallControl
         Call SetSpanDataToDlg(CurSelSpanID)
     End Sub
 
-    Private Sub ctlTabWall_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlTabWall_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlTabWall.SelectedIndexChanged
         ' Tab index 2 shows the plan, which is drawn at once at the picture box size when the tab
         ' is selected.
         If ctlTabWall.SelectedIndex = 2 Then

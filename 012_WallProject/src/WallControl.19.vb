@@ -467,13 +467,13 @@ Partial Public Class WallControl
                 Exit Sub
             Else
                 clsWallHollow.iNo = iHollow
-                strTmp = Me.txtHollow1DisL.Text.Trim()
+                strTmp = IIf(iHollow = 1, Me.txtHollow1DisL.Text, Me.txtHollow2DisL.Text).Trim()
                 clsWallHollow.lngX = IIf(IsNumeric(strTmp), strTmp, 0)
-                strTmp = Me.txtHollow1DisD.Text.Trim()
+                strTmp = IIf(iHollow = 1, Me.txtHollow1DisD.Text, Me.txtHollow2DisD.Text).Trim()
                 clsWallHollow.lngY = IIf(IsNumeric(strTmp), strTmp, 0)
-                strTmp = Me.txtHollow1W.Text.Trim()
+                strTmp = IIf(iHollow = 1, Me.txtHollow1W.Text, Me.txtHollow2W.Text).Trim()
                 clsWallHollow.lngWidth = IIf(IsNumeric(strTmp), strTmp, 0)
-                strTmp = Me.txtHollow1W.Text.Trim()
+                strTmp = IIf(iHollow = 1, Me.txtHollow1H.Text, Me.txtHollow2H.Text).Trim()
                 clsWallHollow.lngHeigth = IIf(IsNumeric(strTmp), strTmp, 0)
                 CType(clsWallInfor.clsWallSpans(iSpan), cls_WallSpan).clsHollow.Add(iHollow, clsWallHollow)
             End If
@@ -502,14 +502,14 @@ Partial Public Class WallControl
 
 #Region "选择配筋库"
     ''' <summary>
-    ''' The library file is "&lt;dir&gt;\CompLib\&lt;name&gt;_8.CLib". It is loaded into CtlCompEdit
+    ''' The library file is "&lt;dir&gt;\CompLib\&lt;name&gt;_8.CLIB". It is loaded into CtlCompEdit
     ''' before the spans are updated.
     ''' </summary>
     Private Sub butSelSectLib()
         Dim Frm_WallSelCompLib As New Frm_SelWallSectLib
         Dim strFilePath As String
         If Frm_WallSelCompLib.ShowDialog = Windows.Forms.DialogResult.OK Then
-            strFilePath = Frm_WallSelCompLib.GetDirOrFile(sCurExeDir, Frm_SelWallSectLib.DirOrFile.iDir) & "\CompLib\" & Frm_WallSelCompLib.sSelSectLibName & "_8.CLib"
+            strFilePath = Frm_WallSelCompLib.GetDirOrFile(sCurExeDir, Frm_SelWallSectLib.DirOrFile.iDir) & "\CompLib\" & Frm_WallSelCompLib.sSelSectLibName & "_8.CLIB"
             CtlCompEdit.ShowCompDebug(strFilePath)
             Dim keySpan
             If CurSelSpanID > 0 Then

@@ -315,6 +315,7 @@ Partial Public Class WallControl
 	Private Sub butBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBrowse.Click
 		Dim dlgBrowse As New Frm_BrowseSect
 		dlgBrowse.clsWallInfor = clsWallInfor
+		dlgBrowse.sCurExeDir = sCurExeDir
 		dlgBrowse.ShowDialog()
 		' The changed flag is raised only if the browse dialog reports a change, but the display
 		' is always refreshed.

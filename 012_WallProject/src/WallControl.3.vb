@@ -144,7 +144,7 @@ Partial Public Class WallControl
     ''' Focus moves to PromptLabel, whose MouseWheel handler does the zooming and scrolling. Wheel
     ''' messages go to the focused control.
     ''' </summary>
-    Private Sub WallControl_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub WallControl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
         PromptLabel.Focus()
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class WallControl
     ''' In move mode each wheel notch changes the draw scale by 0.1, whatever the size of Delta.
     ''' Otherwise a notch scrolls the vertical bar by 15.
     ''' </summary>
-    Private Sub PromptLabel_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PromptLabel_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PromptLabel.MouseWheel
         If blnMove = True Then
             If e.Delta > 0 Then
                 clsWallInfor.sngDrawScale = CSng(clsWallInfor.sngDrawScale + 0.1)
@@ -191,11 +191,11 @@ Partial Public Class WallControl
     ''' Passing False redraws without resetting the bars' Maximum from inside their own change
     ''' event.
     ''' </summary>
-    Private Sub HScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HScrollBar1.ValueChanged
         DrawWallPic(False)
     End Sub
 
-    Private Sub VScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub VScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
         DrawWallPic(False)
     End Sub
 
@@ -457,7 +457,7 @@ Partial Public Class WallControl
     ''' Toggles pan mode. The hand cursor shows that dragging and the wheel now pan and zoom instead
     ''' of editing and scrolling.
     ''' </summary>
-    Private Sub ConMenMovePic_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConMenMovePic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConMenMovePic.Click
         Me.ConMenMovePic.Checked = Not Me.ConMenMovePic.Checked
         blnMove = Me.ConMenMovePic.Checked
         If blnMove Then
@@ -467,17 +467,17 @@ Partial Public Class WallControl
         End If
     End Sub
 
-    Private Sub conMenZoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conMenZoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conMenZoom.Click
         '放大图形
         Zoom()
     End Sub
 
-    Private Sub conMenReduce_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conMenReduce_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conMenReduce.Click
         '缩小图形
         Reduce()
     End Sub
 
-    Private Sub conMeninit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conMeninit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conMeninit.Click
         '将图形初始化
         PicDef()
     End Sub
@@ -521,14 +521,14 @@ Partial Public Class WallControl
     ''' The two size menu items are exclusive. Switching mode resets scale, scroll and pan through
     ''' RefurbishInit.
     ''' </summary>
-    Private Sub conMenDefSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub conMenDefSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenDefSize.Click
         Me.conMenDefSize.Checked = True
         conMenCiCunSize.Checked = False
         clsWallInfor.blnDrawDefault = True
         RefurbishInit()
     End Sub
 
-    Private Sub conMenCiCunSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub conMenCiCunSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenCiCunSize.Click
         Me.conMenDefSize.Checked = False
         conMenCiCunSize.Checked = True
         clsWallInfor.blnDrawDefault = False

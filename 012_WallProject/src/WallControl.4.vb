@@ -14,7 +14,7 @@ Partial Public Class WallControl
     ''' DaJie lengths are handled first because they also accept text such as "4*D". The last block
     ''' needs a plain number.
     ''' </summary>
-    Private Sub txtEditWall_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtEditWall_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditWall.KeyDown
         '回车，保存数据，查询下一个编辑数据
         If (CurEditType = CurSelEditType.DownAnchorLen Or CurEditType = CurSelEditType.TopAnchorLen) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
             ' Input that fails both checks falls through to the numeric block, which also rejects
@@ -252,7 +252,7 @@ Partial Public Class WallControl
 
 #Region "梁跨上部编辑完毕，转向下部进行编辑"
 #Region "全部数据显示"
-    Private Sub conMenShowAllData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub conMenShowAllData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenShowAllData.Click
         Dim clsWallSpan As cls_WallSpan
         Dim iKey As Object
 
@@ -269,7 +269,7 @@ Partial Public Class WallControl
 #End Region
 
 #Region "拷贝梁跨"
-    Private Sub conMenCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub conMenCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenCopy.Click
         Dim fEditSpan As New Frm_EditSpan("请在下面输入将要拷贝插入跨跨号,及其跨数", "拷贝跨号", "跨数")
         If fEditSpan.ShowDialog() = DialogResult.OK Then
             ' Both fields must be numeric. CInt throws for values outside the Integer range.
@@ -288,7 +288,7 @@ Partial Public Class WallControl
 #End Region
 
 #Region "删除梁跨"
-    Private Sub conMenDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub conMenDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenDel.Click
         Dim fEditSpan As New Frm_EditSpan("请在下面输入将要删除的柱起始跨跨号,及其删除的跨数", "起始跨号", "跨数")
         If fEditSpan.ShowDialog() = DialogResult.OK Then
             ' Both the start span and the count must be numeric before anything is deleted.

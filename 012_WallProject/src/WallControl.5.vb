@@ -456,7 +456,7 @@ Partial Public Class WallControl
         Return 0
     End Function
 
-    Private Sub ComBoxTNode_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComBoxTNode_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComBoxTNode.SelectedValueChanged
 
         Dim i As Object
         Try
@@ -491,7 +491,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub ComBoxDNode_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComBoxDNode_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComBoxDNode.SelectedValueChanged
         Dim i As Object
         Try
             If ComBoxDNode.Text.Trim.Length <= 0 Then
@@ -519,7 +519,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub ComBoxDJNum_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComBoxDJNum_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComBoxDJNum.SelectedValueChanged
         Dim tmp
         ' Non-numeric input only shows a message. The stored lap count stays as it was.
         If IsNumeric(ComBoxDJNum.Text.Trim) = True Then

@@ -11,7 +11,7 @@ Partial Public Class WallControl
     '本层的修改
 
 
-    Private Sub txtSpanLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSpanLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSpanLen.KeyDown
         ' Both locals are Object under Option Strict Off. The text is converted, if at all, by the
         ' type of the member it is stored into.
         Dim i, strNewValue
@@ -65,7 +65,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtTopBoardDeep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTopBoardDeep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTopBoardDeep.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtTopBoardDeep.Text.Trim
@@ -112,7 +112,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtDownBoardDeep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDownBoardDeep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDownBoardDeep.KeyDown
         Dim strNewValue
 
         strNewValue = txtDownBoardDeep.Text.Trim
@@ -155,7 +155,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtTopDaJieLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTopDaJieLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTopDaJieLen.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtTopDaJieLen.Text.Trim
@@ -205,7 +205,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtTopDaJieDis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTopDaJieDis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTopDaJieDis.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtTopDaJieDis.Text.Trim
@@ -250,7 +250,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtDownDaJieLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDownDaJieLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDownDaJieLen.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtDownDaJieLen.Text.Trim
@@ -296,7 +296,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtDownDaJieDis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDownDaJieDis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDownDaJieDis.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtDownDaJieDis.Text.Trim
@@ -384,7 +384,7 @@ Partial Public Class WallControl
 
     End Sub
 
-    Private Sub txtLengthwaysSteel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtLengthwaysSteel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLengthwaysSteel.KeyDown
         Dim i, strNewValue
 
         strNewValue = txtLengthwaysSteel.Text.Trim.ToUpper

@@ -104,7 +104,7 @@ Partial Public Class WallControl
         End Try
     End Sub
 
-    Private Sub txtBaseAnchorLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBaseAnchorLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBaseAnchorLen.KeyDown
         Dim BaseAnchorLen As Object
         Dim ReturnValue As Object
         BaseAnchorLen = txtBaseAnchorLen.Text.Trim
@@ -373,7 +373,7 @@ Partial Public Class WallControl
         End If
     End Sub
 
-    Private Sub ShowLevelSteel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowLevelSteel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowLevelSteel.CheckedChanged
         If CurSelSpanID <= 0 Then
             clsWallInfor.blnShowLevelsteel = ShowLevelSteel.Checked
         Else
@@ -403,7 +403,7 @@ Partial Public Class WallControl
         Call DrawPromptTxt("输入层墙俯视水平截面的高度,单位mm(拉筋的长度为该数据减去墙保护层厚度")
     End Sub
 
-    Private Sub txtSpanLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtSpanLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtSpanLen.MouseMove
         Call DrawPromptTxt("输入层墙的长度,单位 mm (水平钢筋的根数为该数据减去暗梁高度(合)跟水平钢筋的间距的比值)")
     End Sub
 
@@ -411,31 +411,31 @@ Partial Public Class WallControl
         Call DrawPromptTxt("输入竖直筋多次搭接时之间的距离,单位 mm ")
     End Sub
 
-    Private Sub txtTopBoardDeep_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtTopBoardDeep_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtTopBoardDeep.MouseMove
         Call DrawPromptTxt("输入层墙上端板的厚度,单位 mm ")
     End Sub
 
-    Private Sub txtDownBoardDeep_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtDownBoardDeep_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDownBoardDeep.MouseMove
         Call DrawPromptTxt("输入层墙下端板或者基础(如果下端为基础)的厚度,单位 mm ")
     End Sub
 
-    Private Sub ComBoxTNode_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComBoxTNode_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComBoxTNode.MouseMove
         Call DrawPromptTxt("选择层墙上端节点类型")
     End Sub
 
-    Private Sub ComBoxDNode_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComBoxDNode_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComBoxDNode.MouseMove
         Call DrawPromptTxt("选择层墙下端节点类型")
     End Sub
 
-    Private Sub ComBoxDJNum_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComBoxDJNum_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComBoxDJNum.MouseMove
         Call DrawPromptTxt("选择层墙纵筋的搭接次数")
     End Sub
 
-    Private Sub txtLengthwaysSteel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtLengthwaysSteel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtLengthwaysSteel.MouseMove
         Call DrawPromptTxt("输入墙竖直钢筋，如2B20-100 表示 在一个竖直平面内竖直钢筋的根数有二根,等级为二级,直径20,间距为100的纵筋")
     End Sub
 
-    Private Sub txtBaseAnchorLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtBaseAnchorLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtBaseAnchorLen.MouseMove
         Call DrawPromptTxt("输入墙底端基础的纵向钢筋水平锚固的长度，如 15*D(直径) 或 400 ")
     End Sub
 
@@ -451,20 +451,20 @@ Partial Public Class WallControl
         Call DrawPromptTxt("输入墙内暗柱宽度合,单位 mm (在计算竖直钢筋根数时,要减去暗柱高度合)")
     End Sub
 
-    Private Sub txtTopDaJieLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtTopDaJieLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtTopDaJieLen.MouseMove
         Call DrawPromptTxt("输入层柱上端纵筋搭接的长度,单位 mm ")
     End Sub
 
-    Private Sub txtTopDaJieDis_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtTopDaJieDis_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtTopDaJieDis.MouseMove
         Call DrawPromptTxt("输入层柱上端纵筋搭接距板的距离,单位 mm ")
     End Sub
 
-    Private Sub txtDownDaJieLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtDownDaJieLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDownDaJieLen.MouseMove
         Call DrawPromptTxt("输入层柱下端纵筋搭接的长度,单位 mm ")
 
     End Sub
 
-    Private Sub txtDownDaJieDis_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtDownDaJieDis_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDownDaJieDis.MouseMove
         Call DrawPromptTxt("输入层柱下端纵筋搭接距板的距离,单位 mm ")
     End Sub
 
@@ -519,11 +519,11 @@ Partial Public Class WallControl
         Call DrawPromptTxt("输入洞口右端截断水平筋在墙跨上的布置范围,单位mm(洞口右端截断水平筋的根数为该数据跟洞口右端截断水平筋的水平间距的比值)")
     End Sub
 
-    Private Sub ctlSteelLengthways_CtlMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ctlSteelLengthways1.CtlMouseMove
+    Private Sub ctlSteelLengthways_CtlMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ctlSteelLengthways1.CtlMouseMove, ctlSteelLengthways2.CtlMouseMove, ctlSteelLengthways3.CtlMouseMove
         Call DrawPromptTxt("双击该竖直通长筋,将其删除")
     End Sub
 
-    Private Sub ctlSteelLengthwaysT_CtlMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ctlSteelLengthwaysT2.CtlMouseMove, ctlSteelLengthwaysT3.CtlMouseMove
+    Private Sub ctlSteelLengthwaysT_CtlMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ctlSteelLengthwaysT1.CtlMouseMove, ctlSteelLengthwaysT2.CtlMouseMove, ctlSteelLengthwaysT3.CtlMouseMove
         Call DrawPromptTxt("双击该洞口上端竖直筋,将其删除")
     End Sub
 

@@ -83,7 +83,7 @@ Partial Public Class WallControl
 
 
     ''' <summary>
-    ''' Private and Nothing until assigned.
+    ''' Private; New makes it and hands it CtlCompEdit.
     ''' </summary>
     Dim clsSectLib As cls_SectLib
 
@@ -91,6 +91,20 @@ Partial Public Class WallControl
     ''' Only declared here, so it is Nothing until something assigns it.
     ''' </summary>
     Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        ' CtlCompEdit is made in InitializeComponent; the section library draws into it.
+        clsSectLib = New cls_SectLib
+        clsSectLib.SetCtlCompEdit(CtlCompEdit)
+        sCurExeDir = System.Reflection.Assembly.GetExecutingAssembly().Location
+    End Sub
+
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
 
     ''' <summary>
     ''' Friend makes these controls reachable from any code in the same assembly. WithEvents means

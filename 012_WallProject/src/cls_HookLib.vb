@@ -30,7 +30,7 @@ Public Class cls_HookLib
         If sLibName Is Nothing Then
             Exit Sub
         Else
-            sLibFileName = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_8.CLib"
+            sLibFileName = GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\CompLib\" & sLibName & "_8.CLIB"
             If Dir(sLibName).Length <= 0 Then
                 ctlHookEdit.ShowCompDebug(sLibFileName)
             Else
@@ -68,7 +68,7 @@ Public Class cls_HookLib
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim disName As String = ""
         Dim iptr As Integer
-        iptr = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        iptr = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If iptr <= 0 Then Return ""
         If iType = DirOrFile.iDir Then
             Return Mid(sDirFile, 1, iptr - 1)

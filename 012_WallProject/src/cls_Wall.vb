@@ -381,7 +381,7 @@ Public Class cls_Wall
             Else
                 Return False
             End If
-            For Each str In clsWallSpans.Keys
+            For Each str As Object In clsWallSpans.Keys
                 If CType(clsWallSpans(str), cls_WallSpan).clsHollow.Contains(iHollow) Then
                     If Not CType(CType(clsWallSpans(str), cls_WallSpan).clsHollow(iHollow), cls_Hollow).blnCompHollow(clshollow) Then
                         Return False
@@ -547,7 +547,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteel.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteel.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLevelSteel(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     ' blnequal is reset for each span, and the loop stops at the first span
@@ -595,7 +595,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelL.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelL.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelL(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     blnequal = False
@@ -638,7 +638,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelR.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelR.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLevelSteelR(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     blnequal = False
@@ -682,7 +682,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteel.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteel.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteel(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     blnequal = False
@@ -726,7 +726,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelT.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelT.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelT(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     blnequal = False
@@ -769,7 +769,7 @@ Public Class cls_Wall
             Dim Steeltype1 As cls_SteelType
             Dim Steeltype2 As cls_SteelType
             Dim blnequal As Boolean
-            For Each str In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelD.Keys
+            For Each str As Object In CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelD.Keys
                 Steeltype1 = CType(CType(clsWallSpans(1), cls_WallSpan).clsLengwaysSteelD(str), cls_SteelType)
                 For Each strNext In clsWallSpans.Keys
                     blnequal = False
@@ -810,7 +810,7 @@ Public Class cls_Wall
         Dim i As Integer = 1
         clsWallSteel.Clear()
         FrmShow_Wait("请稍候正在抽取钢筋......", clsWallSpans.Count + 1)
-        For Each str In clsWallSpans.Keys
+        For Each str As Object In clsWallSpans.Keys
             frmwait.PrBarWait.Value = i
             CType(clsWallSpans(str), cls_WallSpan).CountWallSpanSteel(arrSteelExpData)
             i = i + 1
@@ -829,7 +829,7 @@ Public Class cls_Wall
         Dim i As Integer = 1
         clsWallSteel.Clear()
         FrmShow_Wait("请稍候正在计算钢筋类型组......", clsWallSpans.Count + 1)
-        For Each str In clsWallSpans.Keys
+        For Each str As Object In clsWallSpans.Keys
             frmwait.PrBarWait.Value = i
             CType(clsWallSpans(str), cls_WallSpan).CountWallSpanSteelType()
             i = i + 1
@@ -941,7 +941,7 @@ Public Class cls_Wall
             For Each i In clsWallSpans.Keys
                 CType(clsWallSpans(i), cls_WallSpan).iSpanNo = i
             Next
-            iSpanNos = iSpanNos - delnum
+            iSpanNos = iSpanNos - (endNo - delstart + 1)
 
         Catch ex As Exception
         End Try

@@ -95,7 +95,7 @@ Public Class cls_WallSpan
     ''' Gates all footing bars.
     ''' </summary>
     Public blnCountBaseSteel As Boolean = False
-    Public sSectLibName As String                        '截面库名称
+    Public sSectLibName As String = ""                       '截面库名称
     Public arrDyData As New Hashtable                    '单元数据
     ''' <summary>
     ''' Pixel sizes; sngDrawScale overwrites every one of them.
@@ -1388,7 +1388,7 @@ Public Class cls_WallSpan
         Dim clsWlSteel As cls_Steel
         Dim clsSteelType As cls_SteelType
         Dim TempDaoJiao, iGrade, iDis As Integer
-        Dim iDia, iNum, iMaxNum As Integer
+        Dim iDia As Single, iNum, iMaxNum As Integer
         Dim sTemp As String
         Dim arrData As New ArrayList
         iDia = 0
@@ -1404,6 +1404,7 @@ Public Class cls_WallSpan
         If Me.sLengthwaysSteel.Length <= 0 Then Exit Sub
         If GetSteelTypeNum(sLengthwaysSteel, arrData) = False Then Exit Sub
         For Each sTemp In arrData
+            clsWlSteel = New cls_Steel
 
             If GetSteelGsDjZjDis(sTemp, TempDaoJiao, iGrade, iDia, iDis) Then
                 '第一钉长 0001~0020 25*D
@@ -1456,7 +1457,7 @@ Public Class cls_WallSpan
         Dim tempHollow As cls_Hollow
         Dim clsWlSteel As cls_Steel
         Dim TempDaoJiao, iGrade, itempDis As Integer
-        Dim iDia, itempNum, iNum, iMaxNum As Integer
+        Dim iDia As Single, itempNum, iNum, iMaxNum As Integer
         Dim ilong, iwidth As Long
         iDia = 0
         itempDis = 0
@@ -1495,7 +1496,7 @@ Public Class cls_WallSpan
         Dim tempHollow As cls_Hollow
         Dim clsWlSteel As cls_Steel
         Dim TempDaoJiao, iGrade, itempDis As Integer
-        Dim iDia, itempNum, iNum, iMaxNum As Integer
+        Dim iDia As Single, itempNum, iNum, iMaxNum As Integer
         Dim ilong, iwidth As Long
         iDia = 0
         itempDis = 0
@@ -1572,7 +1573,7 @@ Public Class cls_WallSpan
     Private Sub CountLengthwaysTopType()
         Dim clsSteelType As cls_SteelType
         Dim TempDaoJiao, iGrade, iDis As Integer
-        Dim iDia, iNum, iMaxNum As Integer
+        Dim iDia As Single, iNum, iMaxNum As Integer
         iDia = 0
         iGrade = 0
         iDis = 0
@@ -1794,7 +1795,7 @@ Public Class cls_WallSpan
     Private Sub CountLengthwaysDownType()
         Dim clsSteelType As cls_SteelType
         Dim TempDaoJiao, iGrade, iDis As Integer
-        Dim iDia, iNum, iMaxNum As Integer
+        Dim iDia As Single, iNum, iMaxNum As Integer
         iDia = 0
         iGrade = 0
         iDis = 0
@@ -1836,6 +1837,8 @@ Public Class cls_WallSpan
                         clsSteelType.iNo = i
                         clsLengwaysSteelD.Add(i, clsSteelType)
                         clsSteelType = Nothing
+                        clsSteelType = New cls_SteelType
+                        i += 1
                     Else
                         clsSteelType.iHookNum = TempDaoJiao
                         clsSteelType.iGrade = iGrade
@@ -1850,6 +1853,8 @@ Public Class cls_WallSpan
                         clsSteelType.iNo = i
                         clsLengwaysSteelD.Add(i, clsSteelType)
                         clsSteelType = Nothing
+                        clsSteelType = New cls_SteelType
+                        i += 1
                     End If
                 ElseIf iDownNodeType = 3 Or iDownNodeType = 2 Then
                     clsSteelType.iHookNum = TempDaoJiao
@@ -1865,6 +1870,8 @@ Public Class cls_WallSpan
                     clsSteelType.iNo = i
                     clsLengwaysSteelD.Add(i, clsSteelType)
                     clsSteelType = Nothing
+                    clsSteelType = New cls_SteelType
+                    i += 1
                 End If
             End If
         Next
@@ -1877,7 +1884,7 @@ Public Class cls_WallSpan
         ' 2, 3, 4, 6 and bottom 1, 2, 3, 5 add nothing.
         Dim clsSteelType As cls_SteelType
         Dim TempDaoJiao, iGrade, iDis As Integer
-        Dim iDia, iNum, iMaxNum As Integer
+        Dim iDia As Single, iNum, iMaxNum As Integer
         iDia = 0
         iGrade = 0
         iDis = 0

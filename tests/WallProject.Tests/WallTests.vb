@@ -1,0 +1,234 @@
+Imports System.Reflection
+
+'The jobs of WallControl on a form, with a wall of three storeys as the host example builds it.
+Public Class WallTests
+    Implements IDisposable
+
+    Private ReadOnly frm As New Form With {.Width = 1100, .Height = 760}
+    Private ReadOnly wall As New WallControl With {.Dock = DockStyle.Fill}
+    Private ReadOnly answers As New Queue(Of Action(Of Form))
+    Private ReadOnly tmr As New Timer With {.Interval = 100}
+    Private lastDialog As Form
+    Private messages As New List(Of String)
+
+    Public Sub New()
+        CForebearClass.CSteelLib.LoadRouW()
+        CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") & "/")
+        wall.clsWallInfor = New cls_Wall
+        For iNo As Integer = 1 To 3
+            Dim span As New cls_WallSpan
+            span.InitSpanData()
+            span.iSpanNo = iNo
+            span.iDownNodeType = IIf(iNo = 1, 5, 1)
+            span.iTopNodeType = IIf(iNo = 3, 4, 1)
+            span.sLaSteel = "A8"
+            wall.clsWallInfor.clsWallSpans.Add(iNo, span)
+        Next
+        cls_ParentWall.iSpanNos = 3
+        frm.Controls.Add(wall)
+        frm.Show()
+        wall.PicDef()
+        wall.SetSpanDataToDlg(0)
+        AddHandler tmr.Tick, AddressOf AnswerDialog
+        tmr.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Stop()
+        frm.Close()
+    End Sub
+
+    'Answers the next modal dialog (MsgBox, Frm_EditSpan, Frm_BrowseSect) with the queued action,
+    'a MsgBox with its first button after noting its text.
+    Private Sub AnswerDialog(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f IsNot lastDialog AndAlso f.Visible Then
+                lastDialog = f
+                If answers.Count > 0 Then
+                    answers.Dequeue()(f)
+                Else
+                    messages.Add(AllText(f))
+                    f.DialogResult = DialogResult.Yes
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Shared Function AllText(ByVal c As Control) As String
+        Dim s As String = c.Text
+        For Each ch As Control In c.Controls
+            s &= " " & AllText(ch)
+        Next
+        Return s
+    End Function
+
+    Private Function Ctl(Of T)(ByVal sName As String) As T
+        Return CType(GetType(WallControl).GetField("_" & sName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(wall), T)
+    End Function
+
+    'Types the text into the box and presses Enter, as the user does.
+    Private Sub Enter(ByVal sBox As String, ByVal sText As String)
+        Dim txt As TextBox = Ctl(Of TextBox)(sBox)
+        txt.Text = sText
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(txt, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    'Clicks a button that may stand on a tab page not shown.
+    Private Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Function Span(ByVal i As Integer) As cls_WallSpan
+        Return wall.clsWallInfor.clsWallSpans(i)
+    End Function
+
+    <Fact> Public Sub ViewMenusZoomResetAndScale()
+        Ctl(Of MenuItem)("conMenZoom").PerformClick()
+        Assert.Equal(1.1!, wall.clsWallInfor.sngDrawScale, 3)
+        Ctl(Of MenuItem)("conMenReduce").PerformClick()
+        Ctl(Of MenuItem)("conMenReduce").PerformClick()
+        Assert.Equal(0.9!, wall.clsWallInfor.sngDrawScale, 3)
+        Ctl(Of MenuItem)("conMenCiCunSize").PerformClick()
+        Assert.False(wall.clsWallInfor.blnDrawDefault)
+        Span(2).blnSelWallSpan = True
+        Ctl(Of MenuItem)("conMenShowAllData").PerformClick()
+        Assert.False(Span(2).blnSelWallSpan)
+        Ctl(Of MenuItem)("ConMenMovePic").PerformClick()
+        Assert.True(wall.blnMove)
+    End Sub
+
+    <Fact> Public Sub GeometryEditGoesToTheSelectedStoreyOrToAll()
+        wall.SetSpanDataToDlg(2)
+        Enter("txtSpanLen", "3300")
+        Assert.Equal(3300, Span(2).lSpanLen)
+        Assert.Equal(3000, Span(1).lSpanLen)
+        wall.SetSpanDataToDlg(0)
+        Enter("txtSpanLen", "2800")
+        Assert.Equal(2800, Span(1).lSpanLen)
+        Assert.Equal(2800, Span(3).lSpanLen)
+    End Sub
+
+    <Fact> Public Sub MalformedBarSpecIsRefused()
+        Enter("txtLengthwaysSteel", "2X20-100")
+        Application.DoEvents()
+        Assert.Equal("2B20-100", Span(1).sLengthwaysSteel)
+        Assert.NotEmpty(messages)
+    End Sub
+
+    <Fact> Public Sub AddBarByCodeInRowOne()
+        wall.SetSpanDataToDlg(1)
+        Ctl(Of TextBox)("txtSteelLevel1").Text = "2B12-200"
+        Ctl(Of TextBox)("txtBoundLevel1").Text = "3000"
+        Enter("txtLevelCode1", "2001")
+        Assert.Equal(1, Span(1).clsLevelSteel.Count)
+        Dim st As cls_SteelType = Span(1).clsLevelSteel(1)
+        Assert.Equal("2001", st.sSteelCode)
+        Assert.Equal(12, st.sngDiameter)
+        Assert.Equal(3000, st.lngBound)
+        Assert.Equal(0, Span(2).clsLevelSteel.Count)
+    End Sub
+
+    <Fact> Public Sub OpeningTakesItsHeightFromTheHeightBox()
+        Ctl(Of TextBox)("txtHollow1W").Text = "900"
+        Ctl(Of TextBox)("txtHollow1H").Text = "2100"
+        wall.AddWallHollow(2, 1)
+        Dim h As cls_Hollow = Span(2).clsHollow(1)
+        Assert.Equal(900, h.lngWidth)
+        Assert.Equal(2100, h.lngHeigth)
+    End Sub
+
+    <Fact> Public Sub CopyAndDeleteStoreys()
+        answers.Enqueue(Sub(f) EditSpan(f, "2", "2"))
+        Ctl(Of MenuItem)("conMenCopy").PerformClick()
+        Assert.Equal(5, cls_ParentWall.iSpanNos)
+        Assert.Equal(5, wall.clsWallInfor.clsWallSpans.Count)
+        answers.Enqueue(Sub(f) EditSpan(f, "4", "3"))
+        Ctl(Of MenuItem)("conMenDel").PerformClick()
+        Assert.Equal(3, wall.clsWallInfor.clsWallSpans.Count)
+        Assert.Equal(3, cls_ParentWall.iSpanNos)
+    End Sub
+
+    Private Shared Sub EditSpan(ByVal f As Form, ByVal s1 As String, ByVal s2 As String)
+        Dim dlg As Object = f
+        dlg.TextBox1.Text = s1
+        dlg.TextBox2.Text = s2
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    <Fact> Public Sub BrowseDialogListsEveryStorey()
+        Dim rows As Integer = -1
+        answers.Enqueue(Sub(f)
+                            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
+                            rows = grid.Rows.Count
+                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
+                        End Sub)
+        Click(Ctl(Of Button)("butBrowse"))
+        Assert.Equal(6, rows)
+    End Sub
+
+    <Fact> Public Sub ChooseSectionAndComputeFillsTheStoreys()
+        answers.Enqueue(Sub(f)
+                            Dim tv As TreeView = f.Controls.Find("tv_SelSectLib", True)(0)
+                            tv.SelectedNode = tv.Nodes(0).Nodes(0).Nodes(0)
+                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
+                        End Sub)
+        Click(Ctl(Of Button)("butSelSect"))
+        Assert.Equal("GB_WALL_A", Span(3).sSectLibName)
+        Dim ce As CompEditControl.ctlCompEdit = Ctl(Of CompEditControl.ctlCompEdit)("CtlCompEdit")
+        SectInput(ce, "HD", "200")
+        SectInput(ce, "SZ", "2B12-200")
+        SectInput(ce, "SP", "2B10-200")
+        SectInput(ce, "LJ", "A6-600")
+        Click(Ctl(Of Button)("butCountData"))
+        Assert.Equal("2B12-200", Span(2).sLengthwaysSteel)
+        Assert.Equal("2B10-200", Span(2).sLevelSteel)
+        Assert.Equal(200, Span(2).lSpanH)
+        Span(2).lSpanH = 300
+        Ctl(Of MenuItem)("ConMenCountType").PerformClick()
+        Assert.Equal(200, Span(2).lSpanH)
+    End Sub
+
+    <Fact> Public Sub ClearSectionAndItsBars()
+        wall.SetSpanDataToDlg(2)
+        Span(2).sSectLibName = "GB_WALL_A"
+        Span(2).clsLengwaysSteel.Add(1, New cls_SteelType)
+        Dim board As Control = GetType(CompEditControl.ctlCompEdit).GetField("_CompDrawBoard", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Ctl(Of CompEditControl.ctlCompEdit)("CtlCompEdit"))
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(board, {EventArgs.Empty})
+        Assert.Equal("", Span(2).sSectLibName)
+        Assert.Equal(0, Span(2).clsLengwaysSteel.Count)
+    End Sub
+
+    <Fact> Public Sub RecomputeParameters()
+        Span(2).sTopDaJieLen = "40*D"
+        Ctl(Of MenuItem)("conMenCountPara").PerformClick()
+        Assert.Equal(cls_ParentWall.sComDaJieLen, Span(2).sTopDaJieLen)
+    End Sub
+
+    'Enters a section input as the editor does: its text, then the control's clk_clsDyTxtEnter handler.
+    Private Sub SectInput(ByVal ce As CompEditControl.ctlCompEdit, ByVal sName As String, ByVal sValue As String)
+        ce.SetDyTextData(sName, sValue)
+        GetType(WallControl).GetMethod("ctlCompEdit_clk_clsDyTxtEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {sName, sValue})
+    End Sub
+
+    <Fact> Public Sub ExtractBars()
+        For i As Integer = 1 To 3
+            Span(i).sShuZhiFanWei = "4000"
+            Span(i).iLevelDis = 400
+            Span(i).iLengthwayDis = 400
+        Next
+        wall.clsWallInfor.CountWallSteelType()
+        Dim raised As Integer
+        AddHandler wall.clk_CountSteel, Sub(s) raised += 1
+        Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
+        Assert.Equal(1, raised)
+        Dim ties As cls_Steel = Nothing
+        For i As Integer = 0 To cls_ParentWall.clsWallSteel.Count() - 1
+            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "拉筋" Then ties = cls_ParentWall.clsWallSteel.GetclsSteel(i)
+        Next
+        Assert.Equal("0003", ties.sSteelCode)
+        Assert.Equal(8, ties.sngDiameter)
+        Assert.Equal(500 - 2 * cls_ParentWall.iBaoHuCengDeep, ties.lLs("L1"))
+        Assert.True(cls_ParentWall.clsWallSteel.Count() >= 3)
+    End Sub
+End Class
