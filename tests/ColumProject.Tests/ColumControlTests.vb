@@ -86,6 +86,32 @@ Public Class ColumControlTests
     End Sub
 
     <Fact>
+    Public Sub ChoosesASectionAndComputesEveryStoreysStirrups()
+        ' 截面选择 in the all-storeys view: pick GB > RECT > A in Frm_SelColumSectLib, fill B, H, GJ, then 计算
+        Answering(Sub() Invoke("ButSelHookLib_Click"), Sub(f)
+                                                           Dim tv As TreeView = Field(f, "tv_SelSectLib")
+                                                           tv.SelectedNode = tv.Nodes(0).Nodes(0).Nodes(0)
+                                                           CType(Field(f, "butOk"), Button).PerformClick()
+                                                       End Sub)
+        Dim comp As CompEditControl.ctlCompEdit = Field(ctl, "CtlCompEdit")
+        For Each dy As String() In {New String() {"B", "600"}, New String() {"H", "500"}, New String() {"GJ", "A8-100/200"}}
+            comp.SetDyTextData(dy(0), dy(1))
+            Invoke("ctlCompEdit_clk_clsDyTxtEnter", dy(0), CObj(dy(1)))
+        Next
+        Invoke("ButCountHook_Click", Field(ctl, "ButCountHook"), EventArgs.Empty)
+        Dim hook As cls_SteelHookType = Span(ctl, 3).clsHook(0)
+        Assert.Equal("GB_RECT_A", Span(ctl, 3).sHookLibName)
+        Assert.Equal({"4002", "8", "100", "200"}, {hook.sSteelCode, CStr(hook.sngDiameter), CStr(hook.iJMDis), CStr(hook.iDis)})
+        Assert.NotSame(hook, Span(ctl, 2).clsHook(0))
+        ctl.CountColumSteel()
+        Assert.True(FindSteel("箍筋", "4002").iNum > 0)
+    End Sub
+
+    Private Sub Invoke(ByVal sName As String, ByVal ParamArray args() As Object)
+        GetType(ColumControl).GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, Array.ConvertAll(args, Function(a) a.GetType()), Nothing).Invoke(ctl, args)
+    End Sub
+
+    <Fact>
     Public Sub CopiesAndDeletesStoreysThroughTheSpanDialog()
         Answering(Sub() Field(ctl, "conMenCopy").PerformClick(), AddressOf Answer12)
         Assert.Equal(5, cls_ParentColum.iSpanNos)

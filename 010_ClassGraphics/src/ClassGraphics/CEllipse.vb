@@ -87,6 +87,14 @@ Namespace ClassGraphics
         mEllipseGrapPath.AddEllipse(rect)
     End Sub
 
+    ''' <summary>
+    ''' Call this after deserialization to restore the path, which is not serialized.
+    ''' </summary>
+    Public Sub CreateGrapPath()
+        mEllipseGrapPath = New GraphicsPath
+        mEllipseGrapPath.AddEllipse(New Rectangle(pointLT.X, pointLT.Y, pointRB.X - pointLT.X, pointRB.Y - pointLT.Y))
+    End Sub
+
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal gDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         ' Index 0 holds the colour, 1 the pen width and 2 the dash style; each is converted on
         ' assignment.
