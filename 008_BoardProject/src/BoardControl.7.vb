@@ -208,7 +208,6 @@ Partial Public Class BoardControl
 
 #Region "绘制工具栏的当前工具属性"
 
-    Public iSelDrawType As iHuaTuType
     ''' <summary>
     ''' Values are implicit. Inserting a member renumbers every member after it.
     ''' </summary>

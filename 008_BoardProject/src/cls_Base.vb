@@ -37,9 +37,9 @@ Imports System.Drawing.Drawing2D
             ' With byeComKangZhenGrade 4 or higher, the La table is used here instead of the Lae
             ' table.
             If byeComKangZhenGrade >= 4 Then
-                CountAnchorLengLae = clsMaoGu.Get03G101La(GetGradeInteger(iGrade), Dia, HunNiTuNo, IIf(blnKCoat, 0, 1))
+                CountAnchorLengLae = clsMaoGu.Get03G101La(iGrade, Dia, HunNiTuNo, IIf(blnKCoat, 0, 1))
             Else
-                CountAnchorLengLae = clsMaoGu.Get03G101Lae(GetGradeInteger(iGrade), Dia, HunNiTuNo, byeComKangZhenGrade, IIf(blnKCoat, 0, 1))
+                CountAnchorLengLae = clsMaoGu.Get03G101Lae(iGrade, Dia, HunNiTuNo, byeComKangZhenGrade, IIf(blnKCoat, 0, 1))
             End If
             ' The 03G101 tables return a multiple of the diameter, so the length is that factor
             ' times Dia.
@@ -64,7 +64,7 @@ Imports System.Drawing.Drawing2D
     Public Function CountAnchorLengLa(ByVal iGrade As Integer, ByVal Dia As Single, ByVal HunNiTuNo As Integer) As Integer
 
         If sCurGuiFan = "03G101规范" Then
-            CountAnchorLengLa = clsMaoGu.Get03G101La(GetGradeInteger(iGrade), Dia, HunNiTuNo, IIf(blnKCoat, 0, 1))
+            CountAnchorLengLa = clsMaoGu.Get03G101La(iGrade, Dia, HunNiTuNo, IIf(blnKCoat, 0, 1))
             CountAnchorLengLa = CountAnchorLengLa * Dia
 
         Else
@@ -653,6 +653,11 @@ Imports System.Drawing.Drawing2D
         Public Enum SelShowMode
             AllYiZhi = 1
             Normal = 2
+            No = 3
+            OnlyMe = 4
+            XiangSu = 5
+            Temp = 6
+            Selected = 7
         End Enum
     Public Shared clrLineColor As System.Drawing.Color = System.Drawing.Color.White
     Public Shared clsAuxLineColor As System.Drawing.Color = System.Drawing.Color.Aqua

@@ -457,7 +457,7 @@ Option Explicit On
         Dim sTemp As String
         sTemp = ""
         '返回路径或文件名称
-        iIndex = InStrRev(sDirFile, "\", -1, CompareMethod.Text)
+        iIndex = InStrRev(sDirFile, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)
         If iIndex <= 0 Then GetDirOrFile = "" : Exit Function
         If iType = DirOrFile.iDir Then
             GetDirOrFile = Mid(sDirFile, 1, iIndex - 1)

@@ -425,6 +425,9 @@ Partial Public Class cls_ZhiZuoJin
                 Else
                     l1.s = sp2
                 End If
+            Else
+                ' l1.s has reached l1.e, so the last bar is laid.
+                Exit While
             End If
             If bOk = True Then Exit While
             ' For iCountGsFs 2 or 3, an overshoot snaps the start to l1.e so a last bar is laid at

@@ -47,7 +47,7 @@ Partial Public Class cls_ZhiZuoJin
 
         If clsZZJ Is Nothing Then Return 0
 
-        If obj.GetType Is GetType(Mdu_GeoCal.LINESEG) Then
+        If obj.GetType Is GetType(LINESEG) Then
             tLine.s = clsZZJ.LPos
             tLine.e = clsZZJ.RPos
 
@@ -107,7 +107,7 @@ Partial Public Class cls_ZhiZuoJin
                 End If
             End If
             Return 0
-        ElseIf obj.GetType Is GetType(Mdu_GeoCal.ARCSEG) Then
+        ElseIf obj.GetType Is GetType(ARCSEG) Then
 
 
             tLine.s = clsZZJ.LPos
@@ -189,7 +189,7 @@ Partial Public Class cls_ZhiZuoJin
 
         If clsZZJ Is Nothing Then Return 0
 
-        If obj.GetType Is GetType(Mdu_GeoCal.LINESEG) Then
+        If obj.GetType Is GetType(LINESEG) Then
             tLine.s = clsZZJ.LPos
             tLine.e = clsZZJ.RPos
 
@@ -245,7 +245,7 @@ Partial Public Class cls_ZhiZuoJin
                 End If
             End If
             Return 0
-        ElseIf obj.GetType Is GetType(Mdu_GeoCal.ARCSEG) Then
+        ElseIf obj.GetType Is GetType(ARCSEG) Then
 
             tLine.s = clsZZJ.LPos
             tLine.e = clsZZJ.RPos
@@ -323,7 +323,7 @@ Partial Public Class cls_ZhiZuoJin
 
         For Each obj In arrObj
             If obj.GetType Is GetType(LINESEG) Then
-                If Mdu_GeoCal.LineIntersect(L, obj, InterP) Then
+                If LineIntersect(L, obj, InterP) Then
                     ' The line intersection counts only when it lies on the edge segment itself.
                     If OnLine(DirectCast(obj, LINESEG).s, DirectCast(obj, LINESEG).e, InterP) Then
                         Dim clsIP As New cls_GangJinInterP

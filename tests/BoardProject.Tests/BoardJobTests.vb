@@ -1,0 +1,170 @@
+Imports BoardProject
+
+Public Class BoardJobTests
+    Private Shared Function Count(Of T)(ByVal list As IEnumerable) As Integer
+        Return list.OfType(Of T)().Count()
+    End Function
+
+    ' A 12000 x 8700 mm rectangle at 1:30, split by a line into two slabs of 6000 x 8700.
+    Private Shared Function TwoSlabs() As BoardControl
+        Dim b As BoardControl = NewBoard()
+        Command(b, "矩形")
+        Press(b, 200, 150) : Press(b, 600, 440) : Press(b, 600, 440, MouseButtons.Right)
+        Command(b, "直线")
+        Press(b, 400, 150) : Press(b, 400, 440) : Press(b, 400, 440, MouseButtons.Right)
+        Return b
+    End Function
+
+    ' Slab bars in the left slab, supports on the middle line with support bars, a chair in the right slab.
+    Private Shared Function WithBars() As BoardControl
+        Dim b As BoardControl = TwoSlabs()
+        Command(b, "布板筋")
+        Press(b, 300, 300)
+        Command(b, "板支座")
+        Press(b, 398, 300) : Press(b, 402, 300)
+        Command(b, "支座筋")
+        Press(b, 400, 300)
+        Command(b, "马凳筋")
+        Press(b, 500, 300)
+        Return b
+    End Function
+
+    <Fact>
+    Public Sub Axes_RectangleSplitByLine_GivesTwoSlabs()
+        Dim b As BoardControl = TwoSlabs()
+        Assert.Equal(1, Count(Of cls_Rectangle)(b.arrTuYuans))
+        Assert.Equal(1, Count(Of cls_Line)(b.arrTuYuans))
+        Assert.Equal(2, b.arrHomes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Axes_GridsShapesAndDelete()
+        Dim b As BoardControl = NewBoard()
+        WithDialog(Sub() Command(b, "直线轴网"), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
+        Press(b, 300, 300)
+        Assert.Equal(4, Count(Of cls_Line)(b.arrTuYuans))
+        Assert.Equal(1, b.arrHomes.Count)
+        WithDialog(Sub() Command(b, "极坐标轴网"), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
+        Press(b, 600, 300)
+        Assert.Equal(4, Count(Of cls_Arc)(b.arrTuYuans))
+        Command(b, "圆")
+        Press(b, 700, 100) : Press(b, 730, 100)
+        Command(b, "封闭线组")
+        Press(b, 100, 50) : Press(b, 150, 50) : Press(b, 150, 100) : Press(b, 100, 50)
+        Command(b, "三点弧线")
+        Press(b, 100, 500) : Press(b, 150, 470) : Press(b, 200, 500)
+        Command(b, "弧线")
+        Press(b, 300, 500) : Press(b, 340, 500) : Press(b, 300, 540)
+        Assert.Equal(1, Count(Of cls_Circle)(b.arrTuYuans))
+        Assert.Equal(1, Count(Of cls_Arc3P)(b.arrTuYuans))
+        Assert.Equal(5, Count(Of cls_Arc)(b.arrTuYuans))
+        Assert.Equal(1, Count(Of cls_Polygon)(b.arrTuYuans))
+        Command(b, "删除轴网")
+        Press(b, 90, 40) : Press(b, 160, 110)
+        Assert.Equal(0, b.arrTuYuans.OfType(Of cls_Polygon)().Sum(Function(p) p.arrLines.Count))
+    End Sub
+
+    <Fact>
+    Public Sub Layout_SlabSupportHollow_AreSetAndDeleted()
+        Dim b As BoardControl = TwoSlabs()
+        Command(b, "板")
+        Press(b, 300, 300)
+        Assert.Equal(1, b.arrHomes.Cast(Of POLYEHOME)().Count(Function(h) h.iBanDeep = 200))
+        Command(b, "板支座")
+        Press(b, 203, 300)
+        Dim left As LINESEG = CType(b.arrTuYuans(0), cls_Rectangle).arrLines.Cast(Of LINESEG)().Single(Function(l) l.iZhiZhuoDeep > 0)
+        Assert.Equal(300, left.iZhiZhuoDeep)
+        Command(b, "矩形洞口")
+        Press(b, 200, 150)
+        Assert.Equal(1, Count(Of cls_RectHollow)(b.arrHollows))
+        Command(b, "删除布置")
+        Press(b, 150, 100) : Press(b, 260, 200)
+        Assert.Equal(0, b.arrHollows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Bars_SlabSupportChairAndDelete()
+        Dim b As BoardControl = WithBars()
+        Assert.Equal(1, Count(Of cls_BuBanJin)(b.arrGangJins))
+        Assert.Equal(1, Count(Of cls_ZhiZuoJin)(b.arrGangJins))
+        Assert.Equal(1, Count(Of cls_MaDengJin)(b.arrGangJins))
+        Command(b, "删除")
+        Press(b, 480, 280) : Press(b, 560, 330)
+        Assert.Equal(0, Count(Of cls_MaDengJin)(b.arrGangJins))
+    End Sub
+
+    <Fact>
+    Public Sub Count_RaisesEventAndListsEveryBar()
+        Dim b As BoardControl = WithBars()
+        Dim raised As Boolean = False
+        Dim h As BoardControl.clk_CountSteelEventHandler = Sub(s)
+                                                               raised = True
+                                                               CType(s, BoardControl).CountBoardSteel()
+                                                           End Sub
+        AddHandler b.clk_CountSteel, h
+        ToolButton(b, "countgj")
+        RemoveHandler b.clk_CountSteel, h
+        Assert.True(raised)
+        ' 43 support bars along the 8700 edge, then 8 distribution bars.
+        Dim zz As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+        Assert.Equal(51, zz.arrSteels.Count)
+        Assert.Equal(2400, CType(zz.arrSteels(0), DrawSteelClass).GetGangJinLen())
+        Dim bb As cls_BuBanJin = b.arrGangJins.OfType(Of cls_BuBanJin)().Single()
+        Assert.Equal(42, bb.arrSteels.Count)
+        Assert.Equal(6000, CType(bb.arrSteels(0), DrawSteelClass).GetGangJinLen())
+        Dim md As cls_MaDengJin = b.arrGangJins.OfType(Of cls_MaDengJin)().Single()
+        Assert.Equal(52, md.GetMaDengJinGS())
+        Assert.Equal(150, md.GetMaDengJinHeight())
+    End Sub
+
+    <Fact>
+    Public Sub AnchorageLength_FollowsTheGrade()
+        Dim calc As New cls_Base
+        Assert.NotEqual(calc.CountAnchorLengLa(1, 20, 30), calc.CountAnchorLengLa(2, 20, 30))
+    End Sub
+
+    <Fact>
+    Public Sub Toolbar_ZoomMoveAreasFlagsScaleParameters()
+        Dim b As BoardControl = TwoSlabs()
+        ToolButton(b, "tbarFangDa")
+        Assert.Equal(1.1F, b.sgScale)
+        ToolButton(b, "tbarFill")
+        Assert.Equal(1.0F, b.sgScale)
+        Dim x0 As Single = b.sgOrgX
+        ToolButton(b, "tbarMove")
+        Press(b, 100, 100)
+        Raise(b.Controls("picDrawBoard"), "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 150, 100, 0))
+        Assert.Equal(x0 + 50, b.sgOrgX)
+        b.arrHomes.Clear()
+        WithDialog(Sub() ToolButton(b, "tbarcounthome"), Sub(f) f.Close())
+        Assert.Equal(2, b.arrHomes.Count)
+        Dim show As Boolean = cls_Base.bShowBuBanJin
+        ToolButton(b, "tbarshowbubanjin")
+        Assert.Equal(Not show, cls_Base.bShowBuBanJin)
+        Dim r As cls_Rectangle = b.arrTuYuans(0)
+        Dim e0 As PointF = r.mRectEndP
+        CType(b.Controls("cmboxBiLiChi"), ComboBox).SelectedItem = "1:50"
+        Assert.Equal(e0.X * 30 / 50, r.mRectEndP.X, 3)
+        Dim lab As Boolean = cls_Base.bShowGangJinLab
+        WithDialog(Sub() ToolButton(b, "tbarcanshuset"), Sub(f)
+                                                             Raise(Find(f, "显示钢筋数据信息"), "OnClick", EventArgs.Empty)
+                                                             f.Close()
+                                                         End Sub)
+        Assert.Equal(Not lab, cls_Base.bShowGangJinLab)
+    End Sub
+
+    <Fact>
+    Public Sub ExportImport_GivesTheSameDrawingAndBars()
+        Dim b As BoardControl = WithBars()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "BoardJobTests.BLib")
+        If IO.File.Exists(path) Then IO.File.Delete(path)
+        WithDialog(Sub() ToolButton(b, "tbarout"), FileAnswer(path))
+        Dim tuyuans As Integer = b.arrTuYuans.Count
+        b.ClearTuYuans()
+        WithDialog(Sub() ToolButton(b, "tbarinput"), FileAnswer(path))
+        Assert.Equal(tuyuans, b.arrTuYuans.Count)
+        Assert.Equal(2, b.arrHomes.Count)
+        Assert.Equal(3, b.arrGangJins.Count)
+        Assert.Equal("A10-200", b.arrGangJins.OfType(Of cls_BuBanJin)().Single().GetGangJinStr())
+    End Sub
+End Class
