@@ -124,11 +124,11 @@ Partial Public Class WallControl
                 For Each ob In clsWallInfor.clsWallSpans.Keys
 
                     spObj = clsWallInfor.clsWallSpans(ob)
-                    DelLevelSteel(spObj.iSpanNo, CursteelD.Tag)
+                    DelLevelSteel(spObj.iSpanNo, CInt(CursteelD.Tag) + vsbarLevel.Value - 1)
 
                 Next
             Else
-                DelLevelSteel(CurSelSpanID, CursteelD.Tag)
+                DelLevelSteel(CurSelSpanID, CInt(CursteelD.Tag) + vsbarLevel.Value - 1)
             End If
 
             ' Redisplays the current span so the rows show the renumbered bars.

@@ -307,10 +307,10 @@ Partial Public Class WallControl
             If CurSelSpanID <= 0 Then
                 For Each SpanKey As Object In clsWallInfor.clsWallSpans.Keys
                     Dim mySpan As cls_WallSpan = CType(clsWallInfor.clsWallSpans(SpanKey), cls_WallSpan)
-                    DelLevelSteelL(mySpan.iSpanNo, myct.Tag)
+                    DelLevelSteelL(mySpan.iSpanNo, CInt(myct.Tag) + vsbarLevelL.Value - 1)
                 Next
             Else
-                DelLevelSteelL(CurSelSpanID, myct.Tag)
+                DelLevelSteelL(CurSelSpanID, CInt(myct.Tag) + vsbarLevelL.Value - 1)
             End If
             SetSpanDataToDlg(CurSelSpanID)
             byeChange = 1

@@ -95,10 +95,10 @@ Partial Public Class WallControl
                 Dim KeyOb As Object
                 For Each KeyOb In clsWallInfor.clsWallSpans.Keys
                     clsWallSpanOb = CType(clsWallInfor.clsWallSpans(KeyOb), cls_WallSpan)
-                    DelLevelSteelR(clsWallSpanOb.iSpanNo, ctlContorSender.Tag)
+                    DelLevelSteelR(clsWallSpanOb.iSpanNo, CInt(ctlContorSender.Tag) + vsbarLevelR.Value - 1)
                 Next
             Else
-                DelLevelSteelR(CurSelSpanID, ctlContorSender.Tag) 'tag 为所显示的行数
+                DelLevelSteelR(CurSelSpanID, CInt(ctlContorSender.Tag) + vsbarLevelR.Value - 1) 'tag 为所显示的行数
             End If
             ' The dialog is redrawn from the data after renumbering, so the slots show the shifted
             ' bars.

@@ -395,10 +395,10 @@ Partial Public Class WallControl
             If CurSelSpanID <= 0 Then
                 For Each tmpspanno In clsWallInfor.clsWallSpans.Keys
                     cV = clsWallInfor.clsWallSpans(tmpspanno)
-                    DelLengthwaysSteel(cV.iSpanNo, CurSteelcontrol.Tag)
+                    DelLengthwaysSteel(cV.iSpanNo, CInt(CurSteelcontrol.Tag) + vsbarLengthways.Value - 1)
                 Next
             Else
-                DelLengthwaysSteel(CurSelSpanID, CurSteelcontrol.Tag)
+                DelLengthwaysSteel(CurSelSpanID, CInt(CurSteelcontrol.Tag) + vsbarLengthways.Value - 1)
             End If
             ' Reload before the flag is set. If anything throws first, the Catch leaves the flag
             ' unchanged.

@@ -95,10 +95,10 @@ Partial Public Class WallControl
             If CurSelSpanID <= 0 Then '全选
                 For Each iSpanKey In clsWallInfor.clsWallSpans.Keys
                     clsWsp = CType(clsWallInfor.clsWallSpans.Item(iSpanKey), cls_WallSpan)
-                    Me.DelLengthwaysSteelT(clsWsp.iSpanNo, CType(ctlSteel.Tag, Integer))
+                    Me.DelLengthwaysSteelT(clsWsp.iSpanNo, CType(ctlSteel.Tag, Integer) + vsbarLengthwaysT.Value - 1)
                 Next
             Else
-                Me.DelLengthwaysSteelT(CurSelSpanID, CType(ctlSteel.Tag, Integer))
+                Me.DelLengthwaysSteelT(CurSelSpanID, CType(ctlSteel.Tag, Integer) + vsbarLengthwaysT.Value - 1)
             End If
             Me.SetSpanDataToDlg(CurSelSpanID)
             byeChange = 1

@@ -331,10 +331,10 @@ Partial Public Class WallControl
                 ' stored under its own number.
                 For Each kTmp In clsWallInfor.clsWallSpans.Keys
                     clsSpanTmp = CType(clsWallInfor.clsWallSpans(kTmp), cls_WallSpan)
-                    Call DelLengthwaysSteelD(clsSpanTmp.iSpanNo, CType(ctlTemp.Tag, Integer))
+                    Call DelLengthwaysSteelD(clsSpanTmp.iSpanNo, CType(ctlTemp.Tag, Integer) + vsbarLengthwaysD.Value - 1)
                 Next kTmp
             Else
-                Call DelLengthwaysSteelD(CurSelSpanID, CType(ctlTemp.Tag, Integer))
+                Call DelLengthwaysSteelD(CurSelSpanID, CType(ctlTemp.Tag, Integer) + vsbarLengthwaysD.Value - 1)
             End If
             SetSpanDataToDlg(CurSelSpanID)
             ' byeChange is set only after the deletion and the refresh have run without an

@@ -120,6 +120,9 @@ namespace C1.Win.C1FlexGrid
         {
             if (row >= rows.Count) row = rows.Count - 1;
             if (col >= cols.Count) col = cols.Count - 1;
+            // As the grid fills, its cursor goes to the first scrollable cell.
+            if (row < 0 && rows.Count > FixedRows) row = FixedRows;
+            if (col < 0 && cols.Count > FixedCols) col = FixedCols;
             if (redraw) { UpdateBars(); Invalidate(); }
         }
 

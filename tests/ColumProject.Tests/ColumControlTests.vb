@@ -86,6 +86,23 @@ Public Class ColumControlTests
     End Sub
 
     <Fact>
+    Public Sub BrowsesTheStoreysSectionsFromTheFirstRow()
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../006_SteelProject/SteelLib/"))
+        For i As Integer = 1 To 3
+            ctl.SetSpanDataToDlg(i)
+            KeyIn(ctl, "HK1NumTxt", i & ",3009")
+        Next
+        Dim sShown As String = ""
+        Answering(Sub() Invoke("ButBrowse_Click", Field(ctl, "ButBrowse"), EventArgs.Empty), Sub(f)
+                                                                                               sShown = Field(f, "Lab").Text & "|" & Field(f, "HK1NumTxt1").Text
+                                                                                               f.Close()
+                                                                                           End Sub)
+        Dim iSpan As Integer = Val(sShown.Substring(sShown.IndexOf("第") + 1))
+        Assert.True(iSpan >= 1 And iSpan <= 3, sShown)
+        Assert.EndsWith("|" & iSpan, sShown)
+    End Sub
+
+    <Fact>
     Public Sub ChoosesASectionAndComputesEveryStoreysStirrups()
         ' 截面选择 in the all-storeys view: pick GB > RECT > A in Frm_SelColumSectLib, fill B, H, GJ, then 计算
         Answering(Sub() Invoke("ButSelHookLib_Click"), Sub(f)

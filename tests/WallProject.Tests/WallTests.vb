@@ -109,6 +109,20 @@ Public Class WallTests
         Assert.Equal(2800, Span(3).lSpanLen)
     End Sub
 
+    <Fact> Public Sub DimensionLabelEditedInPlaceEnterMovesToTheNext()
+        wall.SetSpanDataToDlg(2)
+        Span(2).blnSelWallSpan = True
+        wall.Refresh()
+        Application.DoEvents()
+        Dim r As Rectangle = Span(2).RectSpanLenTxt
+        GetType(WallControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+        Assert.Equal("3000", Ctl(Of TextBox)("txtEditWall").Text)
+        Enter("txtEditWall", "3300")
+        Assert.Equal(3300, Span(2).lSpanLen)
+        Assert.Equal(Span(2).sDownDaJieLen, Ctl(Of TextBox)("txtEditWall").Text)
+        Assert.Equal(Span(2).RectDownDaJieLenDisTxt.Location, Ctl(Of TextBox)("txtEditWall").Location)
+    End Sub
+
     <Fact> Public Sub MalformedBarSpecIsRefused()
         Enter("txtLengthwaysSteel", "2X20-100")
         Application.DoEvents()
@@ -127,6 +141,26 @@ Public Class WallTests
         Assert.Equal(12, st.sngDiameter)
         Assert.Equal(3000, st.lngBound)
         Assert.Equal(0, Span(2).clsLevelSteel.Count)
+    End Sub
+
+    'Scrolled one bar down, row 1 shows bar 2: its L values and its deletion go to bar 2.
+    <Fact> Public Sub BarRowsFollowTheScrollBar()
+        For i As Integer = 1 To 3
+            Span(2).clsLevelSteel.Add(i, New cls_SteelType With {.iNo = i, .sSteelCode = "200" & i})
+        Next
+        wall.SetSpanDataToDlg(2)
+        Dim bar As VScrollBar = Ctl(Of VScrollBar)("vsbarLevel")
+        bar.Value = 2
+        GetType(ScrollBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ScrollEventArgs(ScrollEventType.SmallIncrement, 2)})
+        Assert.Equal("No=2", Ctl(Of Label)("labLevel1").Text)
+        Dim row As SteelControl = Ctl(Of SteelControl)("ctlSteelLevel1")
+        row.CSteel.lLs("L1") = 2400
+        GetType(WallControl).GetMethod("ctlSteelLevel_LDataEditEnd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {row})
+        Assert.Equal(2400, CInt(Span(2).clsLevelSteel(2).lLs("L1")))
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(row, {EventArgs.Empty})
+        Assert.Equal(2, Span(2).clsLevelSteel.Count)
+        Assert.Equal("2001", Span(2).clsLevelSteel(1).sSteelCode)
+        Assert.Equal("2003", Span(2).clsLevelSteel(2).sSteelCode)
     End Sub
 
     <Fact> Public Sub OpeningTakesItsHeightFromTheHeightBox()
@@ -165,6 +199,29 @@ Public Class WallTests
                         End Sub)
         Click(Ctl(Of Button)("butBrowse"))
         Assert.Equal(6, rows)
+    End Sub
+
+    'A bar added to storey 2 on the dialog's first tab is the storey's own once OK is pressed.
+    <Fact> Public Sub BrowseDialogEditsAStoreysBars()
+        Dim page As String = ""
+        answers.Enqueue(Sub(f)
+                            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
+                            For r As Integer = 0 To grid.Rows.Count - 1
+                                If Val(grid.Rows(r).UserData) = 2 Then grid.Row = r
+                            Next
+                            f.Controls.Find("txtLevelSteel1", True)(0).Text = "2B10-200"
+                            f.Controls.Find("txtLevelBound1", True)(0).Text = "2000"
+                            Dim code As Control = f.Controls.Find("txtLevelCode1", True)(0)
+                            page = code.Parent.Parent.Text
+                            code.Text = "2001"
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
+                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
+                        End Sub)
+        Click(Ctl(Of Button)("butBrowse"))
+        Assert.Equal("水平通长筋", page)
+        Assert.Equal("2001", Span(2).clsLevelSteel(1).sSteelCode)
+        Assert.Equal(2000, Span(2).clsLevelSteel(1).lngBound)
+        Assert.Equal(0, Span(1).clsLevelSteel.Count)
     End Sub
 
     <Fact> Public Sub ChooseSectionAndComputeFillsTheStoreys()
