@@ -275,40 +275,49 @@ Partial Public Class frmMain
                     iCurCompType = 100
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_0.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 101 '梁构件
                     iCurCompType = 101
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_1.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 102 '柱构件
                     iCurCompType = 102
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_2.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 103 '墙构件类
                     iCurCompType = 103
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_3.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 104 '异型板构件类
                     iCurCompType = 104
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_4.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 105 '异型楼梯构件类
                     iCurCompType = 105
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_5.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                 Case 106 '异型基础构件类
                     iCurCompType = 106
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_6.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
 
                 Case 107 '箍筋编辑类
                     iCurCompType = 107
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_7.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
 
                 Case 108 '墙截面编辑类
                     iCurCompType = 108
                     sCurCompFile = sCurCompLibDir + "\" + Node.Text + "_8.CLIB"
                     GetCompLibData(sCurCompFile)
+                    CtlCompEdit.ShowCompDebug(sCurCompFile)
                     If CtlTabPareExp.TabPages.Contains(Me.pageParaExp) = False Then
                         CtlTabPareExp.TabPages.Add(Me.pageParaExp)
                     End If
@@ -316,6 +325,8 @@ Partial Public Class frmMain
                 Case Else
                     Cad1.Enabled = False
             End Select
+            ' ShowCompDebug leaves the shared texts in debug view; the edit board shows their names.
+            CShared.blnDrawState = False
         Catch ex
             Cad1.Enabled = False
         End Try

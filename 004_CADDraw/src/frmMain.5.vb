@@ -130,7 +130,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub cfg_SteelExp_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles cfg_SteelExp.AfterEdit
+        Dim sCode As String = LBoxSteelCode.Text
         clsMGridExp.cfg_SteelExp_AfterEdit(arrSteelCodeExp, LBoxSteelCode, cfg_SteelExp, ctlSteel)
+        ' A new code replaces the selected list item, which on .NET raises SelectedIndexChanged
+        ' and so redraws the preview; Mono's ListBox does not raise it.
+        If LBoxSteelCode.Text <> sCode Then LBoxSteelCode_SelectedIndexChanged(LBoxSteelCode, e)
         ' Any grid edit marks the data dirty, so leaving the tab offers to save.
         Me.blnChange = True
     End Sub

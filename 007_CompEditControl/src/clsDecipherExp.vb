@@ -337,6 +337,7 @@ Public Class clsDecipherExp
             If IsNumeric(EqVal) Then Return EqVal
             If EqVal = "SYSBHC" Then Return iSYSBHCDeep.ToString
             If EqVal = "SYSHNT" Then Return iSYSHNT.ToString
+            If EqVal = "SYSFLOORH" Then Return iSYSFloorH.ToString
             If EqVal = "PI" Then Return PI
             If pos > 0 Then
                 If posBegin > 0 And posEnd > 0 Then
@@ -415,7 +416,6 @@ Public Class clsDecipherExp
             If IsNumeric(EqVal) Then Return EqVal
             If EqVal = "SYSBHC" Then Return iSYSBHCDeep.ToString
             If EqVal = "SYSHNT" Then Return iSYSHNT.ToString
-            ' SYSFLOORH is recognised only in this overload, not in the one taking iNo.
             If EqVal = "SYSFLOORH" Then Return iSYSFloorH.ToString
             If EqVal = "PI" Then Return PI
             If pos > 0 Then

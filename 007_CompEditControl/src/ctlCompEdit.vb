@@ -1112,7 +1112,7 @@ Partial Public Class ctlCompEdit
                         sJ1 = clsExp.CountSteelExpData(clsSteel.sSteelJ1, iNum)
 
                         If sStr Is Nothing Then sStr = ""
-                        If sStr.Length <= 0 Then
+                        If (clsSteel.sSteelGrade & "").Length <= 0 Then
                             clsData.iSteelGrade = clsExp.iGrade
                         Else
                             clsData.iSteelGrade = Val(sStr)
@@ -1126,7 +1126,7 @@ Partial Public Class ctlCompEdit
                         End If
 
                         If sJ Is Nothing Then sJ = ""
-                        If sJ.Length <= 0 Then
+                        If (clsSteel.sSteelJ & "").Length <= 0 Then
                             If clsData.sSteelValName.Length > 0 Then
                                 clsData.iSteelJ = Val(clsExp.CountSteelExpData(clsData.sSteelValName & ".J", iNum))
                             Else
@@ -1137,7 +1137,7 @@ Partial Public Class ctlCompEdit
                         End If
 
                         If sJ1 Is Nothing Then sJ1 = ""
-                        If sJ1.Length <= 0 Then
+                        If (clsSteel.sSteelJ1 & "").Length <= 0 Then
                             If clsData.sSteelValName.Length > 0 Then
                                 clsData.iSteelJ1 = Val(clsExp.CountSteelExpData(clsData.sSteelValName & ".J1", iNum))
                             Else

@@ -6,11 +6,11 @@ Public Class Frm_CircleHollow
     Public iShowMode As Integer = 1 '1--操作单元洞口信息,其他--定义洞口信息
 
     ''' <summary>
-    ''' Closing only hides the form, so the instance, its list and rbtn survive for the next show,
-    ''' and OnLoad (and the file read) runs just once per instance.
+    ''' Closing only hides the form (a modal close goes on), so the instance, its list and rbtn
+    ''' survive for the next show, and OnLoad (and the file read) runs just once per instance.
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
-        e.Cancel = True
+        e.Cancel = Not Me.Modal
         Me.Hide()
     End Sub
 
@@ -90,8 +90,9 @@ Public Class Frm_CircleHollow
                 Me.ltbHollow.Items.Add(sr.ReadLine())
             Next
 
-            ' Selecting the first item fires SelectedIndexChanged, which fills the text boxes.
-            If iHollowCount >= 1 Then Me.ltbHollow.SelectedItem = Me.ltbHollow.Items(0)
+            ' Selecting the first item fires SelectedIndexChanged, which fills the text boxes; in
+            ' mode 2 they hold the edited hole's own values.
+            If iHollowCount >= 1 And iShowMode = 1 Then Me.ltbHollow.SelectedItem = Me.ltbHollow.Items(0)
 
             sr.Close()
             fsr.Close()

@@ -13,11 +13,11 @@ Public Class Frm_RectHollow
     End Sub
 
     ''' <summary>
-    ''' Closing is always cancelled and the window only hides, so the same instance and its list
-    ''' survive to be shown again.
+    ''' Closing is cancelled (a modal close goes on) and the window only hides, so the same
+    ''' instance and its list survive to be shown again.
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As CancelEventArgs)
-        e.Cancel = True
+        e.Cancel = Not Me.Modal
 
         Me.Hide()
     End Sub

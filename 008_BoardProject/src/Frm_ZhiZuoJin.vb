@@ -67,9 +67,9 @@ Public Class Frm_ZhiZuoJin
     Public clsPara As cls_ZhiZhuoJinPara
     Private Sub Frm_ZhiZuoJin_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Closing is cancelled and the form only hidden, so the same instance and its grid survive
-        ' between uses. Load runs only on first show, so a later change of iShowMode on this
-        ' instance is not reapplied by Frm_ZhiZuoJin_Load.
-        e.Cancel = True
+        ' between uses (a modal close goes on). Load runs only on first show, so a later change of
+        ' iShowMode on this instance is not reapplied by Frm_ZhiZuoJin_Load.
+        e.Cancel = Not Me.Modal
         Me.Hide()
 
 

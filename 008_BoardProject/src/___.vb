@@ -94,8 +94,8 @@ Partial Public Class Frm_MaDengJin
 
     Private Sub Frm_MaDengJin_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The close is cancelled and the form is hidden, so the same instance and its entered
-        ' values stay in use for the next show.
-        e.Cancel = True
+        ' values stay in use for the next show. A modal close goes on, which hides it too.
+        e.Cancel = Not Me.Modal
         Me.Hide()
 
     End Sub

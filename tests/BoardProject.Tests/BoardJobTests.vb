@@ -128,6 +128,8 @@ Public Class BoardJobTests
         Dim b As BoardControl = TwoSlabs()
         ToolButton(b, "tbarFangDa")
         Assert.Equal(1.1F, b.sgScale)
+        Raise(b.Controls("picDrawBoard"), "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 300, 300, 120))
+        Assert.Equal(1.2F, b.sgScale, 3)
         ToolButton(b, "tbarFill")
         Assert.Equal(1.0F, b.sgScale)
         Dim x0 As Single = b.sgOrgX
@@ -166,5 +168,77 @@ Public Class BoardJobTests
         Assert.Equal(2, b.arrHomes.Count)
         Assert.Equal(3, b.arrGangJins.Count)
         Assert.Equal("A10-200", b.arrGangJins.OfType(Of cls_BuBanJin)().Single().GetGangJinStr())
+    End Sub
+
+    <Fact>
+    Public Sub Axes_TypedLengthAngleAndTwoPointArc()
+        Dim b As BoardControl = NewBoard()
+        Command(b, "直线")
+        Press(b, 300, 300)
+        Cursor.Position = b.Controls("picDrawBoard").PointToScreen(New Point(400, 250))
+        Dim jd As Control = b.Controls.Find("txtJD", True)(0)
+        b.Controls.Find("txtLen", True)(0).Text = "6000"
+        jd.Text = "30"
+        Raise(jd, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Press(b, 300, 300, MouseButtons.Right)
+        Dim l As LINESEG = b.arrTuYuans.OfType(Of cls_Line)().Single().arrLines(0)
+        Dim e As PointF = b.GraphicsToClient(l.e)
+        Assert.Equal(300 + 200 * Math.Cos(Math.PI / 6), e.X, 0)
+        Assert.Equal(200, e.Y, 0)
+        Command(b, "两点夹角弧")
+        WithDialog(Sub()
+                       Press(b, 500, 400)
+                       Press(b, 700, 400)
+                   End Sub, Sub(f)
+                                f.Controls.OfType(Of TextBox)().First().Text = "90"
+                                CType(f.AcceptButton, Button).PerformClick()
+                            End Sub)
+        Assert.Equal(90, b.arrTuYuans.OfType(Of cls_Arc2P)().Single().mJD)
+    End Sub
+
+    <Fact>
+    Public Sub Layout_CircleHollowAtACorner_AndItsShowData()
+        Dim b As BoardControl = TwoSlabs()
+        Command(b, "圆形洞口")
+        Dim dlg As Form = Application.OpenForms.OfType(Of Frm_CircleHollow)().Single()
+        dlg.Controls.Find("txtHollowR", True)(0).Text = "500"
+        dlg.Controls.Find("txtDx", True)(0).Text = "1000"
+        dlg.Controls.Find("txtDy", True)(0).Text = "1000"
+        Press(b, 200, 440)
+        Dim h As cls_CirlceHollow = b.arrHollows.OfType(Of cls_CirlceHollow)().Single()
+        ToolButton(b, "tbarshowlab")
+        WithDialog(Sub() Press(b, 233, 407), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
+        ToolButton(b, "tbarshowlab")
+        Assert.Equal(1000, h.Dx)
+        Assert.True(b.FindForm().Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ShowData_EditsASupportBarAndFreesTheBoard()
+        Dim b As BoardControl = WithBars()
+        Dim zz As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+        ' The last bar tool (chairs) shows only its own kind; a hidden bar can't be picked.
+        ToolButton(b, "tbarshowzhizhuojin")
+        ToolButton(b, "tbarshowlab")
+        WithDialog(Sub() Press(b, 420, 300), Sub(f)
+                                                 f.Controls.Find("txtLeftLen", True)(0).Text = "1500"
+                                                 CType(Find(f, "确定"), Button).PerformClick()
+                                             End Sub)
+        ToolButton(b, "tbarshowlab")
+        Assert.Equal(1500, zz.iLeftLenght)
+        Assert.True(b.FindForm().Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub BarCheck_ClickOnABar_ShowsAllItsBars()
+        Dim b As BoardControl = WithBars()
+        Dim bb As cls_BuBanJin = b.arrGangJins.OfType(Of cls_BuBanJin)().Single()
+        ToolButton(b, "tbarshowbubanjin")
+        ToolButton(b, "tbargangjinxiaohe")
+        Press(b, 300, 300)
+        Dim shown As Boolean = bb.bShowAllGJ
+        ToolButton(b, "tbargangjinxiaohe")
+        Assert.True(shown)
+        Assert.Equal(42, bb.arrSteels.Count)
     End Sub
 End Class

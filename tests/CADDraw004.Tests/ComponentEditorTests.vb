@@ -100,6 +100,7 @@ Public Class ComponentEditorTests
     <Fact>
     Public Sub Select_LoadsTheComponentAndAsksToSaveAChange()
         SelectComp(7, "GB_RECT_A")
+        Assert.False(CShared.blnDrawState)
         Assert.Equal({"4002", "新钢筋"}, Steels().Items.Cast(Of String).ToArray())
         Assert.Equal({"", "B", "H", "GJ"}, CType(UI.Get(frm, "CBoxDyTxt"), ComboBox).Items.Cast(Of String).ToArray())
         Assert.Equal("500;500", Grid("cfg_HookPara").GetData(1, 2))
@@ -135,12 +136,12 @@ Public Class ComponentEditorTests
             Assert.Single(d.Seen)
         End Using
         EditCell("cfg_SteelExp", 1, "0001")
+        Assert.Equal("0001", CType(UI.Get(frm, "ctlSteel"), SteelProject.SteelControl).CSteel.SteelsCode)
         EditCell("cfg_SteelExp", 10, "B-50")
         Assert.Equal({"4002", "0001", "新钢筋"}, Steels().Items.Cast(Of String).ToArray())
         Steels().SelectedIndex = 0
         Steels().SelectedIndex = 1
         Assert.Equal("B-50", Grid("cfg_SteelExp").GetData(10, 2))
-        Assert.Equal("0001", CType(UI.Get(frm, "ctlSteel"), SteelProject.SteelControl).CSteel.SteelsCode)
         Using New Dialogs("Yes")
             UI.Call(frm, "conMenDelSteel_Click", frm, EventArgs.Empty)
         End Using

@@ -241,6 +241,7 @@ Public Class WallTests
         Assert.Equal("2B12-200", Span(2).sLengthwaysSteel)
         Assert.Equal("2B10-200", Span(2).sLevelSteel)
         Assert.Equal(200, Span(2).lSpanH)
+        Assert.True(Span(2).clsLevelSteel.Count > 0 And Span(2).clsLengwaysSteel.Count > 0)
         Span(2).lSpanH = 300
         Ctl(Of MenuItem)("ConMenCountType").PerformClick()
         Assert.Equal(200, Span(2).lSpanH)
