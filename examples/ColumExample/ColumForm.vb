@@ -38,6 +38,7 @@ Public Class ColumForm
         span.iHookGrade = 1
         span.sngHookDiameter = 8
         span.lHookJMDis = 100
+        span.lHookDis = 200
         span.sCornerSteel = "4B25"
         span.sBSteel = "2B20"
         span.sHSteel = "2B20"
