@@ -19,6 +19,9 @@ Public Class BoardTests
     <Fact>
     Public Sub Line_takes_two_clicks_snapped_to_the_grid()
         Press("直线")
+        Click(151, 149)
+        Press("选择")
+        Press("直线")
         Click(31, 29)
         Click(89, 61)
         Dim lines() As CLine = Board1.GetAllLine()

@@ -310,6 +310,8 @@ Public Class cGraphics
                 DrawBoard.Cursor = Cursors.Cross
 
             Case "直线"
+                ' A line begun before another tool was picked is dropped, as a right click drops it.
+                Line.RButtonDown(Nothing, Nothing)
                 CurrentCommand = Line
                 CurTypeOp = TypeOp.Line
                 DrawBoard.Cursor = Cursors.Cross
