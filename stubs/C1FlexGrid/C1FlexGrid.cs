@@ -399,8 +399,11 @@ namespace C1.Win.C1FlexGrid
             Controls.Add(editor);
             editor.BringToFront();
             editor.Focus();
+            // Focusing selects the whole text: the cursor goes to its end, so the next key adds to it.
             TextBox tb = editor as TextBox;
             if (tb != null) tb.SelectionStart = tb.Text.Length;
+            ComboBox ecb = editor as ComboBox;
+            if (ecb != null && ecb.DropDownStyle == ComboBoxStyle.DropDown) ecb.Select(ecb.Text.Length, 0);
         }
 
         private void EditorKeyDown(object sender, KeyEventArgs e)

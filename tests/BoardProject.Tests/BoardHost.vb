@@ -32,6 +32,18 @@ Public Module BoardHost
         c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
 
+    ''' <summary>A key typed into the control within c that has the focus, as its window gets it.</summary>
+    Public Sub TypeKey(ByVal c As Control, ByVal key As Char)
+        Dim inner As Control = c
+        Do While inner IsNot Nothing AndAlso Not inner.Focused
+            c = inner : inner = c.Controls.Cast(Of Control)().FirstOrDefault(Function(x) x.ContainsFocus)
+        Loop
+        If inner IsNot Nothing Then c = inner
+        Dim m As Message = Message.Create(c.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)
+        c.GetType().GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {m})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A mouse move and press on the canvas at client point (x, y).</summary>
     Public Sub Press(ByVal b As BoardControl, ByVal x As Integer, ByVal y As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left)
         Dim pic As Control = b.Controls("picDrawBoard")

@@ -40,7 +40,19 @@ Public Class BoardJobTests
     <Fact>
     Public Sub Axes_GridsShapesAndDelete()
         Dim b As BoardControl = NewBoard()
-        WithDialog(Sub() Command(b, "直线轴网"), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
+        Dim typed As Object = Nothing
+        ' A bay typed key by key into the first bay cell (a drop-down that takes text) keeps every key.
+        WithDialog(Sub() Command(b, "直线轴网"), Sub(f)
+                                                 Dim cfg As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfg_XiaKJ", True)(0)
+                                                 cfg.Row = 1 : cfg.Col = 1 : cfg.Focus()
+                                                 For Each key As Char In "4500"
+                                                     TypeKey(f, key)
+                                                 Next
+                                                 Raise(cfg.Controls.OfType(Of ComboBox)().First(), "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                 typed = cfg.GetData(1, 1)
+                                                 CType(Find(f, "确定"), Button).PerformClick()
+                                             End Sub)
+        Assert.Equal("4500", typed & "")
         Press(b, 300, 300)
         Assert.Equal(4, Count(Of cls_Line)(b.arrTuYuans))
         Assert.Equal(1, b.arrHomes.Count)
