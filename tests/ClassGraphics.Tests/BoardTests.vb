@@ -103,6 +103,7 @@ Public Class BoardTests
 
     <Fact>
     Public Sub Scrolling_shifts_the_view_and_picks_still_hit()
+        Press("动态文本") : Click(200, 300) : Type(CCreateDynamicText.sText, "l1")
         Press("直线") : Click(30, 30) : Click(90, 60)
         For Each v As Integer In New Integer() {10, 20}
             Raise(CShared.HScrollBar1, "OnScroll", New ScrollEventArgs(ScrollEventType.SmallIncrement, v))
@@ -115,6 +116,11 @@ Public Class BoardTests
         Press("选择")
         Click(40, 45)
         Assert.Single(CShared.SelectedElements)
+        ' The text at (200,300) is seen 20 px up and left after the scroll, and is picked there.
+        CShared.VScrollBar1.Value = 20
+        Press("动态文本")
+        Click(188, 290)
+        Assert.Same(Board1.GetAllDynamicText()(0), Focused(Focused.Count - 1))
     End Sub
 
     <Fact>

@@ -24,7 +24,8 @@ Public Class CCreateDynamicText
     Public Shared Event GetFocus(ByVal sender As CDynamicText)
     Public Sub LButtonDown(ByRef g As System.Drawing.Graphics, ByVal aPos As System.Drawing.PointF) Implements ICommand.LButtonDown
         ' A click that hits an existing label goes to editing instead of opening a new box.
-        If CheckIsClickTxt(aPos) Then
+        ' PickTwo takes a view point, so the scroll comes off the board point here.
+        If CheckIsClickTxt(New PointF(aPos.X - CShared.HScrollBar1.Value, aPos.Y - CShared.VScrollBar1.Value)) Then
             Return
         End If
         newText_GetFocus(Nothing)

@@ -190,8 +190,8 @@ Namespace ClassGraphics
     End Sub
 
     ''' <summary>
-    ''' Checks apos directly against BackRect, in whatever coordinates the path was last built in,
-    ''' and raises GetFocus before returning True.
+    ''' Checks apos against BackRect and raises GetFocus before returning True. apos is a view
+    ''' point (board point less the scroll), the coordinates Draw builds the path in.
     ''' </summary>
     Public Function PickTwo(ByVal apos As PointF) As Boolean
         Dim r As Region
