@@ -236,7 +236,6 @@ Public Class WallTests
         SectInput(ce, "HD", "200")
         SectInput(ce, "SZ", "2B12-200")
         SectInput(ce, "SP", "2B10-200")
-        SectInput(ce, "LJ", "A6-600")
         Click(Ctl(Of Button)("butCountData"))
         Assert.Equal("2B12-200", Span(2).sLengthwaysSteel)
         Assert.Equal("2B10-200", Span(2).sLevelSteel)
@@ -245,6 +244,17 @@ Public Class WallTests
         Span(2).lSpanH = 300
         Ctl(Of MenuItem)("ConMenCountType").PerformClick()
         Assert.Equal(200, Span(2).lSpanH)
+        'The take-off: the section's own tie spec (LJ) gives a 拉筋 line; each horizontal bar position holds two bars, one a face.
+        Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
+        Dim ties As cls_Steel = Nothing, iLevel As Integer
+        For i As Integer = 0 To cls_ParentWall.clsWallSteel.Count() - 1
+            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "拉筋" Then ties = cls_ParentWall.clsWallSteel.GetclsSteel(i)
+            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "水平筋" Then iLevel += cls_ParentWall.clsWallSteel.GetclsSteel(i).iNum
+        Next
+        Assert.NotNull(ties)
+        Assert.Equal(6, ties.sngDiameter)
+        Dim bar As cls_SteelType = Span(2).clsLevelSteel(1)
+        Assert.Equal(3 * 2 * Span(2).CountGJNum(bar.lngBound, bar.iSteelDis), iLevel)
     End Sub
 
     <Fact> Public Sub ClearSectionAndItsBars()
