@@ -339,6 +339,9 @@ Partial Public Class frmMain
         CBoxDyTxt.Items.Clear()
         cfg_DyTxtEdit.Clear(ClearFlags.All)
         arrSteelCodeExp.Clear()
+        clsCountPara = Nothing
+        clsSectHookPara = Nothing
+        CShared.CurrentIndex = 0
 
         clsDynamicTxtEdit.SetMGridHead(cfg_DyTxtEdit)
         clsMGridParaExp.SetMGridHead(cfg_SectPara)

@@ -86,6 +86,7 @@ Public Class ComponentEditorTests
 
     <Fact>
     Public Sub NewComponent_IsCheckedAndItsFileMade()
+        SelectComp(8, "GB_WALL_A")
         Tree().SelectedNode = Group(1)
         Using d As New Dialogs("gb_rect_a", "普通梁", "abc")
             UI.Tool(frm, "New")
@@ -95,6 +96,10 @@ Public Class ComponentEditorTests
         Assert.Equal("ABC", Group(1).Nodes(0).Text)
         Assert.True(File.Exists(Path.Combine(sDir, "ABC_1.CLIB")))
         Assert.True(CType(UI.Get(frm, "Cad1"), Control).Enabled)
+        ' The wall section opened before leaves neither its parameters nor its text indices.
+        Assert.Equal("", LoadFile("ABC_1.CLIB").OfType(Of CompEditControl.clsWallCoutPara).Single().sWallDeepExp)
+        Assert.Equal("", LoadFile("ABC_1.CLIB").OfType(Of CompEditControl.clsSectCoutPara).Single().sSectHookJMFanWeiExp)
+        Assert.Equal(0, CShared.CurrentIndex)
     End Sub
 
     <Fact>
