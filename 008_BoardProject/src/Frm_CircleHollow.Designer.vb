@@ -110,7 +110,7 @@ Partial Class Frm_CircleHollow
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(3, 68)
+        Me.Label4.Location = New System.Drawing.Point(3, 44)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(62, 16)
         Me.Label4.TabIndex = 5
@@ -118,7 +118,7 @@ Partial Class Frm_CircleHollow
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(3, 44)
+        Me.Label3.Location = New System.Drawing.Point(3, 68)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(62, 16)
         Me.Label3.TabIndex = 4

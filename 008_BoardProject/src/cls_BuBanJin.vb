@@ -1413,12 +1413,15 @@ Public Class cls_BuBanJin
                 End If
                 iNo += 1
             Next
+            ' A row on the upper limit (within 1 mm, as the steps add up in Single) is the last one.
+            If lg.e.Y >= pMax.Y - sngBiLiChi Then Exit Do
             lg.s.Y = lg.s.Y + sngJMDis
             lg.e.Y = lg.e.Y + sngJMDis
             If bOk Then Exit Do
-            ' With iCountGsFs 2 or 3, one extra row is laid exactly on the upper limit when the
-            ' last step overshoots it, and bOk ends the loop after that row. Example: limits 0 to
-            ' 250 with step 100 give rows at 0, 100, 200 and 250; other settings stop at 200.
+            ' With iCountGsFs 2 or 3, when the last row laid is short of the upper limit and the
+            ' step overshoots it, one extra row is laid exactly on the limit, and bOk ends the loop
+            ' after that row. Example: limits 0 to 250 with step 100 give rows at 0, 100, 200 and
+            ' 250, and limits 0 to 200 rows at 0, 100 and 200; other settings stop at 200.
             If iCountGsFs = 2 Or iCountGsFs = 3 Then
                 If lg.e.Y > pMax.Y Then
                     lg.e.Y = pMax.Y
@@ -1486,10 +1489,13 @@ Public Class cls_BuBanJin
                 End If
                 iNo += 1
             Next
+            ' A column on the right limit (within 1 mm) is the last one.
+            If lg.e.X >= pMax.X - sngBiLiChi Then Exit Do
             lg.s.X = lg.s.X + sngJMDis
             lg.e.X = lg.e.X + sngJMDis
             If bOk Then Exit Do
-            ' Same extra last column on the right limit for iCountGsFs 2 or 3.
+            ' Same extra last column on the right limit for iCountGsFs 2 or 3, when the last column
+            ' laid is short of it.
             If iCountGsFs = 2 Or iCountGsFs = 3 Then
                 If lg.e.X > pMax.X Then
                     lg.e.X = pMax.X
@@ -1645,6 +1651,9 @@ Public Class cls_BuBanJin
                 End If
                 iNo += 1
             Next
+            ' A row on the far end's Y (within 1 mm) is the last one. From the far end itself both
+            ' points of the next step lie equally near it, and the step may go back.
+            If lg2.s.Y >= lg.e.Y - sngBiLiChi Then Exit Do
             Dim pLg, pRg As PointF
             ' Advances along the diagonal by the stretched step. Of the two points at that
             ' distance, the one nearer lg.e is kept so the sweep moves forward.
@@ -1659,7 +1668,8 @@ Public Class cls_BuBanJin
             lg2.e.X = lg2.s.X + LPos.X - RPos.X
             lg2.e.Y = lg2.s.Y + LPos.Y - RPos.Y
             If bOk Then Exit Do
-            ' Same extra last row as CountGangJin0, placed on the far end's Y.
+            ' Same extra last row as CountGangJin0, placed on the far end's Y when the last row
+            ' laid is short of it.
             If iCountGsFs = 2 Or iCountGsFs = 3 Then
                 If lg2.s.Y > lg.e.Y Then
                     lg2.s.Y = lg.e.Y
@@ -1804,6 +1814,8 @@ Public Class cls_BuBanJin
                 End If
                 iNo += 1
             Next
+            ' As in CountGangJin2, a row on the far end's Y is the last one.
+            If lg2.s.Y >= lg.e.Y - sngBiLiChi Then Exit Do
             Dim pLg, pRg As PointF
             Dim i0 = ClPoint1(lg2.s, sngJMDis, lg, pLg, pRg)
             If i0 <> 0 Then

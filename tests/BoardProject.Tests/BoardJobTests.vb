@@ -96,6 +96,14 @@ Public Class BoardJobTests
     <Fact>
     Public Sub Count_RaisesEventAndListsEveryBar()
         Dim b As BoardControl = WithBars()
+        ' A second set in the left slab: vertical A10-250, over 6000 - 2 x 250, an exact multiple.
+        Command(b, "布板筋")
+        Dim f As Form = Application.OpenForms.OfType(Of Frm_BuBanJin)().Single()
+        CType(f.Controls.Find("rbt1", True)(0), RadioButton).Checked = True
+        f.Controls.Find("cmbGJ", True)(0).Text = "A10-250"
+        Press(b, 300, 300)
+        CType(f.Controls.Find("rbt0", True)(0), RadioButton).Checked = True
+        f.Controls.Find("cmbGJ", True)(0).Text = "A10-200"
         Dim raised As Boolean = False
         Dim h As BoardControl.clk_CountSteelEventHandler = Sub(s)
                                                                raised = True
@@ -109,9 +117,11 @@ Public Class BoardJobTests
         Dim zz As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
         Assert.Equal(51, zz.arrSteels.Count)
         Assert.Equal(2400, CType(zz.arrSteels(0), DrawSteelClass).GetGangJinLen())
-        Dim bb As cls_BuBanJin = b.arrGangJins.OfType(Of cls_BuBanJin)().Single()
+        Dim bb As cls_BuBanJin = b.arrGangJins.OfType(Of cls_BuBanJin)().First()
         Assert.Equal(42, bb.arrSteels.Count)
         Assert.Equal(6000, CType(bb.arrSteels(0), DrawSteelClass).GetGangJinLen())
+        ' 5500 / 250 + 1 rows: the last one on the limit is laid once.
+        Assert.Equal(23, b.arrGangJins.OfType(Of cls_BuBanJin)().Last().arrSteels.Count)
         Dim md As cls_MaDengJin = b.arrGangJins.OfType(Of cls_MaDengJin)().Single()
         Assert.Equal(52, md.GetMaDengJinGS())
         Assert.Equal(150, md.GetMaDengJinHeight())
