@@ -395,7 +395,9 @@ namespace C1.Win.C1FlexGrid
             editor.Font = Font;
             editor.Bounds = new Rectangle(rc.X + 1, rc.Y + Math.Max(0, (rc.Height - editor.Height) / 2), rc.Width - 2, editor.Height);
             editor.KeyDown += EditorKeyDown;
-            editor.LostFocus += (s, e) => EndEdit(true);
+            // Focus that moves into the editor's own text box (a drop-down's) keeps the edit open.
+            Control ed = editor;
+            editor.LostFocus += (s, e) => BeginInvoke((MethodInvoker)(() => { if (editor == ed && !ed.ContainsFocus) EndEdit(true); }));
             Controls.Add(editor);
             editor.BringToFront();
             editor.Focus();
