@@ -33,7 +33,7 @@ Partial Public Class frmMain
     '取库文件信息并赋予钢筋类
     Private Sub SetSteelLib()
 
-        SteelProject.CForebearClass.CSteelLib.LoadSteelLib()
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib"))
 
     End Sub
 

@@ -18,7 +18,7 @@ Public Class CSteelLib
 
     Public StBarTypeNum As Long  '钢筋库类型数
 
-    Public CurLibDir As String = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") '当前打开的钢筋库全路径文件名
+    Public CurLibDir As String '当前打开的钢筋库全路径文件名
     '单根钢筋的信息
     Public ArrSteelRouW As New ArrayList
     Enum DirOrFile
@@ -27,9 +27,6 @@ Public Class CSteelLib
     End Enum
 
     Public strVar As String = "Var=1.0"
-    Public Sub New()
-        If System.IO.Directory.Exists(CurLibDir) Then LoadSteelLib()
-    End Sub
     Public Sub OLDLoadSteelLib()
         Dim oneLine As CLine
         Dim oneText As CText

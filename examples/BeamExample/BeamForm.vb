@@ -1,6 +1,6 @@
 ' Host example for 002's BeamControl: the host program is not in the files, so this form does
 ' its part only: it holds the control with three spans and, on clk_CountSteel, counts the bars
-' and prints them. The shape library loads from SteelLib beside the program (006's CSteelLib).
+' and prints them. It loads the shape library from SteelLib beside the program (006's CSteelLib).
 Public Class BeamForm
     Inherits Form
 
@@ -9,6 +9,7 @@ Public Class BeamForm
     Public Sub New()
         Text = "BeamExample"
         Size = New Size(1100, 760)
+        CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(Application.StartupPath, "SteelLib") & "/")
         For i As Integer = 1 To 3
             Dim span As New BeamSpanClass
             span.iSpanID = i
@@ -27,6 +28,16 @@ Public Class BeamForm
         Dim steels As cls_BeamSteel = Beam.clsBeamInfor.clsBeamSteel
         For i As Integer = 0 To steels.Count() - 1
             Dim st As SteelClass = steels.GetclsSteel(i)
+            Dim lens As New System.Text.StringBuilder
+            For l As Integer = 1 To 9
+                lens.Append(" " & st.lLs("L" & l))
+            Next
+            Console.WriteLine("{0} {1} grade {2} dia {3} count {4} L1-L9(mm):{5}", st.sSteelCode, st.sSteelName, st.iGrade, st.sngDiameter, st.iNum, lens)
+        Next
+        ' 附加筋 (the bars added on the 附加筋 tab)
+        Dim appends As Collections.ArrayList = Beam.clsBeamInfor.clsAppendSteel
+        For i As Integer = 0 To appends.Count - 1
+            Dim st As SteelClass = appends(i)
             Dim lens As New System.Text.StringBuilder
             For l As Integer = 1 To 9
                 lens.Append(" " & st.lLs("L" & l))

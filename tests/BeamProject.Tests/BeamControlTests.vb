@@ -14,6 +14,7 @@ Public Class BeamControlTests
 
     Public Sub New()
         BeamSpanClass.blnAXBSpan = False : BeamSpanClass.blnZXBSpan = False
+        CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") & "/")
         For i As Integer = 1 To 3
             Dim span As New BeamSpanClass
             span.iSpanID = i

@@ -14,7 +14,6 @@ Public Class ShapeEditorTests
     ''' <summary>Writes a shape with one line and its L1 label, as the editor's library holds it.</summary>
     Private Shared Sub WriteShape(ByVal sFolder As String, ByVal sCode As String, ByVal sGeo As String)
         Dim clsLib As New CSteelLib
-        clsLib.CLTInfos.Clear()
         Dim clsInfo As New CLineTxtInfo With {.sCode = sCode, .sGeoFormula = sGeo, .sActFormula = sGeo & "+Z3", .iLineNo = 1, .iTextNo = 1}
         clsInfo.CLines.Add(New CLine With {.iFlag = 1, .lX1 = -500, .lY1 = 0, .lX2 = 500, .lY2 = 0})
         clsInfo.CTexts.Add(New CText With {.sText = "L1", .lX = 0, .lY = -100})
@@ -140,6 +139,41 @@ Public Class ShapeEditorTests
         frm = New CAD_Draw.frmMain
         SelectCode("2001")
         Assert.Equal(2, Board().GetAllLine().Length)
+    End Sub
+
+    <Fact>
+    Public Sub NoLibrary_SaveWritesNothingAndNewAddsNothing()
+        ' As after a start with no argument: the program's library as made, no folder opened.
+        CForebearClass.CSteelLib = New CSteelLib
+        UI.Set(frm, "sCurSteelLibDir", "")
+        UI.Set(frm, "m_strCurrSteelCode", "")
+        Using d As New Dialogs("3002")
+            UI.Tool(frm, "Save")
+            UI.Tool(frm, "New")
+            Assert.Empty(d.Seen)
+        End Using
+        Assert.Empty(Directory.GetFiles(Environment.CurrentDirectory, "*.SLIB"))
+    End Sub
+
+    <Fact>
+    Public Sub ViewAndSave_KeepTheShippedArcs()
+        Dim sShipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib")
+        Dim sLib As String = UI.NewFolder()
+        For Each sFile As String In Directory.GetFiles(sShipped)
+            File.Copy(sFile, Path.Combine(sLib, Path.GetFileName(sFile)))
+        Next
+        Using New Dialogs(sLib)
+            UI.Call(frm, "MenOpen_Click", frm, EventArgs.Empty)
+        End Using
+        SelectCode("0004")
+        SelectCode("2001")
+        UI.Tool(frm, "Save")
+        Dim arcs As Func(Of String, String) = Function(sDir)
+                                                  Dim clsLib As New CSteelLib
+                                                  clsLib.LoadSteelLib(sDir)
+                                                  Return String.Join(" ", CType(clsLib.CLTInfos("0004"), CLineTxtInfo).CLines.Cast(Of CLine).Where(Function(l) l.iFlag = 2).Select(Function(l) l.lX1 & "," & l.lY1 & "," & l.lX2 & "," & l.lY2).OrderBy(Function(a) a))
+                                              End Function
+        Assert.Equal(arcs(sShipped), arcs(sLib))
     End Sub
 
     <Fact>

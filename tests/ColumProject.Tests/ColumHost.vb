@@ -3,6 +3,7 @@
 Module ColumHost
     Public Function NewColum(ByRef frm As Form) As ColumControl
         SteelProject.CForebearClass.CSteelLib.LoadRouW()
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") & "/")
         Dim ctl As New ColumControl, iNo As Integer
         For iNo = 1 To 3
             Dim span As New cls_ColumSpan

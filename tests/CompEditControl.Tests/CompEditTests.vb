@@ -14,6 +14,7 @@ Public Class CompEditTests
 
     Public Sub New()
         IO.Directory.CreateDirectory(dir)
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SteelLib") & "/")
         frm.Controls.Add(ctl)
         frm.Show()
         AddHandler tmr.Tick, AddressOf AnswerDialog
