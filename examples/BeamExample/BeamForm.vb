@@ -26,18 +26,13 @@ Public Class BeamForm
     Private Sub Beam_clk_CountSteel(ByVal sender As Object) Handles Beam.clk_CountSteel
         Beam.CountBeamSteel()
         Dim steels As cls_BeamSteel = Beam.clsBeamInfor.clsBeamSteel
+        ' The beam's bars, then those added on the 附加筋 tab.
+        Dim all As New List(Of SteelClass)
         For i As Integer = 0 To steels.Count() - 1
-            Dim st As SteelClass = steels.GetclsSteel(i)
-            Dim lens As New System.Text.StringBuilder
-            For l As Integer = 1 To 9
-                lens.Append(" " & st.lLs("L" & l))
-            Next
-            Console.WriteLine("{0} {1} grade {2} dia {3} count {4} L1-L9(mm):{5}", st.sSteelCode, st.sSteelName, st.iGrade, st.sngDiameter, st.iNum, lens)
+            all.Add(steels.GetclsSteel(i))
         Next
-        ' 附加筋 (the bars added on the 附加筋 tab)
-        Dim appends As Collections.ArrayList = Beam.clsBeamInfor.clsAppendSteel
-        For i As Integer = 0 To appends.Count - 1
-            Dim st As SteelClass = appends(i)
+        all.AddRange(Beam.clsBeamInfor.clsAppendSteel.Cast(Of SteelClass)())
+        For Each st As SteelClass In all
             Dim lens As New System.Text.StringBuilder
             For l As Integer = 1 To 9
                 lens.Append(" " & st.lLs("L" & l))
