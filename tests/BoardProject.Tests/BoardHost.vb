@@ -34,11 +34,11 @@ Public Module BoardHost
 
     ''' <summary>A key typed into the control within c that has the focus, as its window gets it.</summary>
     Public Sub TypeKey(ByVal c As Control, ByVal key As Char)
-        Dim inner As Control = c
-        Do While inner IsNot Nothing AndAlso Not inner.Focused
-            c = inner : inner = c.Controls.Cast(Of Control)().FirstOrDefault(Function(x) x.ContainsFocus)
+        Do Until c.Focused
+            Dim child As Control = c.Controls.Cast(Of Control)().FirstOrDefault(Function(x) x.ContainsFocus)
+            If child Is Nothing Then Exit Do
+            c = child
         Loop
-        If inner IsNot Nothing Then c = inner
         Dim m As Message = Message.Create(c.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)
         c.GetType().GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {m})
         Application.DoEvents()
