@@ -248,8 +248,9 @@ Public Class WallTests
         Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
         Dim ties As cls_Steel = Nothing, iLevel As Integer
         For i As Integer = 0 To cls_ParentWall.clsWallSteel.Count() - 1
-            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "拉筋" Then ties = cls_ParentWall.clsWallSteel.GetclsSteel(i)
-            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "水平筋" Then iLevel += cls_ParentWall.clsWallSteel.GetclsSteel(i).iNum
+            Dim st As cls_Steel = cls_ParentWall.clsWallSteel.GetclsSteel(i)
+            If st.sSteelName = "拉筋" Then ties = st
+            If st.sSteelName = "水平筋" Then iLevel += st.iNum
         Next
         Assert.NotNull(ties)
         Assert.Equal(6, ties.sngDiameter)
