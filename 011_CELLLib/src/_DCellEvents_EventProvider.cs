@@ -103,7 +103,7 @@ namespace CELLLib {
             try {
                 // Count is read once. The loop stops at the first removal, so it never indexes
                 // past the shortened list.
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -173,7 +173,7 @@ namespace CELLLib {
         public void remove_OnAllowComeToPage2(CELLLib._DCellEvents_OnAllowComeToPage2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -229,7 +229,7 @@ namespace CELLLib {
         public void remove_OnPrint2(CELLLib._DCellEvents_OnPrint2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -285,7 +285,7 @@ namespace CELLLib {
         public void remove_OnInputFormula2(CELLLib._DCellEvents_OnInputFormula2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -341,7 +341,7 @@ namespace CELLLib {
         public void remove_OnEditFinish2(CELLLib._DCellEvents_OnEditFinish2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -397,7 +397,7 @@ namespace CELLLib {
         public void remove_OnUserFuncGuide2(CELLLib._DCellEvents_OnUserFuncGuide2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -453,7 +453,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeRowInGrid2(CELLLib._DCellEvents_OnAllowSizeRowInGrid2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -509,7 +509,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeColInGrid2(CELLLib._DCellEvents_OnAllowSizeColInGrid2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -564,7 +564,7 @@ namespace CELLLib {
         public void remove_OnAllowDeleteCell2(CELLLib._DCellEvents_OnAllowDeleteCell2EventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -619,7 +619,7 @@ namespace CELLLib {
         public void remove_OnEndPrintDoc(CELLLib._DCellEvents_OnEndPrintDocEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -674,7 +674,7 @@ namespace CELLLib {
         public void remove_OnStartPrintDoc(CELLLib._DCellEvents_OnStartPrintDocEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -730,7 +730,7 @@ namespace CELLLib {
         public void remove_OnInputFormula(CELLLib._DCellEvents_OnInputFormulaEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -786,7 +786,7 @@ namespace CELLLib {
         public void remove_OnCellDropSelected(CELLLib._DCellEvents_OnCellDropSelectedEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -841,7 +841,7 @@ namespace CELLLib {
         public void remove_OnCellSpinScrolled(CELLLib._DCellEvents_OnCellSpinScrolledEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -895,7 +895,7 @@ namespace CELLLib {
         public void remove_OnCellCheckChanged(CELLLib._DCellEvents_OnCellCheckChangedEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -950,7 +950,7 @@ namespace CELLLib {
         public void remove_OnCellRadioChanged(CELLLib._DCellEvents_OnCellRadioChangedEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1006,7 +1006,7 @@ namespace CELLLib {
         public void remove_OnPrint(CELLLib._DCellEvents_OnPrintEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1061,7 +1061,7 @@ namespace CELLLib {
         public void remove_OnCellButtonClicked(CELLLib._DCellEvents_OnCellButtonClickedEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1115,7 +1115,7 @@ namespace CELLLib {
         public void remove_OnEditFinish(CELLLib._DCellEvents_OnEditFinishEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1170,7 +1170,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeColInGrid(CELLLib._DCellEvents_OnAllowSizeColInGridEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1225,7 +1225,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeRowInGrid(CELLLib._DCellEvents_OnAllowSizeRowInGridEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1280,7 +1280,7 @@ namespace CELLLib {
         public void remove_OnUserFuncGuide(CELLLib._DCellEvents_OnUserFuncGuideEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1334,7 +1334,7 @@ namespace CELLLib {
         public void remove_OnSetCellData(CELLLib._DCellEvents_OnSetCellDataEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1389,7 +1389,7 @@ namespace CELLLib {
         public void remove_OnAllowDeleteCell(CELLLib._DCellEvents_OnAllowDeleteCellEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1444,7 +1444,7 @@ namespace CELLLib {
         public void remove_OnAllowComeToPage(CELLLib._DCellEvents_OnAllowComeToPageEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1499,7 +1499,7 @@ namespace CELLLib {
         public void remove_OnEditError(CELLLib._DCellEvents_OnEditErrorEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1553,7 +1553,7 @@ namespace CELLLib {
         public void remove_OnAllowEditCell(CELLLib._DCellEvents_OnAllowEditCellEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1608,7 +1608,7 @@ namespace CELLLib {
         public void remove_OnCompareSortData(CELLLib._DCellEvents_OnCompareSortDataEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1662,7 +1662,7 @@ namespace CELLLib {
         public void remove_OnCompareSortDataVBS(CELLLib._DCellEvents_OnCompareSortDataVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1716,7 +1716,7 @@ namespace CELLLib {
         public void remove_OnGetCellDataVBS(CELLLib._DCellEvents_OnGetCellDataVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1770,7 +1770,7 @@ namespace CELLLib {
         public void remove_OnExecuteUserFuncVBS(CELLLib._DCellEvents_OnExecuteUserFuncVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1824,7 +1824,7 @@ namespace CELLLib {
         public void remove_OnCharDownVBS(CELLLib._DCellEvents_OnCharDownVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1878,7 +1878,7 @@ namespace CELLLib {
         public void remove_OnKeyDownVBS(CELLLib._DCellEvents_OnKeyDownVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1932,7 +1932,7 @@ namespace CELLLib {
         public void remove_OnAllowChartGuideVBS(CELLLib._DCellEvents_OnAllowChartGuideVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -1986,7 +1986,7 @@ namespace CELLLib {
         public void remove_OnAllowInputFormulaVBS(CELLLib._DCellEvents_OnAllowInputFormulaVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2041,7 +2041,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeSideLabelVBS(CELLLib._DCellEvents_OnAllowSizeSideLabelVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2095,7 +2095,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeTopLabelVBS(CELLLib._DCellEvents_OnAllowSizeTopLabelVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2150,7 +2150,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeColVBS(CELLLib._DCellEvents_OnAllowSizeColVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2204,7 +2204,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeRowVBS(CELLLib._DCellEvents_OnAllowSizeRowVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2258,7 +2258,7 @@ namespace CELLLib {
         public void remove_OnAllowMoveVBS(CELLLib._DCellEvents_OnAllowMoveVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2312,7 +2312,7 @@ namespace CELLLib {
         public void remove_OnAllowEditCellVBS(CELLLib._DCellEvents_OnAllowEditCellVBSEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2367,7 +2367,7 @@ namespace CELLLib {
         public void remove_OnGetCellData(CELLLib._DCellEvents_OnGetCellDataEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2422,7 +2422,7 @@ namespace CELLLib {
         public void remove_OnExecuteUserFunc(CELLLib._DCellEvents_OnExecuteUserFuncEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2476,7 +2476,7 @@ namespace CELLLib {
         public void remove_OnCharDown(CELLLib._DCellEvents_OnCharDownEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2530,7 +2530,7 @@ namespace CELLLib {
         public void remove_OnKeyDown(CELLLib._DCellEvents_OnKeyDownEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2585,7 +2585,7 @@ namespace CELLLib {
         public void remove_DblClick(CELLLib._DCellEvents_DblClickEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2640,7 +2640,7 @@ namespace CELLLib {
         public void remove_Click(CELLLib._DCellEvents_ClickEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2694,7 +2694,7 @@ namespace CELLLib {
         public void remove_OnDClickCorner(CELLLib._DCellEvents_OnDClickCornerEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2748,7 +2748,7 @@ namespace CELLLib {
         public void remove_OnRClickCorner(CELLLib._DCellEvents_OnRClickCornerEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2802,7 +2802,7 @@ namespace CELLLib {
         public void remove_OnLClickCorner(CELLLib._DCellEvents_OnLClickCornerEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2856,7 +2856,7 @@ namespace CELLLib {
         public void remove_OnDClickSideLabel(CELLLib._DCellEvents_OnDClickSideLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2910,7 +2910,7 @@ namespace CELLLib {
         public void remove_OnRClickSideLabel(CELLLib._DCellEvents_OnRClickSideLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -2964,7 +2964,7 @@ namespace CELLLib {
         public void remove_OnLClickSideLabel(CELLLib._DCellEvents_OnLClickSideLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3018,7 +3018,7 @@ namespace CELLLib {
         public void remove_OnDClickTopLabel(CELLLib._DCellEvents_OnDClickTopLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3072,7 +3072,7 @@ namespace CELLLib {
         public void remove_OnRClickTopLabel(CELLLib._DCellEvents_OnRClickTopLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3126,7 +3126,7 @@ namespace CELLLib {
         public void remove_OnLClickTopLabel(CELLLib._DCellEvents_OnLClickTopLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3180,7 +3180,7 @@ namespace CELLLib {
         public void remove_OnDClickGrid(CELLLib._DCellEvents_OnDClickGridEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3234,7 +3234,7 @@ namespace CELLLib {
         public void remove_OnRClickGrid(CELLLib._DCellEvents_OnRClickGridEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3288,7 +3288,7 @@ namespace CELLLib {
         public void remove_OnLClickGrid(CELLLib._DCellEvents_OnLClickGridEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3344,7 +3344,7 @@ namespace CELLLib {
         public void remove_OnAllowChartGuide(CELLLib._DCellEvents_OnAllowChartGuideEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3398,7 +3398,7 @@ namespace CELLLib {
         public void remove_OnAllowInputFormula(CELLLib._DCellEvents_OnAllowInputFormulaEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3452,7 +3452,7 @@ namespace CELLLib {
         public void remove_OnPageChange(CELLLib._DCellEvents_OnPageChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3506,7 +3506,7 @@ namespace CELLLib {
         public void remove_OnTopRowChange(CELLLib._DCellEvents_OnTopRowChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3561,7 +3561,7 @@ namespace CELLLib {
         public void remove_OnLeftColChange(CELLLib._DCellEvents_OnLeftColChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3615,7 +3615,7 @@ namespace CELLLib {
         public void remove_OnCellChange(CELLLib._DCellEvents_OnCellChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3669,7 +3669,7 @@ namespace CELLLib {
         public void remove_OnRowChange(CELLLib._DCellEvents_OnRowChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3723,7 +3723,7 @@ namespace CELLLib {
         public void remove_OnColChange(CELLLib._DCellEvents_OnColChangeEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3777,7 +3777,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeSideLabel(CELLLib._DCellEvents_OnAllowSizeSideLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3831,7 +3831,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeTopLabel(CELLLib._DCellEvents_OnAllowSizeTopLabelEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3885,7 +3885,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeCol(CELLLib._DCellEvents_OnAllowSizeColEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3939,7 +3939,7 @@ namespace CELLLib {
         public void remove_OnAllowSizeRow(CELLLib._DCellEvents_OnAllowSizeRowEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -3993,7 +3993,7 @@ namespace CELLLib {
         public void remove_OnAllowMove(CELLLib._DCellEvents_OnAllowMoveEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
@@ -4048,7 +4048,7 @@ namespace CELLLib {
         public void remove_OnNewPageSetup(CELLLib._DCellEvents_OnNewPageSetupEventHandler eventSink) {
             Monitor.Enter(this);
             try {
-                int eventsCount = m_aEventSinkHelpers.Count;
+                int eventsCount = (m_aEventSinkHelpers != null) ? m_aEventSinkHelpers.Count : 0;
                 
                 for (int i = 0; i < eventsCount; i++) {
                     CELLLib._DCellEvents_SinkHelper sinkHelper = ((CELLLib._DCellEvents_SinkHelper)(m_aEventSinkHelpers[i]));
