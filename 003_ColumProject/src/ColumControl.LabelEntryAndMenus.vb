@@ -27,7 +27,7 @@ Partial Public Class ColumControl
         SteelProject.SteelControl.blnMoveL = blnMove
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenDefSize.Click
+    Private Sub conMenDefSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conMenDefSize.Click
         ' Default size and dimensioned size are exclusive options, so checking one always unchecks
         ' the other.
         conMenDefSize.Checked = True

@@ -736,7 +736,7 @@ Public Class Frm_SelColumSectLib
     ''' The tree is filled before the ratio is set. Thumbnails are drawn only on a later tree
     ''' selection, so the ratio is ready by then.
     ''' </summary>
-    Private Sub Frm_SelWallSectLib_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_SelColumSectLib_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call SetListTree()
         sngWHScla = pic_ShowSect.Width / pic_ShowSect.Height
     End Sub
