@@ -55,7 +55,7 @@ Partial Public Class ColumControl
             CurEditType = CurSelEditType.TopDaJieDis Or CurEditType = CurSelEditType.TopShuiPingWGLenB Or _
             CurEditType = CurSelEditType.TopShuZhiWGLenB Or _
             CurEditType = CurSelEditType.DownDaJieDis Or CurEditType = CurSelEditType.TopAncthorLenB Or _
-            CurEditType = CurSelEditType.TopAncthorAppLenB Or CurEditType = CurSelEditType.DownWallLae) And e.KeyCode = 13 And CurEditSpanID > 0 And _
+            CurEditType = CurSelEditType.TopAncthorAppLenB Or CurEditType = CurSelEditType.DownWallLae) And e.KeyCode = Keys.Enter And CurEditSpanID > 0 And _
             CurEditSpanID <= cls_ParentColum.iSpanNos Then
             ' Input that is neither numeric nor a valid anchor format is ignored, and the edit box
             ' stays on the same field.
@@ -101,7 +101,7 @@ Partial Public Class ColumControl
                         If FindNextEditData() = True Then MovetxtEditColum()
                 End Select
             End If
-        ElseIf IsNumeric(Trim(txtEditColum.Text)) And e.KeyCode = 13 And CurEditSpanID > 0 And _
+        ElseIf IsNumeric(Trim(txtEditColum.Text)) And e.KeyCode = Keys.Enter And CurEditSpanID > 0 And _
             CurEditSpanID <= cls_ParentColum.iSpanNos Then
             Select Case CurEditType
                 Case CurSelEditType.SpanLen
@@ -158,7 +158,7 @@ Partial Public Class ColumControl
     Public Function FindNextEditData(ByVal iEdit As Integer) As Integer
         iEdit = iEdit + 1
         Select Case iEdit
-            Case 1
+            Case CurSelEditType.SpanLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectSpan.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectSpan.Y > 0 Then
                     Return iEdit
@@ -166,7 +166,7 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 7
+            Case CurSelEditType.DownDaJieLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownDaJieLenDisTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownDaJieLenDisTxt.Y > 0 Then
                     Return iEdit
@@ -174,7 +174,7 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 6
+            Case CurSelEditType.DownDaJieDis
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownDaJieDisTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownDaJieDisTxt.Y > 0 Then
                     Return iEdit
@@ -182,7 +182,7 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 9
+            Case CurSelEditType.DownJMLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownJMLenTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownJMLenTxt.Y > 0 Then
                     Return iEdit
@@ -190,21 +190,21 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 3
+            Case CurSelEditType.DownBoardDeep
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownBoardDeepTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownBoardDeepTxt.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 10
+            Case CurSelEditType.DownAnchorLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownAnchorLenTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownAnchorLenTxt.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 14
+            Case CurSelEditType.DownBaseSteelDis
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownBaseDisTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownBaseDisTxt.Y > 0 Then
                     Return iEdit
@@ -212,21 +212,21 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 2
+            Case CurSelEditType.TopBoardDeep
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopBoardDeepTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopBoardDeepTxt.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 8
+            Case CurSelEditType.TopJMLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopJMLenTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopJMLenTxt.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 4
+            Case CurSelEditType.TopDaJieDis
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopDaJieDisTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopDaJieDisTxt.Y > 0 Then
                     Return iEdit
@@ -234,7 +234,7 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 5
+            Case CurSelEditType.TopDaJieLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopDaJieLenDisTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopDaJieLenDisTxt.Y > 0 Then
                     Return iEdit
@@ -242,49 +242,49 @@ Partial Public Class ColumControl
                     Return FindNextEditData(iEdit)
                 End If
 
-            Case 11
+            Case CurSelEditType.TopAnchorLen
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorLenTxt.X > 0 Or _
                 CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorLenTxt.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 12
+            Case CurSelEditType.DownAppHookNum
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownAppHookNum.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownAppHookNum.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 13
+            Case CurSelEditType.DownWallLae
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownWallLaeText.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectDownWallLaeText.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 16
+            Case CurSelEditType.TopAncthorAppLenB
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorAppLenTxtB.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorAppLenTxtB.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 15
+            Case CurSelEditType.TopAncthorLenB
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorLenTxtB.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopAnchorLenTxtB.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 17
+            Case CurSelEditType.TopShuiPingWGLenB
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopShuiPinWGTxtB.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopShuiPinWGTxtB.Y > 0 Then
                     Return iEdit
                 Else
                     Return FindNextEditData(iEdit)
                 End If
-            Case 18
+            Case CurSelEditType.TopShuZhiWGLenB
                 If CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopShuZhiWGTxtB.X > 0 Or _
                        CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).RectTopShuZhiWGTxtB.Y > 0 Then
                     Return iEdit
