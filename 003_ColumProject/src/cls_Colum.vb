@@ -725,7 +725,7 @@ Public Class cls_Colum
         Me.clsColumSteel.Clear()
         ' A Maximum of Count + 1 stays at or above the Minimum of 1 even with no spans, and
         ' every Value set (1 to Count) stays in range.
-        Me.FrmShow_Wait("请稍候正在抽取钢筋......", CType((Me.clsColumSpans.Count + 1), Integer))
+        Me.FrmShow_Wait("请稍候正在抽取钢筋......", Me.clsColumSpans.Count + 1)
         For Each ob In clsColumSpans.Keys
             Me.frmwait.PrBarWait.Value = iCount
             CType(Me.clsColumSpans(ob), cls_ColumSpan).CountLayerSpanSteel()

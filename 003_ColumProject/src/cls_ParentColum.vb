@@ -12,8 +12,8 @@ Public Class cls_ParentColum
     ''' </summary>
     Public Shared byeComKangZhenGrade As Byte = 7   '抗震等级
     Public Shared iComInsertHookNum As Integer = 3      '屋顶／基础插筋弯钩数目
-    Public Shared sComTopAnchorLen As String = CStr(300)   '顶层锚固长度
-    Public Shared sComDownAnchorLen As String = CStr(300)   '基础内预留长度
+    Public Shared sComTopAnchorLen As String = "300"   '顶层锚固长度
+    Public Shared sComDownAnchorLen As String = "300"   '基础内预留长度
     Public Shared byeComHunNiTuNo As Byte = 30      '混泥土强度等级
     Public Shared sComDaJieDis As String = "300"   '搭接距离
     Public Shared iDaJieType As Integer = 1
@@ -386,8 +386,8 @@ AGAIN:
     Public Sub InitColumPara()
         ' iDaJieType, iCountGsFs and iSpanNos are not reset here.
         iComInsertHookNum = 3
-        sComTopAnchorLen = CStr(300)
-        sComDownAnchorLen = CStr(300)
+        sComTopAnchorLen = "300"
+        sComDownAnchorLen = "300"
         byeComHunNiTuNo = 30
         sComDaJieDis = "300"
         sComHookJMLen = "1/3"
