@@ -8,7 +8,7 @@ Partial Public Class BoardControl
     Private Sub txtLen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLen.KeyDown
         Dim iLen As Single
 
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ' Val reads only the leading number, so text such as "abc" becomes 0.
             iLen = Val(txtLen.Text.Trim) & ""
             txtLen.Text = iLen.ToString("0.00")
@@ -50,7 +50,7 @@ Partial Public Class BoardControl
     ''' cursor, in whichever tool is active.
     ''' </summary>
     Private Sub txtPos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPos.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Dim pntStartDraw As PointF
             Dim pnt As Point
             pnt = Me.picDrawBoard.PointToClient(Cursor.Position)

@@ -358,7 +358,7 @@ Partial Public Class BoardControl
         Dim pt As PointF
 
         ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             '回车
             pos = Me.picDrawBoard.PointToClient(Cursor.Position)
             pt.X = pos.X

@@ -205,7 +205,7 @@ Public Class Frm_CanShuSet
                 Exit While
             End If
             If FindBuBanJinPara(strNewPara) = True Then
-                MsgBox("参数名称重复!", 16)
+                MsgBox("参数名称重复!", MsgBoxStyle.Critical)
             Else
                 Dim Newcls As cls_BuBanJinPara
                 Newcls = New cls_BuBanJinPara
@@ -233,7 +233,7 @@ Public Class Frm_CanShuSet
 
         ' At least one set must remain, because the load and selection code index Items(0).
         If lboxBBJName.Items.Count <= 1 Then
-            MsgBox("不能全部删除！", 16, "错误")
+            MsgBox("不能全部删除！", MsgBoxStyle.Critical, "错误")
         Else
             RomveBuBanJinPara(lboxBBJName.SelectedItem)
             lboxBBJName.Items.Remove(lboxBBJName.SelectedItem)
@@ -344,7 +344,7 @@ Public Class Frm_CanShuSet
                 Exit While
             End If
             If FindZhiZhuoJinPara(strNewPara) = True Then
-                MsgBox("参数名称重复!", 16)
+                MsgBox("参数名称重复!", MsgBoxStyle.Critical)
             Else
                 Dim Newcls As cls_ZhiZhuoJinPara
 
@@ -365,7 +365,7 @@ Public Class Frm_CanShuSet
     End Sub
     Private Sub btnDelZZJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelZZJ.Click
         If lboxZZJName.Items.Count <= 1 Then
-            MsgBox("不能全部删除！", 16, "错误")
+            MsgBox("不能全部删除！", MsgBoxStyle.Critical, "错误")
         Else
             RomveZhiZhuoJinPara(lboxZZJName.SelectedItem)
             lboxZZJName.Items.Remove(lboxZZJName.SelectedItem)
