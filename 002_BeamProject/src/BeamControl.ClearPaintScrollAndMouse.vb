@@ -118,7 +118,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).SpanLengthRect.Contains(e.X, e.Y) Then
                     '点击跨长
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 1
+                    CurEditType = CurSelEditType.SpanLen
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -126,7 +126,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).LLWidthRect.Contains(e.X, e.Y) Then
                     '点击左翅缘宽
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 2
+                    CurEditType = CurSelEditType.LLW
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -134,7 +134,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).LRWidthRect.Contains(e.X, e.Y) Then
                     '点击左截面右宽
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 3
+                    CurEditType = CurSelEditType.LRW
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -142,7 +142,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).RLWidthRect.Contains(e.X, e.Y) Then
                     '点击右截面左宽
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 5
+                    CurEditType = CurSelEditType.RLW
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -150,7 +150,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).RRWidthRect.Contains(e.X, e.Y) Then
                     '点击右翅缘宽
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 4
+                    CurEditType = CurSelEditType.RRW
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -158,7 +158,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).LDFuJinDuanDianRect.Contains(e.X, e.Y) Then
                     '点击左中上段
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 7
+                    CurEditType = CurSelEditType.LD
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -166,7 +166,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).LBFuJinDuanDianRect.Contains(e.X, e.Y) Then
                     '点击左中下段
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 8
+                    CurEditType = CurSelEditType.LB
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -174,7 +174,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).RDFuJinDuanDianRect.Contains(e.X, e.Y) Then
                     '点击右中上段
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 9
+                    CurEditType = CurSelEditType.RD
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -182,7 +182,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).RBFuJinDuanDianRect.Contains(e.X, e.Y) Then
                     '点击右中下段
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 10
+                    CurEditType = CurSelEditType.RB
                     MoveTxtEditJH()
                     Exit Sub
                 End If
@@ -190,7 +190,7 @@ Partial Public Class BeamControl
                 If CType(clsBeamInfor.clsBeamSpans.Item(Clicki), BeamSpanClass).HookJMRect.Contains(e.X, e.Y) Then
                     '点击弯钩锚入长
                     CurEditSpanID = CType(Clicki, Integer)
-                    CurEditType = 6
+                    CurEditType = CurSelEditType.HOOK
                     MoveTxtEditJH()
                     Exit Sub
                 End If

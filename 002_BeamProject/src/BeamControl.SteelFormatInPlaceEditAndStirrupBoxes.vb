@@ -290,7 +290,7 @@ Partial Public Class BeamControl
         If IsNumeric(Trim(TxtEditJH.Text)) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= clsBeamInfor.iBeamSpans Then
             byeChange = 1
             Select Case CurEditType
-                Case 1 '跨段长度
+                Case CurSelEditType.SpanLen '跨段长度
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lSpanLength = CLng(Trim(TxtEditJH.Text))
                     ' The value is stored before FindNextEditData advances CurEditType and
                     ' CurEditSpanID. MoveTxtEditJH then loads the box with the next field, so
@@ -298,7 +298,7 @@ Partial Public Class BeamControl
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 2 '左梁段
+                Case CurSelEditType.LLW '左梁段
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iLLWidth = CLng(Trim(TxtEditJH.Text))
 
                     ' Neighbouring spans share a support. Left values of a span are copied to the
@@ -312,7 +312,7 @@ Partial Public Class BeamControl
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 3 '左右柱宽
+                Case CurSelEditType.LRW '左右柱宽
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iLRWidth = CLng(Trim(TxtEditJH.Text))
 
                     If CurEditSpanID > 1 Then
@@ -322,7 +322,7 @@ Partial Public Class BeamControl
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 5 '右梁段
+                Case CurSelEditType.RLW '右梁段
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iRLWidth = CLng(Trim(TxtEditJH.Text))
 
                     If CurEditSpanID < clsBeamInfor.iBeamSpans Then
@@ -332,7 +332,7 @@ Partial Public Class BeamControl
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 4 '左右柱宽
+                Case CurSelEditType.RRW '左右柱宽
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iRRWidth = CLng(Trim(TxtEditJH.Text))
                     If CurEditSpanID < clsBeamInfor.iBeamSpans Then
                         CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID + 1), BeamSpanClass).iLRWidth = CLng(Trim(TxtEditJH.Text))
@@ -341,27 +341,27 @@ Partial Public Class BeamControl
                         MoveTxtEditJH()
                     End If
 
-                Case 6 '箍筋加密距离
+                Case CurSelEditType.HOOK '箍筋加密距离
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lSpanHookJMLen = CLng(Trim(TxtEditJH.Text))
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 7 '左边近端头距离
+                Case CurSelEditType.LD '左边近端头距离
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lLTDuanDianLenght = CLng(Trim(TxtEditJH.Text))
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 8 '左边下部近端头距离
+                Case CurSelEditType.LB '左边下部近端头距离
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lLBDuanDianLenght = CLng(Trim(TxtEditJH.Text))
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 9 '右边近端头距离
+                Case CurSelEditType.RD '右边近端头距离
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lRTDuanDianLenght = CLng(Trim(TxtEditJH.Text))
                     If FindNextEditData() Then
                         MoveTxtEditJH()
                     End If
-                Case 10 '右边下部近端头距离
+                Case CurSelEditType.RB '右边下部近端头距离
                     CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lRBDuanDianLenght = CLng(Trim(TxtEditJH.Text))
                     If FindNextEditData() Then
                         MoveTxtEditJH()
@@ -377,102 +377,102 @@ Partial Public Class BeamControl
     Private Function FindNextEditData() As Boolean
         '寻找下一个可编辑梁跨段尺寸数据  错误，完成false
         Select Case CurEditType
-            Case 1
+            Case CurSelEditType.SpanLen
                 '跨度
                 If CurEditSpanID > 0 And CurEditSpanID < clsBeamInfor.iBeamSpans Then
-                    CurEditType = 5
+                    CurEditType = CurSelEditType.RLW
                 ElseIf CurEditSpanID >= clsBeamInfor.iBeamSpans Then
                     '到最后了 
                     If BeamSpanClass.blnZXBSpan Then
                         CurEditSpanID = 1
                         If BeamSpanClass.blnAXBSpan Then
-                            CurEditType = 1
+                            CurEditType = CurSelEditType.SpanLen
                         Else
-                            CurEditType = 2
+                            CurEditType = CurSelEditType.LLW
                         End If
                     Else
-                        CurEditType = 5
+                        CurEditType = CurSelEditType.RLW
                     End If
 
                 End If
             ' The geometry order on span 1 is 2, 3, 1, 5, 4. Later spans start at 1, because their
             ' left widths were already filled by the copy from the previous span's right widths.
-            Case 2
+            Case CurSelEditType.LLW
                 '左梁段宽度
-                CurEditType = 3
-            Case 3
+                CurEditType = CurSelEditType.LRW
+            Case CurSelEditType.LRW
                 '左柱宽度
-                CurEditType = 1
-            Case 5
+                CurEditType = CurSelEditType.SpanLen
+            Case CurSelEditType.RLW
                 '右柱长度
-                CurEditType = 4
-            Case 4
+                CurEditType = CurSelEditType.RRW
+            Case CurSelEditType.RRW
                 '右梁段宽度
-                CurEditType = 1
+                CurEditType = CurSelEditType.SpanLen
                 If CurEditSpanID >= clsBeamInfor.iBeamSpans Then
                     '最后一个了得到第一个跨度
                     CurEditSpanID = 1
                     If BeamSpanClass.blnAXBSpan Then
                         '如果第一个与第二个跨度一样
-                        CurEditType = 1
+                        CurEditType = CurSelEditType.SpanLen
                     Else
-                        CurEditType = 2
+                        CurEditType = CurSelEditType.LLW
                     End If
                 Else
                     CurEditSpanID = CurEditSpanID + 1
                 End If
             ' The distance order per span is 7, 8, 9, 10, then 6, then the next span at 7.
-            Case 7, 8, 9, 10
+            Case CurSelEditType.LD, CurSelEditType.LB, CurSelEditType.RD, CurSelEditType.RB
                 '左边近端头距离 左边下部近端头距离 右边近端头距离 右边下部近端头距离
                 Select Case CurEditType
-                    Case 7
-                        CurEditType = 8
-                    Case 8
+                    Case CurSelEditType.LD
+                        CurEditType = CurSelEditType.LB
+                    Case CurSelEditType.LB
                         ' On the last span with blnZXBSpan set, fields 9, 10 and 6 are skipped and
                         ' stepping wraps to span 1.
                         If CurEditSpanID >= clsBeamInfor.iBeamSpans And BeamSpanClass.blnZXBSpan Then
 
                             CurEditSpanID = 1
                             If BeamSpanClass.blnAXBSpan Then
-                                CurEditType = 10
+                                CurEditType = CurSelEditType.RB
                             Else
-                                CurEditType = 7
+                                CurEditType = CurSelEditType.LD
                             End If
 
                         Else
-                            CurEditType = 9
+                            CurEditType = CurSelEditType.RD
                         End If
-                    Case 9
-                        CurEditType = 10
-                    Case 10
+                    Case CurSelEditType.RD
+                        CurEditType = CurSelEditType.RB
+                    Case CurSelEditType.RB
                         ' With blnAXBSpan set, field 10 of span 1 leads straight to span 2 at 7,
                         ' skipping span 1's field 6. Wrapping from the last span also lands on
                         ' field 10 of span 1.
                         If CurEditSpanID = 1 And BeamSpanClass.blnAXBSpan Then
                             CurEditSpanID = CurEditSpanID + 1
-                            CurEditType = 7
+                            CurEditType = CurSelEditType.LD
                         Else
-                            CurEditType = 6
+                            CurEditType = CurSelEditType.HOOK
                         End If
 
                 End Select
-            Case 6
+            Case CurSelEditType.HOOK
                 '加密区长度  
                 If CurEditSpanID >= clsBeamInfor.iBeamSpans Then
                     '到最后了
                     CurEditSpanID = 1
                     If BeamSpanClass.blnAXBSpan Then
-                        CurEditType = 10
+                        CurEditType = CurSelEditType.RB
                     Else
-                        CurEditType = 7
+                        CurEditType = CurSelEditType.LD
                     End If
                 Else
                     CurEditSpanID = CurEditSpanID + 1
                     '如果是正反对称
                     If CurEditSpanID >= clsBeamInfor.iBeamSpans And BeamSpanClass.blnZXBSpan Then
-                        CurEditType = 8
+                        CurEditType = CurSelEditType.LB
                     Else
-                        CurEditType = 7
+                        CurEditType = CurSelEditType.LD
                     End If
 
                 End If
@@ -497,61 +497,61 @@ Partial Public Class BeamControl
     Private Sub MoveTxtEditJH()
         '将输入框移动到相应位置
         Select Case CurEditType
-            Case 1
+            Case CurSelEditType.SpanLen
                 '跨度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).SpanLengthRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).SpanLengthRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lSpanLength
                 TxtEditJH.Visible = True
-            Case 2
+            Case CurSelEditType.LLW
                 '左梁段宽度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LLWidthRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LLWidthRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iLLWidth
                 TxtEditJH.Visible = True
-            Case 3
+            Case CurSelEditType.LRW
                 '左柱宽度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LRWidthRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LRWidthRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iLRWidth
                 TxtEditJH.Visible = True
-            Case 5
+            Case CurSelEditType.RLW
                 '右梁段长度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RLWidthRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RLWidthRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iRLWidth
                 TxtEditJH.Visible = True
-            Case 4
+            Case CurSelEditType.RRW
                 '右柱宽度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RRWidthRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RRWidthRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).iRRWidth
                 TxtEditJH.Visible = True
-            Case 7
+            Case CurSelEditType.LD
                 '左边近端头距离
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LDFuJinDuanDianRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LDFuJinDuanDianRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lLTDuanDianLenght
                 TxtEditJH.Visible = True
-            Case 8
+            Case CurSelEditType.LB
                 '左边下部近端头距离
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LBFuJinDuanDianRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).LBFuJinDuanDianRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lLBDuanDianLenght
                 TxtEditJH.Visible = True
-            Case 9
+            Case CurSelEditType.RD
                 '右边近端头距离
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RDFuJinDuanDianRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RDFuJinDuanDianRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lRTDuanDianLenght
                 TxtEditJH.Visible = True
-            Case 10
+            Case CurSelEditType.RB
                 '右边下部近端头距离
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RBFuJinDuanDianRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).RBFuJinDuanDianRect.Y
                 TxtEditJH.Text = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).lRBDuanDianLenght
                 TxtEditJH.Visible = True
-            Case 6
+            Case CurSelEditType.HOOK
                 '加密区长度
                 TxtEditJH.Left = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).HookJMRect.X
                 TxtEditJH.Top = CType(clsBeamInfor.clsBeamSpans.Item(CurEditSpanID), BeamSpanClass).HookJMRect.Y
