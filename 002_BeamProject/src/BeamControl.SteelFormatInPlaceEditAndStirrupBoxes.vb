@@ -287,7 +287,7 @@ Partial Public Class BeamControl
     Private Sub TxtEditJH_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtEditJH.KeyDown
         ' Only Enter with numeric text and a span ID from 1 to iBeamSpans stores anything. CLng
         ' rounds fractional input, with ties going to the even integer, so "12.5" stores 12.
-        If IsNumeric(Trim(TxtEditJH.Text)) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= clsBeamInfor.iBeamSpans Then
+        If IsNumeric(Trim(TxtEditJH.Text)) And e.KeyCode = Keys.Return And CurEditSpanID > 0 And CurEditSpanID <= clsBeamInfor.iBeamSpans Then
             byeChange = 1
             Select Case CurEditType
                 Case CurSelEditType.SpanLen '跨段长度
@@ -563,7 +563,7 @@ Partial Public Class BeamControl
     End Sub
 
     Private Sub HK1NumTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles HK1NumTxt.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Return Then
             ' byeChange is set before SetHookSteelControl runs, so it marks a change whatever that
             ' call does with the text.
             byeChange = 1
@@ -575,7 +575,7 @@ Partial Public Class BeamControl
     End Sub
 
     Private Sub HK2NumTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles HK2NumTxt.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Return Then
             byeChange = 1
             HK2NumTxt.SelectAll()
             '改变数据
@@ -628,7 +628,7 @@ Partial Public Class BeamControl
     End Sub
 
     Private Sub TBoxHookSteel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TBoxHookSteel.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Return Then
             Dim sha As String
             Dim i As Object
             sha = Trim(TBoxHookSteel.Text)
