@@ -332,7 +332,6 @@ Public Class cls_BeamSteel
     End Sub
     Public Sub Add(ByVal clsSteel As SteelClass)
         Dim ii As Integer
-        Dim tmpSteeltem As SteelClass
         Dim tmpSteel As SteelClass
 
         For ii = 0 To ArrBeamSteel.Count - 1
@@ -341,8 +340,7 @@ Public Class cls_BeamSteel
             ' entry in place, and the passed object is not stored. For example, adding 4 to an
             ' equal entry of 6 leaves one entry of 10.
             If tmpSteel.blnCompSteelAddEqual(clsSteel) Then
-                tmpSteeltem = tmpSteel
-                tmpSteeltem.iNum = tmpSteeltem.iNum + clsSteel.iNum
+                tmpSteel.iNum = tmpSteel.iNum + clsSteel.iNum
                 Exit Sub
             End If
         Next
