@@ -585,15 +585,11 @@ ByVal e As System.EventArgs) Handles MenuItem3.Click
         DrawPromptTxt("输入梁下排右端负筋在该跨的截断长度,单位 mm ")
     End Sub
 
-    ''' <summary>
-    ''' Its Handles clause binds this handler to LTDuanDianLen, whatever the method name says. The
-    ''' next handler is bound to LBDuanDianLen.
-    ''' </summary>
-    Private Sub TTDuanDianLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LTDuanDianLen.MouseMove
+    Private Sub LTDuanDianLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LTDuanDianLen.MouseMove
         DrawPromptTxt("输入梁上排左端负筋在该跨的截断长度,单位 mm ")
     End Sub
 
-    Private Sub TBDuanDianLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LBDuanDianLen.MouseMove
+    Private Sub LBDuanDianLen_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LBDuanDianLen.MouseMove
         DrawPromptTxt("输入梁下排左端负筋在该跨的截断长度,单位 mm ")
     End Sub
 
