@@ -160,8 +160,7 @@ Partial Public Class BeamControl
         Dim sCompLibFileName As String
 
 
-        ' A result of 1 is DialogResult.OK. Any other result is handled as cancel.
-        If frmSelSectLib.ShowDialog = 1 Then
+        If frmSelSectLib.ShowDialog = DialogResult.OK Then
             ' The library file is the CompLib folder under the directory returned for sCurExeDir,
             ' plus the chosen name with the suffix "_7.CLIB".
             sCompLibFileName = frmSelSectLib.GetDirOrFile(sCurExeDir, Frm_SelBeamSectLib.DirOrFile.iDir) & "\CompLib\" & frmSelSectLib.sSelSectLibName & "_7.CLIB"
