@@ -1,7 +1,7 @@
 Imports ClassGraphics.ClassGraphics
 Imports CompEditControl
 
-'Writes a component file the way 004 saves one (frmMain.3.vb SaveCompLibData), and the shapes the steel expressions use.
+'Writes a component file the way 004 saves one (frmMain.FileCommands.vb SaveCompLibData), and the shapes the steel expressions use.
 Public Module CompFile
     Public Function DyText(ByVal sName As String, ByVal iType As Integer, ByVal sInit As String, ByVal x As Single, ByVal y As Single, ByVal iIndex As Integer) As CDynamicText
         Dim t As New CDynamicText(sName, New PointF(x, y))
