@@ -70,7 +70,6 @@ Partial Public Class frmMain
                 blnNormalObject = True
                 '------------------------钢筋表达式 
                 If clsTmpNormalElements.Item(I).GetType Is GetType(CompEditControl.clsSteelExp) Then
-                    clsTmpElement = New CompEditControl.clsSteelExp
                     clsTmpElement = clsTmpNormalElements.Item(I)
                     If arrSteelCodeExp.Contains(clsTmpElement.ID) = False Then
                         arrSteelCodeExp.Add(clsTmpElement.ID, clsTmpElement)
@@ -171,7 +170,6 @@ Partial Public Class frmMain
                 End If
 
                 If blnNormalObject Then
-                    objTemp = New Object
                     objTemp = clsTmpNormalElements.Item(I)
                     CShared.NormalElements.Add(objTemp)
                     objTemp = Nothing

@@ -522,7 +522,6 @@ Partial Public Class frmMain
             End If
 
             For curObj = 0 To CShared.NormalElements.Count - 1
-                obj = New Object
                 obj = CShared.NormalElements(curObj)
                 arrCompLib.Add(obj)
                 obj = Nothing

@@ -294,7 +294,6 @@ Partial Public Class frmMain
             ' list box. The end bound is the count after removal, which equals the old last key.
             ' Deleting key 2 of 0–4 moves 3 to 2 and 4 to 3.
             For i = LBoxSteelCode.SelectedIndex + 1 To arrSteelCodeExp.Keys.Count
-                steelEdit = New clsSteelExp
                 steelEdit = arrSteelCodeExp(i)
                 steelEdit.ID = steelEdit.ID - 1
                 ' Slot i-1 is already free here, from the removal above or the previous pass, so

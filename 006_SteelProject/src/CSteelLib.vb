@@ -213,7 +213,6 @@ Public Class CSteelLib
                         End If
                     End If
                     If ltis.Item(i).GetType Is GetType(CLineTxtInfo) Then
-                        lti = New CLineTxtInfo
                         lti = ltis.Item(i)
                         If Me.CLTInfos.Contains(lti.sCode) Then Me.CLTInfos.Remove(lti.sCode)
                         Me.CLTInfos.Add(lti.sCode, lti)
@@ -261,7 +260,6 @@ Public Class CSteelLib
                         End If
                     End If
                     If ltis.Item(i).GetType Is GetType(CLineTxtInfo) Then
-                        lti = New CLineTxtInfo
                         lti = ltis.Item(i)
                         If Me.CLTInfos.Contains(lti.sCode) Then Me.CLTInfos.Remove(lti.sCode)
                         Me.CLTInfos.Add(lti.sCode, lti)

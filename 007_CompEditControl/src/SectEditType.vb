@@ -132,7 +132,6 @@ Public Class SectEditType
             End If
 
             For FirstKey = 0 To CSharedSect.NormalElements.Count - 1
-                First = New Object
                 First = CSharedSect.NormalElements(FirstKey)
                 arrSaveData.Add(First)
                 First = Nothing
@@ -209,7 +208,6 @@ Public Class SectEditType
             For i = 0 To aryTemp.Count - 1
                 blnSave = True
                 If aryTemp(i).GetType() Is GetType(clsSteelExp) Then
-                    csteel = New clsSteelExp
                     csteel = aryTemp(i)
                     arrSteelExp.Add(keysteel, csteel)
                     keysteel = keysteel + 1
@@ -291,7 +289,6 @@ Public Class SectEditType
                     CreateStaticTextGrapPath(CType(aryTemp(i), CStaticText))
                 End If
                 If blnSave = True Then
-                    m_exc = New Object
                     m_exc = aryTemp(i)
                     CSharedSect.NormalElements.Add(m_exc)
                     m_exc = Nothing

@@ -216,7 +216,6 @@ Partial Public Class ctlCompEdit
                 scrData.MaxIndex = 0
             End If
             For i = 0 To ClassGraphics.ClassGraphics.CShared.NormalElements.Count - 1
-                j = New Object
                 j = ClassGraphics.ClassGraphics.CShared.NormalElements(i)
                 arrList.Add(j)
                 j = Nothing
@@ -323,7 +322,6 @@ Partial Public Class ctlCompEdit
             For j = 0 To arrList.Count - 1
                 blnInsert = True
                 If arrList(j).GetType Is GetType(clsSteelExp) Then
-                    clsSteel = New clsSteelExp
                     clsSteel = arrList(j)
                     arrSteelExp.Add(iSteelNum, clsSteel)
                     iSteelNum += 1
@@ -429,7 +427,6 @@ Partial Public Class ctlCompEdit
                 End If
 
                 If blnInsert = True Then
-                    obj = New Object
                     obj = arrList(j)
                     ClassGraphics.ClassGraphics.CShared.NormalElements.Add(obj)
                     obj = Nothing
