@@ -484,7 +484,6 @@ Partial Public Class frmMain
 
 
         Dim arrCompLib As New ArrayList
-        Dim arr1 As New ArrayList
         Dim comp As New CScrollBarValue()
         Dim fs As System.IO.FileStream, curObj, obj As System.Object, sTmp As String
         sTmp = "Var=1.0"
