@@ -16,7 +16,7 @@ Partial Public Class Frm_BrowseSect
     ''' </summary>
     Private Sub txtBoundLevelR_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLevelRBound7.KeyDown, txtLevelRBound8.KeyDown, txtLevelRBound9.KeyDown, txtLevelRBound4.KeyDown, txtLevelRBound5.KeyDown, txtLevelRBound6.KeyDown, txtLevelRBound1.KeyDown, txtLevelRBound2.KeyDown, txtLevelRBound3.KeyDown
         Try
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 ' Val gives 0 for non-numeric UserData, so such a row edits span 0.
                 Dim iSpanNo As Integer = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
                 ' This is set before the input is checked, so a rejected entry still marks the
@@ -293,7 +293,7 @@ Partial Public Class Frm_BrowseSect
     End Sub
     Private Sub txtLengthwaysCode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLengthwaysCode9.KeyDown, txtLengthwaysCode8.KeyDown, txtLengthwaysCode7.KeyDown, txtLengthwaysCode6.KeyDown, txtLengthwaysCode5.KeyDown, txtLengthwaysCode4.KeyDown, txtLengthwaysCode3.KeyDown, txtLengthwaysCode2.KeyDown, txtLengthwaysCode1.KeyDown
         Try
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 Dim iSpanNo As Integer = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
                 beChange = 1
                 Dim txtBox As TextBox

@@ -199,7 +199,7 @@ txtLevelCode1.KeyDown, txtLevelCode2.KeyDown, txtLevelCode3.KeyDown, txtLevelCod
         Try
             ' Enter commits the code for this row, redraws the row's control with the parsed bar
             ' data, hides the code box, and moves the cursor to the control's first length field.
-            If e.KeyCode = 13 Then ''回车
+            If e.KeyCode = Keys.Enter Then ''回车
                 ' The current grid row's UserData holds the key of the span being edited. Val
                 ' turns a missing or non-numeric key into 0.
                 iOldIndex = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
@@ -320,7 +320,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
         Dim sTmp As String
 
         Try
-            If e.KeyCode = 13 Then ''回车
+            If e.KeyCode = Keys.Enter Then ''回车
                 iOldIndex = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
                 beChange = 1
                 txtCom = CType(sender, TextBox)
@@ -376,7 +376,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
         Dim sTmp As String
 
         Try
-            If e.KeyCode = 13 Then ''回车
+            If e.KeyCode = Keys.Enter Then ''回车
                 iOldIndex = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
                 beChange = 1
                 txtCom = CType(sender, TextBox)

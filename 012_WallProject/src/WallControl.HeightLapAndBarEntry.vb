@@ -28,7 +28,7 @@ Partial Public Class WallControl
 
             ' Key codes 13, 38 and 40 are Enter, Up and Down. The length test on Down never fails
             ' in the numeric handlers, since an empty box has already been turned into "0".
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Then
                     ' The layer is marked modified only once the value has passed the check. A
                     ' rejected entry leaves the flag as it was.
@@ -43,7 +43,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         ' After Enter, focus moves to the next control in tab order, as a Tab
@@ -75,7 +75,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -94,7 +94,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -122,7 +122,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -137,7 +137,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -165,7 +165,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 ' Lap values are stored as text, so either a plain number or a string accepted by
                 ' blnCheckAnchorFormat passes.
                 If IsNumeric(strNewValue) Or blnCheckAnchorFormat(strNewValue) Then
@@ -187,7 +187,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -215,7 +215,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Or blnCheckAnchorFormat(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -233,7 +233,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -260,7 +260,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Or blnCheckAnchorFormat(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -278,7 +278,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -306,7 +306,7 @@ Partial Public Class WallControl
                 strNewValue = "0"
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Or blnCheckAnchorFormat(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -323,7 +323,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Or e.KeyCode = 40 Then
+                    If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
                         SendKeys.Send("{Tab}")
@@ -353,7 +353,7 @@ Partial Public Class WallControl
 
             ' Here an empty box stays an empty string. Down on an empty box does nothing, while
             ' Enter or Up passes "" to blnCheckSteelData.
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If blnCheckSteelData(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -365,7 +365,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Then
+                    If e.KeyCode = Keys.Up Then
                         ' Only Up moves to another span here. Enter and Down both commit and then
                         ' Tab on.
                         MoveNextEditSpan(e, Me.CurSelSpanID)
@@ -394,7 +394,7 @@ Partial Public Class WallControl
                 strNewValue = ""
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If blnCheckSteelData(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -406,7 +406,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Then
+                    If e.KeyCode = Keys.Up Then
                         ' As in txtLevelSteel_KeyDown, only Up moves to another span; Down commits
                         ' and Tabs on.
                         MoveNextEditSpan(e, Me.CurSelSpanID)
@@ -437,7 +437,7 @@ Partial Public Class WallControl
                 strNewValue = 0
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -449,7 +449,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Then
+                    If e.KeyCode = Keys.Up Then
                         ' Only Up moves to another span; Down commits and Tabs on.
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else
@@ -477,7 +477,7 @@ Partial Public Class WallControl
                 strNewValue = 0
             End If
 
-            If e.KeyCode = 13 Or e.KeyCode = 38 Or (e.KeyCode = 40 And Len(Trim(strNewValue)) > 0) Then
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or (e.KeyCode = Keys.Down And Len(Trim(strNewValue)) > 0) Then
                 If IsNumeric(strNewValue) Then
                     byeChange = 1
                     If Me.CurSelSpanID <= 0 Then
@@ -489,7 +489,7 @@ Partial Public Class WallControl
                     End If
 
                     'Ctrl+Up  Ctrl+ Down
-                    If e.KeyCode = 38 Then
+                    If e.KeyCode = Keys.Up Then
                         ' Only Up moves to another span; Down commits and Tabs on.
                         MoveNextEditSpan(e, Me.CurSelSpanID)
                     Else

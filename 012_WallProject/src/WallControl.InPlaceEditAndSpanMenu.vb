@@ -16,7 +16,7 @@ Partial Public Class WallControl
     ''' </summary>
     Private Sub txtEditWall_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEditWall.KeyDown
         '回车，保存数据，查询下一个编辑数据
-        If (CurEditType = CurSelEditType.DownAnchorLen Or CurEditType = CurSelEditType.TopAnchorLen) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
+        If (CurEditType = CurSelEditType.DownAnchorLen Or CurEditType = CurSelEditType.TopAnchorLen) And e.KeyCode = Keys.Enter And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
             ' Input that fails both checks falls through to the numeric block, which also rejects
             ' it, so nothing is saved.
             If IsNumeric(Trim(txtEditWall.Text)) Or blnCheckAnchorFormat(txtEditWall.Text) = True Then
@@ -48,7 +48,7 @@ Partial Public Class WallControl
 
 
         '回车，保存数据，查询下一个编辑数据
-        If (CurEditType = CurSelEditType.TopDaJieLen Or CurEditType = CurSelEditType.DownDaJieLen) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
+        If (CurEditType = CurSelEditType.TopDaJieLen Or CurEditType = CurSelEditType.DownDaJieLen) And e.KeyCode = Keys.Enter And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
             '输入格式有效性检查，可以是数字，也可以是  4*D  的字符串格式
             If IsNumeric(Trim(txtEditWall.Text)) Or blnCheckAnchorFormat(txtEditWall.Text) = True Then
                 byeChange = 1
@@ -88,7 +88,7 @@ Partial Public Class WallControl
 
 
         '回车，保存数据，查询下一个编辑数据
-        If IsNumeric(Trim(txtEditWall.Text)) And e.KeyCode = 13 And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
+        If IsNumeric(Trim(txtEditWall.Text)) And e.KeyCode = Keys.Enter And CurEditSpanID > 0 And CurEditSpanID <= iSpanNos Then
             ' Set to 1 whenever an Enter commits a value. It is never reset in this control.
             byeChange = 1
             '数据保存

@@ -11,7 +11,7 @@ Partial Public Class WallControl
         Try
             ' Key code 13 is Enter, so a field is committed only when Enter is pressed, not while
             ' typing.
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 byeChange = 1
                 Dim myTexBox As TextBox = CType(sender, TextBox)
                 ' A rejected bar code exits before any opening is changed, but byeChange has
@@ -84,7 +84,7 @@ Partial Public Class WallControl
         Dim mySteel As cls_SteelType
         Dim myTexBox As TextBox
         Try
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 byeChange = 1
                 myTexBox = CType(sender, TextBox)
                 Dim SteelLevel As String = myTexBox.Text.Trim.ToUpper
@@ -158,7 +158,7 @@ Partial Public Class WallControl
         Dim mySteel As cls_SteelType
         Dim myTexBox As TextBox
         Try
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 byeChange = 1
                 myTexBox = CType(sender, TextBox)
                 Dim strBound As String = myTexBox.Text.Trim.ToUpper
