@@ -292,13 +292,13 @@ Partial Public Class WallControl
         ' is selected.
         If ctlTabWall.SelectedIndex = 2 Then
             '画构件
-            clsWallInfor.DrawWallPlan(CLng(0), CLng(0), CLng(picWallPlan.Width), CLng(picWallPlan.Height), picWallPlan.CreateGraphics)
+            clsWallInfor.DrawWallPlan(0, 0, picWallPlan.Width, picWallPlan.Height, picWallPlan.CreateGraphics)
         End If
     End Sub
 
     Private Sub picWallPlan_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picWallPlan.Paint
         ' The whole plan is redrawn on every paint, scaled to the current picture box size.
-        clsWallInfor.DrawWallPlan(CLng(0), CLng(0), CLng(picWallPlan.Width), CLng(picWallPlan.Height), e.Graphics)
+        clsWallInfor.DrawWallPlan(0, 0, picWallPlan.Width, picWallPlan.Height, e.Graphics)
     End Sub
 
 
