@@ -134,7 +134,7 @@ Partial Public Class Frm_BrowseSect
                 ' The form is flagged as changed before the code is validated, so a rejected code
                 ' still sets beChange.
                 beChange = 1
-                Dim txtCode As TextBox = CType(CType(sender, TextBox), TextBox)
+                Dim txtCode As TextBox = CType(sender, TextBox)
                 If Me.ctlLengthwaysD9.blnCheckSteelCode(txtCode.Text.Trim) = False Then Exit Sub
                 ' The span data is written before the drawing is updated, and cfgSectLibClick runs
                 ' only after both.
@@ -147,94 +147,94 @@ Partial Public Class Frm_BrowseSect
                         ' The drawing takes its hook, grade and diameter from the specification
                         ' box of the same slot, not from the code just typed.
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD1.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD1.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD1.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD1.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD1.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD1.Refresh()
                         ' The code box is hidden once committed, and focus moves to the first
                         ' length field of the drawing.
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD1.GetLEditFocus(1)
                     Case 2
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD2.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD2.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD2.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD2.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD2.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD2.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD2.GetLEditFocus(1)
                     Case 3
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD3.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD3.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD3.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD3.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD3.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD3.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD3.GetLEditFocus(1)
                     Case 4
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD4.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD4.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD4.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD4.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD4.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD4.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD4.GetLEditFocus(1)
                     Case 5
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD5.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD5.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD5.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD5.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD5.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD5.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD5.GetLEditFocus(1)
                     Case 6
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD6.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD6.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD6.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD6.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD6.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD6.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD6.GetLEditFocus(1)
                     Case 7
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD7.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD7.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD7.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD7.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD7.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD7.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD7.GetLEditFocus(1)
                     Case 8
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD8.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD8.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD8.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD8.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD8.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD8.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD8.GetLEditFocus(1)
                     Case 9
                         Dim sngDia As Single
                         If Me.GetSteelGsDjZjDis(Me.txtLengthwaysSteelD9.Text.Trim, iHookNum, iGrade, sngDia, iNumber) = True Then
-                            Me.ctlLengthwaysD9.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
+                            Me.ctlLengthwaysD9.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, iHookNum, iGrade, sngDia)
                         Else
-                            Me.ctlLengthwaysD9.CSteel.SetSteelInfoData(CType(CType(sender, TextBox), TextBox).Text.Trim, 2, 1, 1, 18)
+                            Me.ctlLengthwaysD9.CSteel.SetSteelInfoData(CType(sender, TextBox).Text.Trim, 2, 1, 1, 18)
                         End If
                         Me.ctlLengthwaysD9.Refresh()
-                        CType(CType(sender, TextBox), TextBox).Hide()
+                        CType(sender, TextBox).Hide()
                         Me.ctlLengthwaysD9.GetLEditFocus(1)
                 End Select
                 ' Called last, after the bar has been stored and drawn.
@@ -254,7 +254,7 @@ Partial Public Class Frm_BrowseSect
                 Dim L1 As cls_SteelType
                 s = Val(Me.cfgSectLib.Rows(Me.cfgSectLib.Row).UserData)
                 beChange = 1
-                Dim txt1 As TextBox = CType(CType(sender, TextBox), TextBox)
+                Dim txt1 As TextBox = CType(sender, TextBox)
                 ' Upper-cased before checking and parsing.
                 Dim sCode As String = txt1.Text.Trim.ToUpper
                 Dim sngDia As Single
@@ -311,7 +311,7 @@ Partial Public Class Frm_BrowseSect
                 Dim L1 As cls_SteelType
                 s = Val(Me.cfgSectLib.Rows(Me.cfgSectLib.Row).UserData)
                 beChange = 1
-                Dim txt1 As TextBox = CType(CType(sender, TextBox), TextBox)
+                Dim txt1 As TextBox = CType(sender, TextBox)
                 Dim sCode As String = txt1.Text.Trim.ToUpper
                 Dim lngBound As Single
                 ' A blank box is treated as 0.
