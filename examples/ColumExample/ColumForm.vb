@@ -10,7 +10,7 @@ Public Class ColumForm
         Text = "ColumExample"
         Size = New Size(1100, 760)
         SteelProject.CForebearClass.CSteelLib.LoadRouW()
-        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(Application.StartupPath, "../../../../006_SteelProject/SteelLib") & "/")
+        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(Application.StartupPath, "SteelLib") & "/")
         Dim iNo As Integer
         For iNo = 1 To 3
             Colum.clsColumInfor.clsColumSpans.Add(iNo, NewStorey(iNo))

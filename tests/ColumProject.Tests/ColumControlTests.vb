@@ -74,7 +74,6 @@ Public Class ColumControlTests
 
     <Fact>
     Public Sub AddsAndCountsAStirrup()
-        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../006_SteelProject/SteelLib/"))
         ctl.SetSpanDataToDlg(2)
         KeyIn(ctl, "HK1NumTxt", "3,3009")
         Dim hook As cls_SteelHookType = Span(ctl, 2).clsHook(0)
@@ -87,7 +86,6 @@ Public Class ColumControlTests
 
     <Fact>
     Public Sub BrowsesTheStoreysSectionsFromTheFirstRow()
-        SteelProject.CForebearClass.CSteelLib.LoadSteelLib(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../006_SteelProject/SteelLib/"))
         For i As Integer = 1 To 3
             ctl.SetSpanDataToDlg(i)
             KeyIn(ctl, "HK1NumTxt", i & ",3009")
