@@ -256,7 +256,7 @@ Partial Public Class BeamClass
     Public Sub CountTopFuSteel()
         ' Adds one SteelClass to clsBeamSteel for each bar entry at each support. L1 is the main
         ' length, and L2 and L3 are the end legs.
-        Dim SpanNum As Integer, HasSpan As Integer = 1
+        Dim SpanNum As Integer, HasSpan As Integer = 1, StartSpan As Integer
         Dim SteelNum As Integer = 0, SteelGs As Integer
         Dim tmpBeamSpan As BeamSpanClass
         Dim NewSteel As SteelClass
@@ -279,6 +279,7 @@ Partial Public Class BeamClass
             ' starts connecting from span 1 itself.
             If tmpBeamSpan.iSpanID = 1 And Not BeamSpanClass.blnAXBSpan Then
                 If GetSteelTypeNum(tmpBeamSpan.sLTopSteel, arr) Then
+                    StartSpan = SpanNum
                     For Each tmpstr In arr   '拆分开集合里的不同负筋
                         If GetSteelGsDjZj(tmpstr, SteelNum, SteelGs, sngDiam) Then
                             NewSteel.iGrade = SteelGs
@@ -291,6 +292,7 @@ Partial Public Class BeamClass
                             lLenth2 = GetDaJieLen(sComWanGouLeng, SteelGs, sngDiam) '弯曲段
                             '搭接长度等于左端或右端之外多一个成角段
                             '判断此负筋连接几跨
+                            SpanNum = StartSpan
                             HasSpan = FindTSteelConnectSpan(SpanNum)  '当前塔头都连接到第'+str(HasSpan)+'跨，再判断每一跨塔头的具体长度
                             ' The bar sits over the left support only. Example: cut-off 1500 plus
                             ' support widths 200 + 200 less cover 25 gives 1875.
@@ -335,6 +337,7 @@ Partial Public Class BeamClass
                 ' A flagged first span uses its right top bar. The connection search starts at
                 ' span 2.
                 If GetSteelTypeNum(CType(clsBeamSpans.Item(SpanNum), BeamSpanClass).sRTopSteel, arr) Then
+                    StartSpan = SpanNum
                     For Each tmpstr In arr   '拆分开集合里的不同负筋
                         If GetSteelGsDjZj(tmpstr, SteelNum, SteelGs, sngDiam) Then
                             NewSteel.iGrade = SteelGs
@@ -345,6 +348,7 @@ Partial Public Class BeamClass
                             '第一长段L1
                             '第二长段L2
                             '判断此负筋连接几跨
+                            SpanNum = StartSpan
                             HasSpan = FindTSteelConnectSpan(SpanNum + 1)  '当前塔头都连接到第'+str(HasSpan)+'跨，再判断每一跨塔头的具体长度
                             ' L2 is span 1's section height less two covers.
                             lLenth2 = CType(clsBeamSpans.Item(1), BeamSpanClass).iXBSectHeight - 2 * byeComBaoHuCengDeep   '二长第二塔头中，小塔头截面尺寸为连接端尺寸；大塔头截面尺寸仍为原尺寸
@@ -385,6 +389,7 @@ Partial Public Class BeamClass
             '--------计算最后一塔头负筋-----------------
             If SpanNum < iBeamSpans Then   '先算出Beam除最后一跨外的负筋
                 If GetSteelTypeNum(CType(clsBeamSpans.Item(SpanNum), BeamSpanClass).sRTopSteel, arr) Then
+                    StartSpan = SpanNum
                     For Each tmpstr In arr   '拆分开集合里的不同负筋
                         If GetSteelGsDjZj(tmpstr, SteelNum, SteelGs, sngDiam) Then
                             NewSteel.iGrade = SteelGs
@@ -394,6 +399,7 @@ Partial Public Class BeamClass
                             NewSteel.iSteelType = 1 '1负筋
                             '第一长段L1
                             '第二长段L2
+                            SpanNum = StartSpan
                             HasSpan = FindTSteelConnectSpan(SpanNum + 1)  '当前塔头都连接到第'+str(HasSpan)+'跨，再判断每一跨塔头的具体长度
                             If HasSpan <= iBeamSpans Then   '如果不在最后一跨
                                 lLenth1 = GetSpanLength(SpanNum, False, HasSpan, False)
