@@ -172,7 +172,7 @@ Partial Public Class BeamClass
                         ' Height step between successive stirrups along a tapering cantilever. For
                         ' heights of 600 and 400 with iNum = 11, the step is 200 / 10 = 20. The
                         ' quotient is rounded when it is stored in an Integer.
-                        iTempHeiht = Math.Abs(BeamSpan.iSectHeight - BeamSpan.iXBSectHeight) / (iNum - 1)
+                        iTempHeiht = Math.Abs(BeamSpan.iSectHeight - BeamSpan.iXBSectHeight) / Math.Max(iNum - 1, 1)
 
                         For j = 0 To (BeamSpan.clsHook.Count - 1)
                             For k = 1 To iNum
@@ -308,7 +308,7 @@ Partial Public Class BeamClass
                         End If
                         ' L1 is the bottom flat: the secondary-beam width plus the added length on
                         ' each side.
-                        lL1 = GetDaJieLen(iComDiaoJinAddLen, iGrade, iDia) * 2 + BeamSpan.iLCiLiangW
+                        lL1 = iComDiaoJinAddLen * 2 + BeamSpan.iLCiLiangW
                         steel.lLs.Item("L1") = lL1
                         steel.lLs.Item("L2") = lL2
                         steel.lLs.Item("L3") = lL3
@@ -485,7 +485,7 @@ Partial Public Class BeamClass
                         End If
                     End If
                     If CType(clsBeamSpans(1), BeamSpanClass).sMBFullSteel.Length = 0 Xor CType(clsBeamSpans(BeamSpans), BeamSpanClass).sMBFullSteel.Length = 0 Then '端头有一个是悬臂 有通长筋
-                        If CType(clsBeamSpans(1), BeamSpanClass).sMTFullSteel.Length = 0 Then  '两端有一头有柱 另一头有悬臂
+                        If CType(clsBeamSpans(1), BeamSpanClass).sMBFullSteel.Length = 0 Then  '两端有一头有柱 另一头有悬臂
                             iTempLenth = GetSpanLength(1, False, BeamSpans, True) + GetDaJieLen(sComMAnchorSteelLen, iGrade, iDia) - (CType(clsBeamSpans(1), BeamSpanClass).iRRWidth + CType(clsBeamSpans(1), BeamSpanClass).iRLWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iRRWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iRLWidth)
                             If BeamSpanClass.blnZXBSpan = True Then
                                 iTempLenth = iTempLenth - byeComBaoHuCengDeep
@@ -500,7 +500,7 @@ Partial Public Class BeamClass
                             End If
                         End If
                         If CType(clsBeamSpans(BeamSpans), BeamSpanClass).sMBFullSteel.Length = 0 Then
-                            iTempLenth = GetSpanLength(1, True, BeamSpans, False) + 2 * GetDaJieLen(sComMAnchorSteelLen, iGrade, iDia) - (CType(clsBeamSpans(1), BeamSpanClass).iLLWidth + CType(clsBeamSpans(1), BeamSpanClass).iLRWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iLLWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iLRWidth)
+                            iTempLenth = GetSpanLength(1, True, BeamSpans, False) + GetDaJieLen(sComMAnchorSteelLen, iGrade, iDia) - (CType(clsBeamSpans(1), BeamSpanClass).iLLWidth + CType(clsBeamSpans(1), BeamSpanClass).iLRWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iLLWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iLRWidth)
                             If BeamSpanClass.blnAXBSpan = True Then
                                 iTempLenth = iTempLenth - byeComBaoHuCengDeep
                             Else
