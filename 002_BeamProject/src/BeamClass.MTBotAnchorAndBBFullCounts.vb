@@ -72,6 +72,7 @@ Partial Public Class BeamClass
 									End If
 								Else
 									If BeamSpanClass.blnZXBSpan = False Then
+										KJBWGLR = CType(clsBeamSpans(BeamSpans), BeamSpanClass).iRLWidth + CType(clsBeamSpans(BeamSpans), BeamSpanClass).iRRWidth - byeComBaoHuCengDeep
 										If VB.StrComp(sClass.Trim, "框支梁") = 0 Then
 											MTSpan5 = MTSpan5 + KJBWGLR - 2 * byeComBaoHuCengDeep
 										Else
@@ -304,7 +305,7 @@ Partial Public Class BeamClass
                                 aMTSteel.lLs("L1") = BotSpan4
                                 aMTSteel.sSteelCode = "0001"
                             Else
-                                BotSpan4 = BotSpan4 + GetDaJieLen(sComBMaoGuLen, SteelGrade, SteelDiameter)
+                                BotSpan4 = BotSpan4 + IIf(BotSpanLR > ZJ, BotSpanLR - byeComBaoHuCengDeep, ZJ)
                                 aMTSteel.lLs("L1") = BotSpan4
                                 aMTSteel.sSteelCode = "0001"
                             End If
