@@ -163,8 +163,8 @@ Partial Public Class BeamClass
                     If BeamSpanClass.blnAXBSpan And BeamSpanClass.blnZXBSpan Then
                         '满通长筋 梁顶筋 1 跨内段+1跨 悬臂长度 + n跨悬臂段长度
                         L1 = GetSpanLength(1, False, BeamSpans, False)
-                        L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lRBDuanDianLenght
-                        L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lLBDuanDianLenght
+                        L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lLBDuanDianLenght
+                        L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lRBDuanDianLenght
                         objSteel.lLs("L1") = L1
                         objSteel.sSteelCode = "0001"
                     End If
