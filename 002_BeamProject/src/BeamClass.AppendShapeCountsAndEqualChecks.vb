@@ -25,10 +25,9 @@ Partial Public Class BeamClass
             '钢筋在结束跨且到头, 为右边支座宽-保护层
             lLenL3 = CType(clsBeamSpans(iBeamSpans), BeamSpanClass).iRLWidth + CType(clsBeamSpans(iBeamSpans), BeamSpanClass).iRRWidth - byeComBaoHuCengDeep
         End If
-        ' This test runs after the one above and overwrites its value whenever iStartSpanID is
-        ' below iBeamSpans. The right-support length therefore survives only for a bar that starts
-        ' in the last span and reaches its end. If neither test matches, lLenL3 stays 0.
-        If (clsAppSteel.iEndSpanID = iBeamSpans And clsAppSteel.blnEndSpan = False) Or clsAppSteel.iStartSpanID < iBeamSpans Then
+        ' This condition excludes the one above, so the right-support length is kept for any bar
+        ' that reaches the end of the last span. If neither test matches, lLenL3 stays 0.
+        If (clsAppSteel.iEndSpanID = iBeamSpans And clsAppSteel.blnEndSpan = False) Or clsAppSteel.iEndSpanID < iBeamSpans Then
             '钢筋在结束跨不到头的情况
             lLenL3 = GetDaJieLen(sComInsertLen, clsAppSteel.iGrade, clsAppSteel.sngDiameter)
         End If
