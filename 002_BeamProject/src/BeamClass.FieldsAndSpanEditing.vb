@@ -98,6 +98,7 @@ Partial Public Class BeamClass
                 Dim iDelEnd As Integer = delstart + delnum - 1
                 ' The end of the range is clamped to the last span.
                 If iDelEnd >= iBeamSpans Then iDelEnd = iBeamSpans
+                delnum = iDelEnd - delstart + 1
                 ' Deleting from span 1 while more than one span remains clears blnAXBSpan.
                 ' Deleting through the last span clears blnZXBSpan.
                 If delstart = 1 And iBeamSpans - delnum > 1 Then
@@ -167,7 +168,11 @@ Partial Public Class BeamClass
             ' blnAXBSpan is extended by hand below: span 1 is copied, its right side becomes the
             ' new span's left side, and the new right side is cleared.
             If Not BeamSpanClass.blnAXBSpan Or iBeamSpans >= 2 Then
-                If AddSpans(iBeamSpans, 1) Then CType(clsBeamSpans(iBeamSpans), BeamSpanClass).iXBSectHeight = 200
+                If AddSpans(iBeamSpans, 1) Then
+                    CType(clsBeamSpans(iBeamSpans), BeamSpanClass).iXBSectHeight = 200
+                    BeamSpanClass.blnZXBSpan = True
+                    AddRightXBSpan = True
+                End If
             Else
                 Dim clsSpan As New BeamSpanClass
                 CopySpan(clsSpan, 1)
@@ -190,6 +195,8 @@ Partial Public Class BeamClass
                 CType(clsBeamSpans(iBeamSpans), BeamSpanClass).sRBotSteel = ""
                 CType(clsBeamSpans(iBeamSpans), BeamSpanClass).iXBSectHeight = 200
                 clsSpan = Nothing
+                BeamSpanClass.blnZXBSpan = True
+                AddRightXBSpan = True
             End If
         End If
     End Function
@@ -201,7 +208,11 @@ Partial Public Class BeamClass
         Else
             ' AddSpans(1, 1) puts the copy at position 2, so the height set here lands on span 1,
             ' the span that was first before the call.
-            If AddSpans(1, 1) Then CType(clsBeamSpans(1), BeamSpanClass).iXBSectHeight = 200
+            If AddSpans(1, 1) Then
+                CType(clsBeamSpans(1), BeamSpanClass).iXBSectHeight = 200
+                BeamSpanClass.blnAXBSpan = True
+                AddLeftXBSpan = True
+            End If
         End If
     End Function
 
