@@ -58,7 +58,7 @@ Partial Public Class BeamControl
         Dim sGrade As String
         ' Only the first character decides the grade. A leading digit, as in a count-first string
         ' like "2B20", yields 0 instead of calling GetGradeInteger.
-        sGrade = Mid(sHookType, 1, 1)
+        sGrade = Mid(Trim(sHookType), 1, 1)
         If IsNumeric(sGrade) Then
             Return 0
         Else
@@ -66,7 +66,7 @@ Partial Public Class BeamControl
         End If
     End Function
     Public Function GetHookDiameter(ByVal sHookType As String) As Single
-        sHookType.Trim()
+        sHookType = sHookType.Trim()
         Dim sDiameter As String
         Dim iStart As Integer
         iStart = InStr(sHookType, "-")
@@ -229,8 +229,8 @@ ByVal e As System.EventArgs) Handles MenuItem3.Click
         Refurbish()
     End Sub
     Public Sub reduce()
-        ' A scale of exactly 0 is reset to 1. Any other value drops by 0.1, e.g. 1.0 becomes 0.9.
-        If clsBeamInfor.sngDrawScale = 0 Then
+        ' A scale that rounds to 0 or below is reset to 1. Any other value drops by 0.1, e.g. 1.0 becomes 0.9.
+        If Math.Round(clsBeamInfor.sngDrawScale, 1) <= 0 Then
             clsBeamInfor.sngDrawScale = 1
         Else
             clsBeamInfor.sngDrawScale = clsBeamInfor.sngDrawScale - 0.1
@@ -638,7 +638,7 @@ ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim clsAppend As New AppendSteelClass
         Try
             ' Nothing is added when the picked control carries an empty steel code. Any exception
-            ' is swallowed as well.
+            ' is shown in a message box.
             If ctlSteelSelAppend1.CSteel.SteelsCode.Length > 0 Then
                 clsAppend.sSteelCode = ctlSteelSelAppend1.CSteel.SteelsCode
                 ' These defaults match the "2B20" hint: two bars, grade 2, diameter 20, running
@@ -653,6 +653,7 @@ ByVal e As System.EventArgs) Handles MenuItem3.Click
                 clsAppend.blnEndSpan = True
                 clsAppend.sSteelName = "附加筋"
                 clsBeamInfor.clsAppendSteel.Add(clsAppend)
+                byeChange = 1
                 ' Index Count - 1 is taken as the entry just added, so CountAppendSteel works on
                 ' that entry only.
                 clsBeamInfor.CountAppendSteel(CType(clsBeamInfor.clsAppendSteel(clsBeamInfor.clsAppendSteel.Count - 1), AppendSteelClass))
@@ -663,6 +664,7 @@ ByVal e As System.EventArgs) Handles MenuItem3.Click
                 byeChange = 1
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 End Class
