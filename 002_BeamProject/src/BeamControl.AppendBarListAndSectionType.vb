@@ -197,6 +197,7 @@ Partial Public Class BeamControl
             '取消的话，重新设置表格
             Me.SetHookInFor(CurSelSpanID, 1)
         End If
+        frmSelSectLib.Dispose()
     End Sub
 
 #Region "计算主筋"
