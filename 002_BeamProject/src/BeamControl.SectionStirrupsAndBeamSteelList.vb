@@ -238,6 +238,7 @@ Partial Public Class BeamControl
             If .beChange = 1 Then
                 Me.byeChange = 1
             End If
+            .Dispose()
         End With
         Refurbish()
     End Sub
