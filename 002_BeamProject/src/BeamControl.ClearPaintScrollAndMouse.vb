@@ -31,7 +31,7 @@ Partial Public Class BeamControl
         If blnMove Then
             If e.Delta > 0 Then
                 clsBeamInfor.sngDrawScale += 0.1
-            Else
+            ElseIf clsBeamInfor.sngDrawScale - 0.1 >= 0.1 Then
                 clsBeamInfor.sngDrawScale -= 0.1
             End If
             DrawBeamPic()
