@@ -145,7 +145,10 @@ Partial Public Class BeamControl
         ' The picture is drawn at the origin minus the scroll offsets. The returned extent sets
         ' the scroll ranges, with 10 and 100 of padding. Drawing on CreateGraphics is not kept, so
         ' anything that repaints the control draws over it.
-        Dim pntMax As Point = clsBeamInfor.DrawBeamPic(sngX - HScrollBar1.Value, sngY - VScrollBar1.Value, Me.CreateGraphics)
+        Dim pntMax As Point
+        Using g As System.Drawing.Graphics = Me.CreateGraphics
+            pntMax = clsBeamInfor.DrawBeamPic(sngX - HScrollBar1.Value, sngY - VScrollBar1.Value, g)
+        End Using
         HScrollBar1.Maximum = pntMax.X + 10     '设置水平集聚窗口的最大数值
         VScrollBar1.Maximum = pntMax.Y + 100     '设置垂直集聚窗口的最大数值
         ' 0 means no single span is selected. The Count check skips positioning when the selected
@@ -170,7 +173,10 @@ Partial Public Class BeamControl
     Private Sub DrawBeamPic(ByVal blnSetBar As Boolean)
         Dim lngLwdX As Long = 20
         Dim lngLwdY As Long = 50
-        Dim pntMax As Point = clsBeamInfor.DrawBeamPic(sngX - HScrollBar1.Value, sngY - VScrollBar1.Value, Me.CreateGraphics)
+        Dim pntMax As Point
+        Using g As System.Drawing.Graphics = Me.CreateGraphics
+            pntMax = clsBeamInfor.DrawBeamPic(sngX - HScrollBar1.Value, sngY - VScrollBar1.Value, g)
+        End Using
         If blnSetBar Then     '设置是否调整水平集聚窗口和垂直集聚窗口
             HScrollBar1.Maximum = pntMax.X + 10     '设置水平集聚窗口的最大数值
             VScrollBar1.Maximum = pntMax.Y + 100     '设置垂直集聚窗口的最大数值
