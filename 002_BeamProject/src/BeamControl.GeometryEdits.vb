@@ -69,9 +69,9 @@ Partial Public Class BeamControl
         ' true anyway, since blank text was replaced by "0".
         If e.KeyCode = System.Windows.Forms.Keys.Return Or e.KeyCode = System.Windows.Forms.Keys.Up Or e.KeyCode = System.Windows.Forms.Keys.Down And Len(Trim(strSectH)) > 0 Then
             ' IsNumeric also accepts decimals, and CInt rounds half to even: "250.5" stores 250
-            ' and "251.5" stores 252. A number beyond Integer range passes IsNumeric but makes
-            ' CInt raise OverflowException, which this handler does not catch.
-            If IsNumeric(Trim(strSectH)) Then
+            ' and "251.5" stores 252. A number that would round beyond Integer range is
+            ' rejected like any other bad entry.
+            If IsNumeric(Trim(strSectH)) AndAlso Math.Round(CDbl(Trim(strSectH))) >= Integer.MinValue AndAlso Math.Round(CDbl(Trim(strSectH))) <= Integer.MaxValue Then
                 'changed
                 byeChange = 1
                 If CurSelSpanID = 0 Then
@@ -452,7 +452,7 @@ Partial Public Class BeamControl
             strLTDuanDianLen = "0"
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Return Or e.KeyCode = System.Windows.Forms.Keys.Up Or e.KeyCode = System.Windows.Forms.Keys.Down And Len(Trim(strLTDuanDianLen)) > 0 Then
-            If IsNumeric(Trim(strLTDuanDianLen)) Then
+            If IsNumeric(Trim(strLTDuanDianLen)) AndAlso CDbl(Trim(strLTDuanDianLen)) >= Integer.MinValue AndAlso CDbl(Trim(strLTDuanDianLen)) <= Integer.MaxValue Then
                 'changed
                 byeChange = 1
 
