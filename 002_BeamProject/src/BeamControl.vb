@@ -12,8 +12,7 @@ Partial Public Class BeamControl
         MyBase.New()
 
         ' Any exception from designer setup or from linking the hook library is caught and
-        ' discarded, so the constructor always returns. If it fails, later controls and the
-        ' CtlCompEdit link may be left unset with nothing reported to the caller.
+        ' rethrown, so a control that failed to initialize is never returned to the caller.
         Try
             'This call is required by the Windows Form Designer.
             InitializeComponent()
@@ -22,7 +21,7 @@ Partial Public Class BeamControl
             ' initializers right after MyBase.New and before the rest of the constructor body.
             clsHookLib.SetCtlCompEdit(CtlCompEdit)
         Catch ex As Exception
-
+            Throw
         End Try
 
 
