@@ -40,13 +40,14 @@ Public Class Frm_BrowseSect
                     ceshiImage = New System.Drawing.Bitmap(CtlCompEdit.Width \ 2, CtlCompEdit.Height)
                     ceshiImageGraph = System.Drawing.Graphics.FromImage(ceshiImage)
                     sCfgPaht = Application.StartupPath & "\CompLib\" & sHkLib & "_7.CLIB"
-                    If GetCompLibData(sCfgPaht) = False Then Exit Sub
+                    If GetCompLibData(sCfgPaht) = False Then sectimageGraph.Dispose() : ceshiImageGraph.Dispose() : ceshiImage.Dispose() : sectImage.Dispose() : Continue For
                     SetDynamicArrayData(CType(clsBeamInfor.clsBeamSpans(iSpanNo), BeamSpanClass).arrDyData)
                     ClassGraphics.ClassGraphics.CShared.DrawAll(ceshiImageGraph)
                     Row = cfgSectLib.Rows.Add() : [lib] = New clsSectNameInif
                     sectimageGraph.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
                     sectimageGraph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
                     sectimageGraph.DrawImage(ceshiImage, New Rectangle(0, 0, cfgCellW, cfgCellH), New Rectangle(0, 0, ceshiImage.Width, ceshiImage.Height), GraphicsUnit.Pixel)
+                    sectimageGraph.Dispose() : ceshiImageGraph.Dispose() : ceshiImage.Dispose()
                     [lib].image = sectImage : [lib].sName = Row.Index : [lib].sFilePath = iSpanNo : arrSectLib.Add([lib]) : [lib] = Nothing
                     cfgSectLib.Rows(Row.Index).Height = cfgCellH : cfgSectLib.Cols(0).Width = cfgCellW : cfgSectLib.Rows(Row.Index).UserData = iSpanNo
                     Row = cfgSectLib.Rows.Add()
@@ -67,6 +68,7 @@ Public Class Frm_BrowseSect
             Next
             cfgSectLibClick()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "错误")
         End Try
     End Sub
     Public Function ClearDynamicArrayData()
@@ -106,12 +108,11 @@ Public Class Frm_BrowseSect
         Try
             If sCompPath Is Nothing Then Return False
             If Dir(sCompPath) = "" Then Return False
-            Dim fs As IO.FileStream
-            fs = IO.File.OpenRead(sCompPath)
-            fs.Seek(0, IO.SeekOrigin.Begin)
-            Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            FileLib = CType(bf.Deserialize(fs), ArrayList)
-            fs.Close()
+            Using fs As IO.FileStream = IO.File.OpenRead(sCompPath)
+                fs.Seek(0, IO.SeekOrigin.Begin)
+                Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                FileLib = CType(bf.Deserialize(fs), ArrayList)
+            End Using
             ClassGraphics.ClassGraphics.CShared.NormalElements.Clear()
             ClassGraphics.ClassGraphics.CShared.blnDrawState = True
             Dim i As Integer, value As Object
