@@ -521,6 +521,7 @@ Public Class cls_CountPara
             Else
                 VBar.Maximum = 1
             End If
+            VBar.Minimum = 1
             VBar.Value = 1
             VBar.SmallChange = 1
             ' With LargeChange 1 the user can scroll to Maximum itself. A larger value would make
@@ -545,6 +546,7 @@ Public Class cls_CountPara
         Else
             VBar.Maximum = 1
         End If
+        VBar.Minimum = 1
         VBar.Value = 1
         VBar.SmallChange = 1
         VBar.LargeChange = 1
@@ -592,7 +594,7 @@ Public Class cls_CountPara
         Else
             sRef = Mid(sDirFile, i + 1, sDirFile.Length - i)
             Dim i1 As Integer = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-            If i1 <= 0 Then Return sRef
+            If i1 <= i Then Return sRef
             Return Mid(sDirFile, i + 1, i1 - i - 1)
         End If
     End Function
