@@ -69,7 +69,7 @@ Public Class cls_HookLib
         Else
             sRef = Mid(sDirFile, i + 1, sDirFile.Length - i)
             Dim i1 As Integer = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-            If i1 <= 0 Then Return sRef
+            If i1 <= i Then Return sRef
             Return Mid(sDirFile, i + 1, i1 - i - 1)
         End If
     End Function
