@@ -82,7 +82,7 @@ Partial Public Class ColumControl
     Public Function GetHookDiameter(ByVal sHookType As String) As Single
         Dim ilen As Integer
         Dim sDia As String
-        sHookType.Trim()
+        sHookType = sHookType.Trim()
         ilen = InStr(sHookType, "-")
         If ilen > 0 Then
             sDia = Mid(sHookType, 2, ilen - 2)
