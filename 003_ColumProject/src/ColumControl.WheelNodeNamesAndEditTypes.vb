@@ -17,7 +17,9 @@ Partial Public Class ColumControl
                 ' Each event changes the scale by 0.1, whatever the size of e.Delta.
                 clsColumInfor.sngDrawScale += 0.1
             Else
-                clsColumInfor.sngDrawScale -= 0.1
+                If clsColumInfor.sngDrawScale > 0.15 Then
+                    clsColumInfor.sngDrawScale -= 0.1
+                End If
             End If
             DrawColumPic()
             Cursor = Cursors.Hand
