@@ -64,7 +64,9 @@ Partial Public Class ColumControl
             ' The drawing origin is the pan offset minus the scroll position, so raising a
             ' scrollbar value shifts the drawing left or up. Drawing goes to a Graphics from
             ' CreateGraphics rather than one passed in by a paint event.
-            DrawPos = clsColumInfor.DrawColumPic((sngX - HScrollBar1.Value), (sngY - VScrollBar1.Value), CreateGraphics)
+            Using g As System.Drawing.Graphics = CreateGraphics()
+                DrawPos = clsColumInfor.DrawColumPic((sngX - HScrollBar1.Value), (sngY - VScrollBar1.Value), g)
+            End Using
             ' Scroll ranges follow the extent returned by the draw, plus a margin of 10
             ' horizontally and 100 vertically. An extent of 800 by 600 gives maxima of 810 and
             ' 700, and a non-positive extent gives 1.
@@ -92,7 +94,9 @@ Partial Public Class ColumControl
         lH = 10
         '计算跨个数与柱腿长度,进行图像大小的计算
         Try
-            DrawPos = clsColumInfor.DrawColumPic((sngX - HScrollBar1.Value), (sngY - VScrollBar1.Value), CreateGraphics)
+            Using g As System.Drawing.Graphics = CreateGraphics()
+                DrawPos = clsColumInfor.DrawColumPic((sngX - HScrollBar1.Value), (sngY - VScrollBar1.Value), g)
+            End Using
             If blnSetBar Then
                 HScrollBar1.Maximum = IIf(DrawPos.X > 0, DrawPos.X + 10, 1)
                 VScrollBar1.Maximum = IIf(DrawPos.Y > 0, DrawPos.Y + 100, 1)
