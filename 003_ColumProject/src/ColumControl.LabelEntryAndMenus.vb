@@ -12,7 +12,7 @@ Partial Public Class ColumControl
         If clsColumInfor.sngDrawScale = 0 Then
             clsColumInfor.sngDrawScale = 1
         Else
-            clsColumInfor.sngDrawScale = clsColumInfor.sngDrawScale - 0.1
+            clsColumInfor.sngDrawScale = CSng(Round(clsColumInfor.sngDrawScale - 0.1, 1))
         End If
         ' The selected span's data is reloaded before the redraw, so the dialog and the picture
         ' show the same span.
@@ -110,7 +110,7 @@ Partial Public Class ColumControl
                 Case CurSelEditType.TopBoardDeep
                     CType(clsColumInfor.clsColumSpans(CurEditSpanID), cls_ColumSpan).lTopBoardH = Trim(txtEditColum.Text)
                     If CurEditSpanID < cls_ParentColum.iSpanNos Then _
-                        CType(clsColumInfor.clsColumSpans(CurEditSpanID + 1), cls_ColumSpan).lTopBoardH = Trim(txtEditColum.Text)
+                        CType(clsColumInfor.clsColumSpans(CurEditSpanID + 1), cls_ColumSpan).lDownBoardH = Trim(txtEditColum.Text)
                     If FindNextEditData() = True Then MovetxtEditColum()
                 Case CurSelEditType.DownAppHookNum
                     ' Val reads the leading number of the text, so "3.5" stores whatever the
