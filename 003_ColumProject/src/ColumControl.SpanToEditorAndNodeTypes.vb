@@ -284,7 +284,7 @@ Partial Public Class ColumControl
                 txtADuanSteel.Enabled = False
             End If
 
-            txtBDuanSteel.Text = CType(clsColumInfor.clsColumSpans.Item(i), cls_ColumSpan).sBDuanSteel
+            If txtBDuanSteel.Enabled Then txtBDuanSteel.Text = CType(clsColumInfor.clsColumSpans.Item(i), cls_ColumSpan).sBDuanSteel
             ' This marks the storey for highlighting in the drawing. The flag is cleared when
             ' another storey is selected.
             CType(clsColumInfor.clsColumSpans.Item(i), cls_ColumSpan).blnSelColumSpan = True
