@@ -8,7 +8,7 @@ Partial Public Class ColumControl
 	Private Sub txtDownDaJieDis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDownDaJieDis.KeyDown
 		Dim I
 		Dim strTemp = txtDownDaJieDis.Text.Trim()
-		' Any exception ends the handler with no message. Spans already written by the loop keep
+		' Any exception ends the handler with a message. Spans already written by the loop keep
 		' their new values.
 		Try
 			If Len(Trim(txtDownDaJieDis.Text)) = 0 Then
@@ -51,6 +51,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -96,6 +97,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -129,6 +131,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -161,6 +164,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -194,6 +198,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -227,6 +232,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -263,6 +269,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -299,6 +306,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -335,6 +343,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -371,6 +380,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -407,6 +417,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
@@ -443,6 +454,7 @@ Partial Public Class ColumControl
 				End If
 			End If
 		Catch exp As Exception
+			MsgBox(exp.Message, MsgBoxStyle.Exclamation)
 
 		End Try
 	End Sub
