@@ -13,7 +13,20 @@ Partial Public Class ColumControl
             byeChange = 1
             ' Needs a code on screen and a real index. An empty slot has ID -1.
             If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then
-                CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(CurShowHookID2)
+                If CurSelSpanID > 0 Then
+                    CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(CurShowHookID2)
+                Else
+                    Dim clsTmpBarType As cls_Steel = DirectCast(clsColumInfor.ArrHookEqual(CurShowHookID2), cls_Steel)
+                    Dim KeySpan As Object, Key1 As Integer
+                    For Each KeySpan In clsColumInfor.clsColumSpans.Keys
+                        For Key1 = 1 To CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.Count
+                            If clsTmpBarType.blnCompSteelEqual(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key1 - 1)) Then
+                                CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.RemoveAt(Key1 - 1)
+                                Exit For
+                            End If
+                        Next
+                    Next
+                End If
                 ' SetHookVBar must run first: it clamps HookVBar.Value to the shorter list, and
                 ' SetHookInFor then reads that value.
                 SetHookVBar(CurSelSpanID)
