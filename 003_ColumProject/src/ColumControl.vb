@@ -160,9 +160,9 @@ Partial Public Class ColumControl
     Public Sub New()
         MyBase.New()
 
-        ' Any exception from InitializeComponent or SetCtlCompEdit is caught and dropped here, so
-        ' the constructor still returns. Later members may then find some WithEvents controls
-        ' still Nothing, and the hook library may have no editor.
+        ' Any exception from InitializeComponent or SetCtlCompEdit is caught and thrown again here,
+        ' so the constructor does not return a control with some WithEvents controls still
+        ' Nothing or a hook library with no editor.
         Try
             'This call is required by the Windows Form Designer.
             InitializeComponent()
@@ -173,6 +173,7 @@ Partial Public Class ColumControl
 
             'Add any initialization after the InitializeComponent() call
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
