@@ -51,6 +51,9 @@ Partial Public Class FrmSelHookLib
             VScrollBar1.Value = 1
             bmp.Dispose()
         Catch ex As Exception
+        Finally
+            g.Dispose()
+            bmp.Dispose()
         End Try
     End Sub
 
@@ -86,6 +89,9 @@ Partial Public Class FrmSelHookLib
             g.Dispose()
             g = Nothing
         Catch ex As Exception
+        Finally
+            If g IsNot Nothing Then g.Dispose()
+            If bmp IsNot Nothing Then bmp.Dispose()
         End Try
     End Sub
 
@@ -95,6 +101,10 @@ Partial Public Class FrmSelHookLib
         Dim iIndex As Integer
         Dim strImagePath As String
         If VBar <= 0 Then VBar = 1
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+        If PictureBox3.Image IsNot Nothing Then PictureBox3.Image.Dispose()
+        If PictureBox4.Image IsNot Nothing Then PictureBox4.Image.Dispose()
         PictureBox1.Image = Nothing
         PictureBox2.Image = Nothing
         PictureBox3.Image = Nothing
@@ -118,25 +128,31 @@ Partial Public Class FrmSelHookLib
                 strImagePath = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\SteelBmp\" & arrHookLib(Index - 1) & "_7.bmp"
                 Select Case Index
                     Case iIndex
-                        PictureBox1.Image = Image.FromFile(strImagePath)
+                        PictureBox1.Image = LoadImageCopy(strImagePath)
                         PictureBox1.Tag = arrHookLib(Index - 1)
                         Label1.Text = PictureBox1.Tag
                     Case iIndex + 1
-                        PictureBox2.Image = Image.FromFile(strImagePath)
+                        PictureBox2.Image = LoadImageCopy(strImagePath)
                         PictureBox2.Tag = arrHookLib(Index - 1)
                         Label2.Text = PictureBox2.Tag
                     Case iIndex + 2
-                        PictureBox3.Image = Image.FromFile(strImagePath)
+                        PictureBox3.Image = LoadImageCopy(strImagePath)
                         PictureBox3.Tag = arrHookLib(Index - 1)
                         Label3.Text = PictureBox3.Tag
                     Case iIndex + 3
-                        PictureBox4.Image = Image.FromFile(strImagePath)
+                        PictureBox4.Image = LoadImageCopy(strImagePath)
                         PictureBox4.Tag = arrHookLib(Index - 1)
                         Label4.Text = PictureBox4.Tag
                 End Select
             End If
         Next
     End Sub
+
+    Private Function LoadImageCopy(ByVal sPath As String) As Image
+        Using img As Image = Image.FromFile(sPath)
+            Return New Bitmap(img)
+        End Using
+    End Function
 
     Private Function GetHookLibName() As Integer
         Dim sourceDir As New System.IO.DirectoryInfo(GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib")
@@ -198,11 +214,14 @@ Partial Public Class FrmSelHookLib
             If Dir(sCompPath) = "" Then Exit Function
             '打开一个外部文件进行二进制反序列化
             Dim fs As FileStream = File.OpenRead(sCompPath)
-            fs.Seek(0, SeekOrigin.Begin)
+            Try
+                fs.Seek(0, SeekOrigin.Begin)
 
-            Dim bf As BinaryFormatter = New BinaryFormatter
-            arr = bf.Deserialize(fs)
-            fs.Close()
+                Dim bf As BinaryFormatter = New BinaryFormatter
+                arr = bf.Deserialize(fs)
+            Finally
+                fs.Close()
+            End Try
 
             Dim Index As Integer = 0
             Dim Index2 As Integer
@@ -316,7 +335,7 @@ Partial Public Class FrmSelHookLib
             Dim strFileName As String
             strFileName = Mid(sDirFile, Index + 1, sDirFile.Length - Index)
             Index2 = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-            If Index2 <= 0 Then
+            If Index2 <= Index Then
                 GetDirOrFile = strFileName
                 Exit Function
             Else
