@@ -51,7 +51,13 @@ Partial Public Class Frm_BrowseSect
                     imgEdit = New Bitmap(CtlCompEdit.Width \ 2, CtlCompEdit.Height)
                     grapEdit = Graphics.FromImage(imgEdit)
                     sCompPath = Application.StartupPath & "\CompLib\" & sHookName & "_7.CLIB"
-                    If GetCompLibData(sCompPath) = 0 Then Exit Sub
+                    If GetCompLibData(sCompPath) = 0 Then
+                        graph.Dispose()
+                        grapEdit.Dispose()
+                        imgEdit.Dispose()
+                        imgSection.Dispose()
+                        Continue For
+                    End If
                     SetDynamicArrayData(clsColumInfor.clsColumSpans(intPos).arrDyData)
                     CShared.DrawAll(grapEdit)
                     irow = cfgSectLib.Rows.Add
@@ -59,6 +65,9 @@ Partial Public Class Frm_BrowseSect
                     graph.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
                     graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
                     graph.DrawImage(imgEdit, New Rectangle(0, 0, cfgCellW, cfgCellH), New Rectangle(0, 0, imgEdit.Width, imgEdit.Height), GraphicsUnit.Pixel)
+                    graph.Dispose()
+                    grapEdit.Dispose()
+                    imgEdit.Dispose()
                     clsNameInfor.image = imgSection
                     clsNameInfor.sName = irow.Index
                     clsNameInfor.sFilePath = intPos
@@ -189,6 +198,7 @@ Partial Public Class Frm_BrowseSect
             Next
             Return 1
         Catch ex As Exception
+            If s IsNot Nothing Then s.Close()
             MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", MsgBoxStyle.Critical, "错误")
             Return 0
         End Try
