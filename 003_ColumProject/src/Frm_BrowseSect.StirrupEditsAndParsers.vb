@@ -215,11 +215,12 @@ Partial Public Class Frm_BrowseSect
             If clsColumInfor.clsColumSpans(lngCurSpan).clsHook.Count < iIndex Then Exit Sub
             With clsColumInfor.clsColumSpans(lngCurSpan).clsHook(iIndex - 1)
                 ' Grade and diameter overwrite the stored value only when the parse gives a
-                ' positive number, so a part left out keeps its old value.
+                ' positive number, so a part left out keeps its old value. The spacings change
+                ' only with a "-" spacing; "A8-100" then clears the "/" one.
                 If GetHookGrade(strTemp) > 0 Then .iGrade = GetHookGrade(strTemp)
                 If GetHookDiameter(strTemp) > 0 Then .sngDiameter = GetHookDiameter(strTemp)
-                If GetHookJMDis(strTemp) >= 0 Then .iJMDis = GetHookJMDis(strTemp)
-                If GetHookDis(strTemp) >= 0 Then .iDis = GetHookDis(strTemp)
+                If GetHookJMDis(strTemp) > 0 Then .iJMDis = GetHookJMDis(strTemp)
+                If GetHookJMDis(strTemp) > 0 Then .iDis = GetHookDis(strTemp)
             End With
         End If
 
@@ -323,22 +324,23 @@ Partial Public Class Frm_BrowseSect
     End Function
 
     ''' <summary>
-    ''' Expects a one-character grade prefix, with the diameter running from the second character up
+    ''' Takes an optional one-character grade prefix, with the diameter running from after it up
     ''' to "-": "A8-100/200" gives 8, and "A8" gives 8. Anything non-numeric there gives 0.
     ''' </summary>
     Function GetHookDiameter(ByVal sHookType As String) As Single
         Dim i As Integer
         Dim strTemp As String
-        sHookType.Trim()
+        sHookType = sHookType.Trim()
+        Dim iStart As Integer = If(IsNumeric(Mid(sHookType, 1, 1)), 1, 2)
         i = InStr(sHookType, "-")
         If i > 0 Then
-            strTemp = Mid(sHookType, 2, i - 2)
+            strTemp = Mid(sHookType, iStart, i - iStart)
             If IsNumeric(strTemp) Then
                 Return CSng(strTemp)
             End If
             Return 0
         End If
-        strTemp = Mid(sHookType, 2, sHookType.Length - 1)
+        strTemp = Mid(sHookType, iStart, sHookType.Length - iStart + 1)
         If IsNumeric(strTemp) Then
             Return CSng(strTemp)
         End If
