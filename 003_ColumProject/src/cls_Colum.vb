@@ -413,9 +413,9 @@ Public Class cls_Colum
                         End If
                         ' A fresh cls_Steel is created after each Add because the list keeps
                         ' the reference; reusing one object would make every entry the same
-                        ' instance. The entry is added even when the node-type test fails, and
-                        ' then its fields are left unset.
-                        clsColumSteel.Add(sSteel)
+                        ' instance. The entry is added only when both node types are 1, so
+                        ' its fields are always set.
+                        If s.iTopNodeType = 1 And s.iDownNodeType = 1 Then clsColumSteel.Add(sSteel)
                         sSteel = Nothing
                         sSteel = New cls_Steel
                     End If
@@ -570,7 +570,8 @@ Public Class cls_Colum
             For Each j In clsColumSpans.Keys
                 CType(clsColumSpans(j), cls_ColumSpan).iSpanNo = j
             Next
-            iSpanNos = iSpanNos - delnum
+            iSpanNos = iSpanNos - (i - delstart + 1)
+            Return True
         Catch ex As Exception
         End Try
     End Function
@@ -599,9 +600,10 @@ Public Class cls_Colum
                 cls = CopySpan(iStaNo)
                 cls.iSpanNo = i
                 ' When the source's top node type is 4, 6, 7 or 10, that type moves to the
-                ' last copy and the source and the other copies get 1, so it stays at the top
-                ' of the copied group.
+                ' last copy's top; the source's top, the other copies' tops and every copy's
+                ' bottom get 1, so it stays at the top of the copied group.
                 If e = 4 Or e = 6 Or e = 7 Or e = 10 Then
+                    cls.iDownNodeType = 1
                     If i = iStaNo + iSpanNum Then
                         cls.iTopNodeType = e
                         CType(clsColumSpans(iStaNo), cls_ColumSpan).iTopNodeType = 1
@@ -613,6 +615,7 @@ Public Class cls_Colum
                 cls = Nothing
             Next
             iSpanNos = iSpanNos + iSpanNum
+            Return True
         Catch ex As Exception
         End Try
     End Function
@@ -641,6 +644,7 @@ Public Class cls_Colum
             Next
             clsSpan.iHookGrade = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).iHookGrade
             clsSpan.sngHookDiameter = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).sngHookDiameter
+            clsSpan.lHookDis = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).lHookDis
             clsSpan.lHookJMDis = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).lHookJMDis
             clsSpan.lTopHookJMLen = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).lTopHookJMLen
             clsSpan.lDownHookJMLen = CType(Me.clsColumSpans(CpSpanID), cls_ColumSpan).lDownHookJMLen
