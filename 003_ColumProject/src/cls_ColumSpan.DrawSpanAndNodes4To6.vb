@@ -177,6 +177,9 @@ Partial Public Class cls_ColumSpan
             ' Any exception stops drawing part way. Label rectangles assigned before the failure
             ' keep their new values, and the rest keep whatever ClearDrawRect left.
             DrawSpanPic = Nothing
+        Finally
+            Brush.Dispose()
+            Font.Dispose()
         End Try
 
     End Function
@@ -295,13 +298,18 @@ Partial Public Class cls_ColumSpan
             End If
             lDrawPos.X = X
 
-            lDrawPos.Y = Y + Me.lDrawTopBoardH
+            lDrawPos.Y = Y + Me.lDrawDownBoardH
             lDrawPos.Deep = Deep
             DrawColumNodeType5 = lDrawPos
 
         Catch ex As Exception
             DrawColumNodeType5 = Nothing
 
+        Finally
+            SteelPen.Dispose()
+            LinePen.Dispose()
+            Brush.Dispose()
+            Font.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -355,7 +363,7 @@ Partial Public Class cls_ColumSpan
                 li = CLng(Me.lDrawTopBoardH / (Me.lDrawSteelDis * 2))
 
                 For t = 1 To li
-                    Graphic.DrawLine(SteelPen, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t)
+                    Graphic.DrawLine(SteelPen, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t, X + Deep - Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t)
 
                 Next t
             End If
@@ -369,6 +377,11 @@ Partial Public Class cls_ColumSpan
         Catch ex As Exception
             DrawColumNodeType4 = Nothing
 
+        Finally
+            SteelPen.Dispose()
+            LinePen.Dispose()
+            Brush.Dispose()
+            Font.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -413,7 +426,7 @@ Partial Public Class cls_ColumSpan
                 li = CInt(Me.lDrawTopBoardH / (Me.lDrawSteelDis * 2))
 
                 For t = 1 To li
-                    Graphic.DrawLine(SteelPen, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t)
+                    Graphic.DrawLine(SteelPen, X + Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t, X + Deep - Me.lDrawSteelDis, Y + Me.lDrawSteelDis * 2 * t)
 
                 Next t
             End If
@@ -426,6 +439,11 @@ Partial Public Class cls_ColumSpan
         Catch ex As Exception
             DrawColumNodeType6 = Nothing
 
+        Finally
+            SteelPen.Dispose()
+            LinePen.Dispose()
+            Brush.Dispose()
+            Font.Dispose()
         End Try
     End Function
 #End Region
