@@ -76,6 +76,11 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             Return ReturnDrawPos
         Catch
             Return Nothing
+        Finally
+            pp.Dispose()
+            pL.Dispose()
+            DrawBrush.Dispose()
+            f.Dispose()
         End Try
     End Function
 
@@ -140,6 +145,11 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             Return ReturnDrawPos
         Catch
             Return Nothing
+        Finally
+            pp.Dispose()
+            pL.Dispose()
+            DrawBrush.Dispose()
+            f.Dispose()
         End Try
 
     End Function
@@ -281,11 +291,16 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             Return ReturnDrawPos
         Catch
             Return Nothing
+        Finally
+            pp.Dispose()
+            pL.Dispose()
+            DrawBrush.Dispose()
+            f.Dispose()
         End Try
 
     End Function
     ''' <summary>
-    ''' Unlike the other node methods, this one has no Try. Any exception, such as a Nothing string
+    ''' Unlike the other node methods, this one has no Catch. Any exception, such as a Nothing string
     ''' or a zero lDrawSteelDis, reaches the caller instead of becoming a Nothing return.
     ''' </summary>
     Private Function DrawColumNodeType2(ByVal blnTopNode As Boolean, ByVal X As Single, ByVal Y As Single, ByVal Deep As Int64, ByRef Graphic As System.Drawing.Graphics) As cls_DrawPos
@@ -296,6 +311,7 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
         Dim f As New Font("宋体", FontSize)
         Dim ReturnDrawPos As New cls_DrawPos
         Dim ReturnDrawPos2 As cls_DrawPos
+        Try
 
         pL.Width = iLineW
         pp.Width = iSteelLineW '设置钢筋线宽
@@ -406,6 +422,12 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             Deep = ReturnDrawPos.Deep
         End If
         Return ReturnDrawPos
+        Finally
+            pp.Dispose()
+            pL.Dispose()
+            DrawBrush.Dispose()
+            f.Dispose()
+        End Try
     End Function
 
 End Class 'cls_ColumSpan
