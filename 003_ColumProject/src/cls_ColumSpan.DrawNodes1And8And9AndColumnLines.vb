@@ -146,7 +146,7 @@ Partial Public Class cls_ColumSpan
         If Me.clsHook.Count > 0 And Me.blnShowHookSteel = True Then
             λ = lDrawTopBoardH / (lDrawSteelDis * 2)
             For i = 1 To λ
-                Graphic.DrawLine(objPen, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
+                Graphic.DrawLine(objPen, X + lDrawSteelDis + 2, Y + lDrawSteelDis * 2 * i, X + Deep - lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
             Next
         End If
 
@@ -164,6 +164,11 @@ Partial Public Class cls_ColumSpan
             Y = DrawReturn.Y
             Deep = DrawReturn.Deep
         End If
+
+        objPen.Dispose()
+        objColumLinePen.Dispose()
+        myBrush.Dispose()
+        fnt.Dispose()
 
         Return DrawReturn
     End Function
@@ -243,6 +248,11 @@ Partial Public Class cls_ColumSpan
         DrawReturn.Y = Y + Me.lDrawTopBoardH
         DrawReturn.Deep = Deep
 
+        objPen.Dispose()
+        objColumLinePen.Dispose()
+        myBrush.Dispose()
+        fnt.Dispose()
+
         Return DrawReturn
     End Function
 
@@ -319,6 +329,11 @@ Partial Public Class cls_ColumSpan
         DrawReturn.X = X
         DrawReturn.Y = Y + Me.lDrawTopBoardH
         DrawReturn.Deep = Deep
+
+        objPen.Dispose()
+        objColumLinePen.Dispose()
+        myBrush.Dispose()
+        fnt.Dispose()
 
         Return DrawReturn
     End Function
@@ -426,6 +441,11 @@ Partial Public Class cls_ColumSpan
             Return DrawReturn
         Catch ex As Exception
 
+        Finally
+            objPen.Dispose()
+            objColumLinePen.Dispose()
+            myBrush.Dispose()
+            fnt.Dispose()
         End Try
 
     End Function
@@ -515,6 +535,11 @@ Partial Public Class cls_ColumSpan
             Return DrawReturn
         Catch ex As Exception
 
+        Finally
+            objPen.Dispose()
+            objColumLinePen.Dispose()
+            myBrush.Dispose()
+            fnt.Dispose()
         End Try
 
     End Function
@@ -543,6 +568,7 @@ Partial Public Class cls_ColumSpan
 
         Graphic.DrawLine(objColumLinePen, x + offSet2 * 3, y - offSet3, x + offSet2 * 3, y)
         Graphic.DrawLine(objColumLinePen, x + offSet2 * 3, y, x + Width + offset1, y)
+        objColumLinePen.Dispose()
     End Sub
 
 End Class
