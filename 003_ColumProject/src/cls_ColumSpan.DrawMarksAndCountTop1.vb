@@ -44,6 +44,7 @@ Partial Public Class cls_ColumSpan
         Graphic.DrawLine(myPenMidLine, CSng(x + lDuan), CSng(y + Tlen * 2), CSng(x - lDuan), CSng(y + Tlen * 3))
         Graphic.DrawLine(myPenMidLine, CSng(x - lDuan), CSng(y + Tlen * 3), CSng(x), CSng(y + Tlen * 3))
         Graphic.DrawLine(myPenMidLine, CSng(x), CSng(y + Tlen * 3), CSng(x), CSng(y + Height + Tx))
+        myPenMidLine.Dispose()
     End Sub
 
     Private Sub DrawDaJiePosLen(ByVal x As Long, ByVal Y As Long, ByVal Pos As Long, ByVal Len As Long _
@@ -92,6 +93,7 @@ Partial Public Class cls_ColumSpan
             End If
         End If
 
+        myPenMidLine.Dispose()
     End Sub
 
     '标注是在画图
@@ -116,6 +118,9 @@ Partial Public Class cls_ColumSpan
             ' This is a rough text width of one FontSize per character. For example, FontSize 9
             ' and four characters give 36.
             DrawPos.Deep = Me.FontSize * sTxt.Length
+            myPen.Dispose()
+            myFont.Dispose()
+            b.Dispose()
             Return DrawPos
         End If
         myPen.Width = iLineW
@@ -135,6 +140,9 @@ Partial Public Class cls_ColumSpan
         DrawPos.X = x - lLen + iStep
         DrawPos.Y = y + Math.Abs(Height - FontSize) / 2
         DrawPos.Deep = Me.FontSize * sTxt.Length
+        myPen.Dispose()
+        myFont.Dispose()
+        b.Dispose()
         Return DrawPos
     End Function
 
@@ -153,6 +161,9 @@ Partial Public Class cls_ColumSpan
             DrawPos.X = x + iStep
             DrawPos.Y = y + Height + iStep
             DrawPos.Deep = Me.FontSize * sTxt.Length
+            myPen.Dispose()
+            myFont.Dispose()
+            b.Dispose()
             Return DrawPos
         End If
 
@@ -176,6 +187,9 @@ Partial Public Class cls_ColumSpan
         DrawPos.X = x + iStep
         DrawPos.Y = y + Height + iStep
         DrawPos.Deep = Me.FontSize * sTxt.Length
+        myPen.Dispose()
+        myFont.Dispose()
+        b.Dispose()
         Return DrawPos
     End Function
     '水平竖直标注
@@ -194,6 +208,9 @@ Partial Public Class cls_ColumSpan
             DrawPos.X = x + iStep
             DrawPos.Y = y + Height + iStep
             DrawPos.Deep = Me.FontSize * sTxt.Length
+            myPen.Dispose()
+            myFont.Dispose()
+            b.Dispose()
             Return DrawPos
         End If
 
@@ -228,6 +245,9 @@ Partial Public Class cls_ColumSpan
         Graphic.DrawLine(myPen, CSng(x - Height), CSng(y - Math.Abs(Height)), CSng(x - Height), CSng(y + lHeightShuZhi + iStep))
         Graphic.DrawLine(myPen, CSng(x - Height - iStep), CSng(y + lHeightShuZhi + iStep), CSng(x - Height + iStep), CSng(y + lHeightShuZhi - iStep))
 
+        myPen.Dispose()
+        myFont.Dispose()
+        b.Dispose()
         Return DrawPos
     End Function
 #End Region
