@@ -345,7 +345,7 @@ Partial Public Class cls_ColumSpan
                     lDrawDownBoardH = lDownBoardH * DrawScale
                     lDrawSteelDis = lDrawSpanW / 10
                     lDrawTopDaJieDis = GetDaJieLen(sTopDaJieDis, 2, 20) * DrawScale
-                    lDrawDownDaJieDis = GetDaJieLen(sDownDaJieDis, 12, 20) * DrawScale
+                    lDrawDownDaJieDis = GetDaJieLen(sDownDaJieDis, 2, 20) * DrawScale
                     lDrawTopDaJieLenDis = lTopDaJieLen * DrawScale
                     lDrawDownDaJieLenDis = lDownDaJieLen * DrawScale
                     lDrawTopHookJMLen = lTopHookJMLen * DrawScale
