@@ -77,7 +77,7 @@ Public Class cls_HookLib
         sTmp = Mid(sDirFile, i + 1, sDirFile.Length - i)
         '下面去掉文件名的后缀
         iCur = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-        If iCur <= 0 Then Return sTmp
+        If iCur <= i Then Return sTmp
         sRead = Mid(sDirFile, i + 1, iCur - i - 1)
 
         Return sRead
