@@ -330,12 +330,12 @@ Public Class cls_ParentColum
         For I = 1 To Len(Steel)
             sTemp = Mid(Steel, I, 1)
             If Not (IsNumeric(sTemp)) Then
+                ' Text after the letter that is not a number, as in "4B", is not a bar.
+                If Not IsNumeric(Mid(Steel, I + 1, Len(Steel))) Then Return False
                 If I > 1 Then
                     ' The loop stops at the first non-digit, which is taken as the grade letter;
                     ' "4B20" gives Gs 4, Dj 2, Zj 20, and "B20" gives Gs 1.
                     Gs = Mid(Steel, 1, I - 1)
-                    ' Text after the letter that is not a number, as in "4B", makes this
-                    ' conversion throw to the caller, since there is no Try here.
                     Zj = Mid(Steel, I + 1, Len(Steel))
                 Else
                     Gs = 1
@@ -437,6 +437,7 @@ AGAIN:
             SWrite.Close()
             FS.Close()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Public Sub LoadColumPara()
@@ -474,7 +475,7 @@ AGAIN:
             sComBaseAppLen = SRead.ReadLine
         Catch ex As Exception
         End Try
-        SRead.Close()
-        FS.Close()
+        If SRead IsNot Nothing Then SRead.Close()
+        If FS IsNot Nothing Then FS.Close()
     End Sub
 End Class
