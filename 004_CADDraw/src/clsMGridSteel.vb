@@ -609,8 +609,8 @@ Public Class clsMGridSteel
         '判定对谁进行处理
         k = IIf(obj.GetType() Is GetType(TextBox), SteelPosCol, L9Col)
         c = SteelPosCol
-        obj.Left = (MGrid.Left + MGrid.get_ColPos(lcol)) / 14.8 '控件左边调整
-        obj.Top = (MGrid.Top + MGrid.get_RowPos(lrow)) / 14.8   '控件上边调整
+        obj.Left = MGrid.Left + MGrid.get_ColPos(lcol) / 14.8 '控件左边调整
+        obj.Top = MGrid.Top + MGrid.get_RowPos(lrow) / 14.8   '控件上边调整
         ' For the 2080-twip shape code column and a 780-twip row, a non-TextBox control gets width
         ' 2080 / 15 ≈ 139 and height 780 / 16 ≈ 49, rounded on assignment.
         obj.Width = MGrid.get_ColWidth(lcol) / k    '控件宽度调整
