@@ -184,7 +184,7 @@ Partial Public Class frmMain
             clsTmpNormalElements = Nothing
         Catch ex As System.Exception
             MsgBox(Err.Description)
-            myFile.Close()
+            If Not myFile Is Nothing Then myFile.Close()
         End Try
     End Sub
 
