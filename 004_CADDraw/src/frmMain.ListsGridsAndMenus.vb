@@ -219,6 +219,7 @@ Partial Public Class frmMain
             End If
             Me.CtlCompEdit.Refresh()
         Catch ex As Exception
+            MsgBox("数据保存或加载失败：" & ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "错误")
         End Try
 
     End Sub
