@@ -83,6 +83,7 @@ Public Class frmMain
             If clsDynText Is Nothing Then Exit For
             Dim clsCText As New SteelProject.CText
             clsCText.sText = clsDynText.Content
+            clsCText.lTxtColor = clsDynText.LineColor
             clsCText.lX = (clsDynText.Position.X - Cad1.BoardWidth / 2) * 10
             clsCText.lY = (clsDynText.Position.Y - Cad1.BoardHeight / 2) * 10
             clsInfor.CTexts.Add(clsCText)
@@ -389,9 +390,11 @@ Public Class frmMain
         iLowerBound = clsArr.GetLength(0)
         For i = 0 To iLowerBound - 1
             cdynText = clsArr(i)
-            ' Case-insensitive substring match. The first element containing strL wins, whatever
-            ' else its content holds.
-            If InStr(cdynText.Content, strL, CompareMethod.Text) > 0 Then
+            ' Case-insensitive substring match. The first element containing strL not followed by
+            ' another digit wins, whatever else its content holds.
+            Dim iPos As Integer = InStr(cdynText.Content, strL, CompareMethod.Text)
+            Dim iNext As Integer = iPos - 1 + strL.Length
+            If iPos > 0 AndAlso Not (iNext < cdynText.Content.Length AndAlso Char.IsDigit(cdynText.Content.Chars(iNext))) Then
                 GetLText = cdynText
                 Exit Function
             End If
