@@ -8,7 +8,7 @@ Imports System.Math
 ''' defaults for the rest of the process.
 ''' </summary>
 Public Class CForebearClass
-    Public Const PI As Double = 3.141597
+    Public Const PI As Double = System.Math.PI
 
     Public Shared sngGrade1WDia As Single = 2.5
     Public Shared sngGrade2WDia As Single = 4
