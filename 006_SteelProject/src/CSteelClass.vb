@@ -189,7 +189,7 @@ Public Class CSteelClass
 
             ' rectTextPost is 0-based, so index iCurOpL is the next label (iCurOpL + 1). After the
             ' last label it returns 0, and the next call starts again at label 1.
-            If iCurOpL >= iLTxtNo Then
+            If iCurOpL >= iLTxtNo Or iCurOpL >= rectTextPost.Count Then
                 FindClickL = 0
             Else
                 SetLTxt.Left = rectTextPost(iCurOpL).x
@@ -411,9 +411,9 @@ Public Class CSteelClass
             If iType = 1 Or iType = 2 Then
                 ' Width in logical units, so flags 1 and 2 come out near 2 pixels and others near
                 ' 1 pixel at any window size.
-                pLine = New Pen(clrLine1, 2 * sngPWidth / PicWidth)
+                pLine = New Pen(CType(IIf(iType = 2, clrLine2, clrLine1), Color), 2 * sngPWidth / PicWidth)
             Else
-                pLine = New Pen(clrLine11, 1 * sngPWidth / PicWidth)
+                pLine = New Pen(CType(IIf(iType = 12, clrLine12, clrLine11), Color), 1 * sngPWidth / PicWidth)
             End If
 
             '绘制线
@@ -538,9 +538,9 @@ Public Class CSteelClass
 
             '设置画笔的颜色
             If iType = 1 Or iType = 2 Then
-                pLine = New Pen(clrLine1, 2 * sngPWidth / PicWidth)
+                pLine = New Pen(CType(IIf(iType = 2, clrLine2, clrLine1), Color), 2 * sngPWidth / PicWidth)
             Else
-                pLine = New Pen(clrLine11, 1 * sngPWidth / PicWidth)
+                pLine = New Pen(CType(IIf(iType = 12, clrLine12, clrLine11), Color), 1 * sngPWidth / PicWidth)
             End If
 
             '绘制线
@@ -656,9 +656,9 @@ Public Class CSteelClass
 
             '设置画笔的颜色
             If iType = 1 Or iType = 2 Then
-                pLine = New Pen(clrLine1, 2 * sngPWidth / sngPicWidth)
+                pLine = New Pen(CType(IIf(iType = 2, clrLine2, clrLine1), Color), 2 * sngPWidth / sngPicWidth)
             Else
-                pLine = New Pen(clrLine11, 1 * sngPWidth / sngPicWidth)
+                pLine = New Pen(CType(IIf(iType = 12, clrLine12, clrLine11), Color), 1 * sngPWidth / sngPicWidth)
             End If
 
             '绘制线
