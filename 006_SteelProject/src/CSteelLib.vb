@@ -44,6 +44,7 @@ Public Class CSteelLib
 
         fs = New System.IO.FileStream(CurLibDir, IO.FileMode.Open, IO.FileAccess.Read)
         sr = New System.IO.StreamReader(fs)
+        Try
         sr.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
 
         'STEELL.LIB SHANGHAI'
@@ -98,8 +99,10 @@ Public Class CSteelLib
             Me.CLTInfos.Add(onelti.sCode, onelti)
             onelti = Nothing
         Next L
-        sr.Close()
-        fs.Close()
+        Finally
+            sr.Close()
+            fs.Close()
+        End Try
     End Sub
 
     Public Sub OLDLoadSteelLib(ByVal sLibFile As String)
@@ -121,6 +124,7 @@ Public Class CSteelLib
 
         fs = New System.IO.FileStream(sLibFile, IO.FileMode.Open, IO.FileAccess.Read)
         sr = New System.IO.StreamReader(fs)
+        Try
         sr.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
 
         'STEELL.LIB SHANGHAI'
@@ -175,9 +179,10 @@ Public Class CSteelLib
             Me.CLTInfos.Add(onelti.sCode, onelti)
             onelti = Nothing
         Next L
-        sr.Close()
-        fs.Close()
-
+        Finally
+            sr.Close()
+            fs.Close()
+        End Try
     End Sub
 
     Public Sub LoadSteelLib(ByVal sLibDir As String)
@@ -223,6 +228,7 @@ Public Class CSteelLib
             Next fiInfo
         Catch ex As Exception
             MsgBox(Err.Description)
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -270,6 +276,7 @@ Public Class CSteelLib
             Next fiInfo
         Catch ex As Exception
             MsgBox(Err.Description)
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -302,6 +309,7 @@ Public Class CSteelLib
             Next ltikey
         Catch ex As Exception
             MsgBox(ex.Message)
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -336,6 +344,7 @@ Public Class CSteelLib
             Next ltikey
         Catch ex As Exception
             MsgBox(ex.Message)
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -357,6 +366,7 @@ Public Class CSteelLib
         If Dir(CurLibDir) = "" Then Exit Sub
         fs = New System.IO.FileStream(CurLibDir, IO.FileMode.Open, IO.FileAccess.Write)
         sw = New System.IO.StreamWriter(fs)
+        Try
         sw.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
 
         'STEELL.LIB SHANGHAI'
@@ -391,9 +401,10 @@ Public Class CSteelLib
                 sw.WriteLine(oneText.lY)
             Next oneText
         Next Key
-        sw.Close()
-        fs.Close()
-
+        Finally
+            sw.Close()
+            fs.Close()
+        End Try
     End Sub
 
     Public Sub oldWriteSteelLib(ByVal sLibFile As String)
@@ -412,6 +423,7 @@ Public Class CSteelLib
         If Dir(sLibFile) = "" Then Exit Sub
         fs = New System.IO.FileStream(sLibFile, IO.FileMode.Open, IO.FileAccess.Write)
         sw = New System.IO.StreamWriter(fs)
+        Try
         sw.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
 
         'STEELL.LIB SHANGHAI'
@@ -447,8 +459,10 @@ Public Class CSteelLib
                 sw.WriteLine(oneText.lY)
             Next oneText
         Next Key
-        sw.Close()
-        fs.Close()
+        Finally
+            sw.Close()
+            fs.Close()
+        End Try
     End Sub
 
     Public Sub WriteLoadRouW()
@@ -493,7 +507,7 @@ Public Class CSteelLib
         Else
             sResult = Mid(sDirFile, lSlash + 1, sDirFile.Length - lSlash)
             lPoint = InStrRev(sDirFile, ".", , CompareMethod.Text)
-            If lPoint <= 0 Then
+            If lPoint <= lSlash Then
                 Return sResult
             Else
                 Return Mid(sDirFile, lSlash + 1, lPoint - lSlash - 1)
