@@ -325,7 +325,7 @@ Public Class CSteelParentClass
             ' j counts opening parentheses, starting with the one after SQRT, and k counts closing
             ' ones. The scan stops at the matching close, which is dropped together with the outer
             ' open, so sTem holds only the inner expression with its own parentheses.
-            While j > k
+            While j > k And s <> ""
                 tp = Mid(s, 2, 1)
                 If tp = "(" Then
                     j = j + 1
@@ -377,7 +377,7 @@ Public Class CSteelParentClass
                 s = Mid(s, 2)
             Else
                 ' Any other character starts a two-character token, and both characters are
-                ' consumed.
+                ' consumed; a character that starts no known token passes through alone.
                 ch = Mid(s, 1, 2)
                 Select Case ch
                     Case "L1"
@@ -422,9 +422,12 @@ Public Class CSteelParentClass
                         End If
                     Case "PI"
                         val = CStr(PI)
+                    Case Else
+                        ch = Mid(ch, 1, 1)
+                        val = ch
                 End Select
                 EqFilter = EqFilter & val
-                s = Mid(s, 3)
+                s = Mid(s, Len(ch) + 1)
             End If
         Loop
         ' The trig filters run after substitution because they read a plain number as the angle.
