@@ -146,6 +146,7 @@ Public Class Frm_SelSectLib
                 g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
 
                 g.DrawImage(bmp, New Rectangle(0, 0, bm.Width, bm.Height), New Rectangle(0, 0, bmp.Width * sngHScla, bmp.Height * sngWScla), GraphicsUnit.Pixel)
+                g.Dispose()
 
 
                 .SetData(iColumn, j, j + 1)
@@ -183,9 +184,13 @@ Public Class Frm_SelSectLib
             FilePath = sLibDir & sFilePath
         End If
 
-        Me.GetCompLibData(FilePath)
+        If Not Me.GetCompLibData(FilePath) Then
+            g.Dispose()
+            Return clsBmp
+        End If
         Me.ClearDynamicArrayData()
         ClassGraphics.ClassGraphics.CSharedSect.DrawAll(g)
+        g.Dispose()
         Return clsBmp
     End Function
     Public Function ClearDynamicArrayData()
@@ -205,12 +210,13 @@ Public Class Frm_SelSectLib
             If sCompPath Is Nothing Then Return False
             If Dir(sCompPath) = "" Then Return False
 
-            Dim fs As FileStream = File.OpenRead(sCompPath)
-            fs.Seek(0, SeekOrigin.Begin)
+            Using fs As FileStream = File.OpenRead(sCompPath)
+                fs.Seek(0, SeekOrigin.Begin)
 
-            Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            arrT1 = CType(bf.Deserialize(fs), ArrayList)
-            fs.Close()
+                Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                arrT1 = CType(bf.Deserialize(fs), ArrayList)
+                fs.Close()
+            End Using
             Dim i As Integer = 0
 
 
@@ -523,7 +529,7 @@ Public Class Frm_SelSectLib
             sGetFile = Mid(sDirFile, iPos + 1, sDirFile.Length - iPos)
             'solution 文件名.xml
             Dim iPos1 As Integer = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-            If iPos1 <= 0 Then Return (sGetFile)
+            If iPos1 <= iPos Then Return (sGetFile)
             Return Mid(sDirFile, iPos + 1, iPos1 - iPos - 1)
         End If
     End Function
