@@ -65,6 +65,7 @@ Public Class SectEditTypeA
     Public Sub Refursh()
         Me.SectEditType.Refursh()
         Call SetHookVBar()
+        HookVBar.Value = HookVBar.Minimum
         Call SetHookInFor(HookVBar.Minimum)
         Call SetSectLibSteel()
     End Sub
@@ -287,10 +288,10 @@ Public Class SectEditTypeA
                 ' grade, and because 0 passes the >= 0 tests, a spec without "/" sets the normal
                 ' spacing to 0. "A10-100/200" sets grade 1, diameter 10, dense spacing 100 and
                 ' normal spacing 200.
-                iGrade = GetHookGrade(sHookSteel)
-                dia = GetHookDiameter(sHookSteel)
-                iJM = GetHookJMDis(sHookSteel)
-                iNJM = GetHookDis(sHookSteel)
+                iGrade = GetHookGrade(Split(sHookSteel, "+")(0))
+                dia = GetHookDiameter(Split(sHookSteel, "+")(0))
+                iJM = GetHookJMDis(Split(sHookSteel, "+")(0))
+                iNJM = GetHookDis(Split(sHookSteel, "+")(0))
                 If iGrade > 0 Then
                     iHookGrade = iGrade
                 End If
@@ -434,6 +435,7 @@ Public Class SectEditTypeA
         Else
             Call SetHookInFor(HookVBar.Minimum)
         End If
+        Frm_SelSectLib1.Dispose()
     End Sub
     ''' <summary>
     ''' Deleting the section type always drops the library name and the dynamic data; stirrups are
@@ -448,7 +450,9 @@ Public Class SectEditTypeA
         If MsgBox("你是否需要删除该跨所有的箍筋数据?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示") = MsgBoxResult.Yes Then
             clsHook.Clear()
         End If
-        Call SetHookInFor(HookVBar.Minimum)
+        Call SetHookVBar()
+        Call SetHookInFor(HookVBar.Value)
+        Call SetSectLibSteel()
         RaiseEvent DataChange(Me)
 
     End Sub
@@ -466,6 +470,7 @@ Public Class SectEditTypeA
         CType(Me.SectEditType, SectEditType).SetSYSKCoat(blnKCoat)
         CType(Me.SectEditType, SectEditType).CountSteelData()
         Call SetHookData()
+        HookVBar.Value = HookVBar.Minimum
         Call SetHookInFor(HookVBar.Minimum)
         Call SetSectLibSteel()
         RaiseEvent DataChange(Me)
@@ -482,6 +487,7 @@ Public Class SectEditTypeA
         CType(Me.SectEditType, SectEditType).SetSYSKCoat(blnKCoat)
         CType(Me.SectEditType, SectEditType).CountSteelData()
         Call SetHookData()
+        HookVBar.Value = HookVBar.Minimum
         Call SetHookInFor(HookVBar.Minimum)
         Call SetSectLibSteel()
         RaiseEvent DataChange(Me)
@@ -770,7 +776,7 @@ Public Class SectEditTypeA
             Countch = 0
             If sSteelData.Length <= 0 Then
                 MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
-                Return True
+                Return False
             End If
             strTemp = sSteelData.ToCharArray()
             ' Digit-first form: "2.8" keeps "2", turns "." into "A" and takes 8 as the diameter,
@@ -1011,7 +1017,7 @@ Public Class SectEditTypeA
     Public Function GetHookDiameter(ByVal sHookType As String) As Single
         Dim i As Integer
         Dim sDia As String
-        sHookType.Trim()
+        sHookType = sHookType.Trim()
         i = InStr(sHookType, "-", CompareMethod.Text)
         If i > 0 Then
             sDia = Mid(sHookType, 2, i - 2)
@@ -1359,7 +1365,7 @@ Public Class SectEditTypeA
         j = CInt(Control1.Tag)
         If MsgBox("你确定删除该箍筋", vbYesNo Or vbInformation, "提示") = vbYes Then
 
-            If j <= clsHook.Count + 1 Then
+            If j <= clsHook.Count Then
                 clsHook.RemoveAt(j - 1)
             End If
 
