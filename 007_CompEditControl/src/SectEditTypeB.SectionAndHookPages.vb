@@ -80,6 +80,7 @@ Partial Public Class SectEditTypeB
         Me.SetHookVBar()
         ' SetHookVBar must run first because it raises Minimum to 1. Page 0 would index clsHook at
         ' -2.
+        Me.HookVBar.Value = Me.HookVBar.Minimum
         Me.SetHookInFor(Me.HookVBar.Minimum)
         Me.SetSectLibSteel()
     End Sub
@@ -298,6 +299,7 @@ Partial Public Class SectEditTypeB
             ' Cancelling only redraws page 1.
             Me.SetHookInFor(Me.HookVBar.Minimum)
         End If
+        Frm_SessSectLib.Dispose()
     End Sub
 
     Private Sub SectEditType_DouClk_DrawBoard(ByVal sender As Object, ByVal e As System.EventArgs) Handles SectEditType.DouClk_DrawBoard
@@ -308,6 +310,8 @@ Partial Public Class SectEditTypeB
         Me.arrDyData.Clear()
         If MsgBox("你是否需要删除该跨所有的箍筋数据?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "提示") = MsgBoxResult.Yes Then
             Me.clsHook.Clear()
+            Me.SetHookVBar()
+            Me.SetSectLibSteel()
         End If
         Me.SetHookInFor(Me.HookVBar.Minimum)
         RaiseEvent DataChange(Me)
@@ -327,6 +331,7 @@ Partial Public Class SectEditTypeB
         Me.SectEditType.SetSYSKCoat(Me.blnKCoat)
         Me.SectEditType.CountSteelData()
         Me.SetHookData()
+        Me.HookVBar.Value = Me.HookVBar.Minimum
         Me.SetHookInFor(Me.HookVBar.Minimum)
         SetSectLibSteel()
         RaiseEvent DataChange(Me)
@@ -344,6 +349,7 @@ Partial Public Class SectEditTypeB
         Me.SectEditType.SetSYSKCoat(Me.blnKCoat)
         Me.SectEditType.CountSteelData()
         Me.SetHookData()
+        Me.HookVBar.Value = Me.HookVBar.Minimum
         Me.SetHookInFor(Me.HookVBar.Minimum)
         SetSectLibSteel()
         RaiseEvent DataChange(Me)
