@@ -257,7 +257,7 @@ Partial Public Class SectEditTypeB
         If MsgBox("你确定删除该箍筋?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "提示") = MsgBoxResult.Yes Then
             ' The slot number in Tag is one-based and maps to clsHook index i - 1, so slot 3
             ' removes the third stirrup in the list.
-            If i <= clsHook.Count + 1 Then clsHook.RemoveAt(i - 1)
+            If i <= clsHook.Count Then clsHook.RemoveAt(i - 1)
             Call SetHookVBar()
             Call SetHookInFor(HookVBar.Value)
         End If
@@ -468,8 +468,8 @@ Partial Public Class SectEditTypeB
         sData = ""
         sFmark = ""
         strSgs = New ArrayList
-        ' If the expression cannot be split, the loop is skipped and the caller's string is
-        ' replaced with "" while the function still returns True.
+        ' If the expression cannot be split, the function returns False and the caller's string
+        ' is left as it was.
         If GetSteelTypeNum(sSteelData, strSgs) Then
             For Each sFmark In strSgs
                 If blnSteelDataFormat(sFmark) Then
@@ -481,6 +481,8 @@ Partial Public Class SectEditTypeB
                     Return False
                 End If
             Next
+        Else
+            Return False
         End If
         sSteelData = sData
         Return True
