@@ -45,7 +45,7 @@ Partial Public Class SectEditTypeB
             iMark2 = 0
             If sSteelData.Length <= 0 Then
                 MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
-                Return (True)
+                Return (False)
             End If
 
             Dim cEdit() As Char = sSteelData.ToCharArray()
@@ -316,7 +316,7 @@ Partial Public Class SectEditTypeB
     ''' </summary>
     Public Function GetHookDiameter(ByVal sHookType As String) As Single
         '处理字符串：A10/20
-        sHookType.Trim()
+        sHookType = sHookType.Trim()
         Dim i As Integer = InStr(sHookType, "-", CompareMethod.Text)
         Dim sDia As String
         If i > 0 Then
