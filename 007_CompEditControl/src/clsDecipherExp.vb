@@ -12,12 +12,13 @@ Public Class clsDecipherExp
 
     Public ctlExp As New AxMSScriptControl.AxScriptControl '解表达式控件MSScriptControl 1.0
     Dim blnExpOK As Boolean '解表达式是否成功
+    Dim iExpNo As Integer
     Public iGrade As Integer = 2
     Public sngDia As Single = 18
     Public iSYSBHCDeep As Integer = 25
     Public iSYSFloorH As Integer = 3300
     Public iSYSHNT As Integer = 30
-    Const PI As Double = 3.141579
+    Const PI As Double = Math.PI
     Public blnKCoat As Boolean
     Public blnkDisturb As Boolean '是否考虑施工扰动
     Public iCountGsFs As Integer = 3 '计算根数取整方法
@@ -85,6 +86,7 @@ Public Class clsDecipherExp
             ' blnExpOK is shared by all helpers; any of them setting it False turns the result
             ' into 0.
             blnExpOK = True
+            iExpNo = iNo
             ' Order matters: trig terms become numbers first, SQRT terms are evaluated next, and
             ' only then are the remaining names substituted for the final Eval.
             Eq1 = EqTrigFunctFilter(sExp) '解三角函数 Sin, Cos, Tan...
@@ -107,6 +109,7 @@ Public Class clsDecipherExp
             Dim strExpOK As String
             If sExp Is Nothing = True Then Return 0
             blnExpOK = True
+            iExpNo = 0
             Eq1 = EqTrigFunctFilter(sExp) '解三角函数 Sin, Cos, Tan...
             Eq = EqSqrtFilter(Eq1) '解SQRT()
             strExpOK = EqFilter(Eq)
@@ -155,12 +158,16 @@ Public Class clsDecipherExp
 
                         If pos1 > 0 Then
 
-                            ' The argument is only name-substituted, not evaluated, using the
-                            ' EqFilter overload without iNo. CountTrigFunction needs a single
+                            ' The argument is only name-substituted, not evaluated, with the bar
+                            ' index when there is one. CountTrigFunction needs a single
                             ' number and turns anything else, such as "30+15", into 0.
-                            tmpValue = CountTrigFunction(TrigName, EqFilter(Mid(tmp, pos + len + 1, pos1 - (pos + len + 1))))
+                            If iExpNo > 0 Then
+                                tmpValue = CountTrigFunction(TrigName, EqFilter(Mid(tmp, pos + len + 1, pos1 - (pos + len + 1)), iExpNo))
+                            Else
+                                tmpValue = CountTrigFunction(TrigName, EqFilter(Mid(tmp, pos + len + 1, pos1 - (pos + len + 1))))
+                            End If
 
-                            postfix += Mid(tmp, 1, pos - 1) & CStr(tmpValue)
+                            postfix += Mid(tmp, 1, pos - 1) & tmpValue.ToString("0.############################")
 
                             tmp = Mid(tmp, pos1 + 1, tmp.Length)
 
@@ -244,7 +251,11 @@ Public Class clsDecipherExp
                 ' substituted and the argument is evaluated.
                 tmp = EqSqrtFilter(tmpS)
                 Dim strit As String
-                strit = EqFilter(tmp)
+                If iExpNo > 0 Then
+                    strit = EqFilter(tmp, iExpNo)
+                Else
+                    strit = EqFilter(tmp)
+                End If
                 it = CType(Math.Sqrt(ctlExp.Eval(strit)), Single)
                 retval = retval & it
                 tmpS = ""
