@@ -27,12 +27,12 @@ Public Class cls_CountPara
             sw.WriteLine(clsFa.SteelFacade)
             sw.WriteLine(clsFa.Fa)
         Next
-        ' The list is emptied after saving, so Getfa returns its fallback until LoadFa runs again
-        ' and reads the file back.
+        ' The list is emptied after saving, and LoadFa then reads the file back.
         clsArrFa.Clear()
         ' Closing the writer flushes its buffered text before the stream is closed.
         sw.Close()
         fs.Close()
+        LoadFa()
     End Sub
 
     Public Sub WriteLoadFt()
@@ -57,6 +57,7 @@ Public Class cls_CountPara
         clsArrFt.Clear()
         sw.Close()
         fs.Close()
+        LoadFt()
     End Sub
 
     Public Sub WriteLoadFy()
@@ -81,6 +82,7 @@ Public Class cls_CountPara
         clsArrFy.Clear()
         sw.Close()
         fs.Close()
+        LoadFy()
     End Sub
 
     Public Sub LoadFa()
@@ -421,7 +423,7 @@ Public Class cls_CountPara
                 sFileName = Mid(sDirFile, i + 1, sDirFile.Length - i)
 
                 lIndex = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-                If lIndex <= 0 Then
+                If lIndex <= i Then
                     GetDirOrFile = sFileName
                 Else
                     GetDirOrFile = Mid(sDirFile, i + 1, lIndex - i - 1)
