@@ -87,7 +87,7 @@ Public Class cls_HookLib
                 sFileName = Mid(sDirFile, i + 1, sDirFile.Length - i)
 
                 lIndex = InStrRev(sDirFile, ".")
-                If lIndex <= 0 Then
+                If lIndex <= i Then
                     GetDirOrFile = sFileName
                 Else
                     GetDirOrFile = Mid(sDirFile, i + 1, lIndex - i - 1)
