@@ -7,7 +7,7 @@ Partial Public Class ctlCompEdit
         Try
             InitializeComponent()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Partial Public Class ctlCompEdit
             If clsSectPara Is Nothing = True Then clsSectPara = New clsSectCoutPara
             arrList.Add(clsSectPara)
 
-            stream = System.IO.File.OpenWrite(sCompPath)
+            stream = System.IO.File.Create(sCompPath)
             stream.Seek(0, IO.SeekOrigin.Begin)
             Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
@@ -251,6 +251,8 @@ Partial Public Class ctlCompEdit
         Catch ex As System.Exception
             MsgBox(Err.Description)
             Exit Function
+        Finally
+            If stream IsNot Nothing Then stream.Close()
         End Try
 
     End Function
@@ -442,6 +444,8 @@ Partial Public Class ctlCompEdit
         Catch
             MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", 16, "错误")
             Return False
+        Finally
+            If stream IsNot Nothing Then stream.Close()
         End Try
 
     End Function
@@ -1258,7 +1262,7 @@ Partial Public Class ctlCompEdit
 
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -1444,6 +1448,8 @@ Partial Public Class ctlCompEdit
                 sEndStr = Mid(Steel, i + 1, Steel.Length - i)
                 If IsNumeric(sEndStr) Then
                     Dis = CInt(sEndStr)
+                Else
+                    Return False
                 End If
                 Steel = Mid(Steel, 1, i - 1)
             End If
@@ -1465,7 +1471,7 @@ Partial Public Class ctlCompEdit
 
             Dj = GetGradeInteger(S)
 
-            If Gs <= 0 Or Zj <= 0 Or Dj <= 0 Or Dis <= 0 Then
+            If Gs <= 0 Or Zj <= 0 Or Dj <= 0 Or Dis < 0 Then
                 Return False
             Else
                 Return True
@@ -1616,7 +1622,7 @@ Partial Public Class ctlCompEdit
 
             If frmInitData.ShowDialog = 2 Then Exit Sub
             strKey = frmInitData.LBoxInitData.SelectedItem
-            sCurGetArrName = Mid(strKey, 1, InStr(strKey.Trim, " ", CompareMethod.Text) - 1)
+            sCurGetArrName = Mid(strKey, 1, InStrRev(strKey, "     ") - 1)
 
             For i = 0 To arrList.Count - 1
                 clsDynamic = arrList(i)
