@@ -119,6 +119,16 @@ Public Class ARCSEG : Inherits cls_Base
         pCenter.X = pCenter.X * sgd
         pCenter.Y = pCenter.Y * sgd
         r = r * sgd
+        bsP.X = bsP.X * sgd
+        bsP.Y = bsP.Y * sgd
+        beP.X = beP.X * sgd
+        beP.Y = beP.Y * sgd
+        For i As Integer = 0 To InterP.Count - 1
+            Dim tempP As PointF = CType(InterP(i), PointF)
+            tempP.X = tempP.X * sgd
+            tempP.Y = tempP.Y * sgd
+            InterP(i) = tempP
+        Next
         If Arc1 Is Nothing = False Then
             Arc1.s.X = Arc1.s.X * sgd
             Arc1.s.Y = Arc1.s.Y * sgd
@@ -360,16 +370,16 @@ Public Class ARCSEG : Inherits cls_Base
                     Arc2.BeginAngle = Me.BeginAngle
                     Arc2.AngleLen = Me.AngleLen
                 ElseIf iresult3 = 1 And iresult1 = 1 Then
-                    Dim fp1 As PointF = Rotate(Me.s, inp1, 90)
-                    Dim fp2 As PointF = Rotate(Me.e, inp, 270)
-                    Arc1 = New ARCSEG
-                    Arc1.s = fp1
-                    Arc1.e = fp2
-                    Arc1.bsP = fp1 : Arc1.beP = fp2
-                    Arc1.r = CSng(DistPtoP(Me.pCenter, fp1).ToString("0.0"))
-                    Arc1.pCenter = Me.pCenter
-                    Arc1.BeginAngle = Me.BeginAngle
-                    Arc1.AngleLen = Me.AngleLen
+                    Dim fp1 As PointF = Rotate(Me.s, inp1, 270)
+                    Dim fp2 As PointF = Rotate(Me.e, inp, 90)
+                    Arc2 = New ARCSEG
+                    Arc2.s = fp1
+                    Arc2.e = fp2
+                    Arc2.bsP = fp1 : Arc2.beP = fp2
+                    Arc2.r = CSng(DistPtoP(Me.pCenter, fp1).ToString("0.0"))
+                    Arc2.pCenter = Me.pCenter
+                    Arc2.BeginAngle = Me.BeginAngle
+                    Arc2.AngleLen = Me.AngleLen
                 End If
             End If
         End If
