@@ -355,8 +355,10 @@ Partial Public Class BoardControl
       End With
       picDrawBoard.Refresh()
     Catch ex As Exception
+      MsgBox(ex.Message)
     End Try
     Wait.Hide()
+    Wait.Dispose()
     Wait = Nothing
   End Sub
 
@@ -390,7 +392,7 @@ Partial Public Class BoardControl
             m_list.Add(arrGangJin)
             m_list.Add(clsHollows)
             m_list.Add(clsHomes)
-            fmfstream = System.IO.File.OpenWrite(fname)
+            fmfstream = System.IO.File.Create(fname)
             fmfstream.Seek(0, 0)
             fmt = New BinaryFormatter
             fmt.Serialize(fmfstream, m_list)
@@ -398,6 +400,8 @@ Partial Public Class BoardControl
             fmfstream = Nothing
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            If Not fmfstream Is Nothing Then fmfstream.Close()
         End Try
     End Sub
 
@@ -453,6 +457,8 @@ Partial Public Class BoardControl
             cls_Base.byeChange = 1
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            If Not fmfstream Is Nothing Then fmfstream.Close()
         End Try
     End Sub
 
@@ -483,6 +489,9 @@ Partial Public Class BoardControl
             Wait.Hide()
             Wait.Dispose()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            Wait.Dispose()
         End Try
 
     End Sub
