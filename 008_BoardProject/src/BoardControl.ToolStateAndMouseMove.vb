@@ -8,6 +8,7 @@ Partial Public Class BoardControl
 
 #End Region
 #Region "变量定义"
+    Private curToolCursor As Cursor
 
 #End Region
     ''' <summary>
@@ -16,6 +17,7 @@ Partial Public Class BoardControl
     ''' executable. Tools not listed keep the current cursor.
     ''' </summary>
     Private Sub SetCursor()
+        Dim oldCursor As Cursor = picDrawBoard.Cursor
         Select Case iSelDrawType
             Case iHuaTuType.iMove
                 picDrawBoard.Cursor = Cursors.Hand
@@ -67,6 +69,15 @@ Partial Public Class BoardControl
             Case iHuaTuType.iGangJinXiaoHe
                 picDrawBoard.Cursor = New Cursor(Application.StartupPath & "\GangJinXiaoHe.cur")
         End Select
+        If picDrawBoard.Cursor IsNot oldCursor Then
+            If oldCursor IsNot Nothing AndAlso oldCursor Is curToolCursor Then
+                oldCursor.Dispose()
+            End If
+            curToolCursor = Nothing
+            If picDrawBoard.Cursor IsNot Cursors.Hand AndAlso picDrawBoard.Cursor IsNot Cursors.Default Then
+                curToolCursor = picDrawBoard.Cursor
+            End If
+        End If
     End Sub
     ' 把所有的按钮设置为弹出状态
     Private Sub PushedBtn()
@@ -313,5 +324,6 @@ Partial Public Class BoardControl
                 clsTuYuans.SetAllTuYuanDrawMode(cls_Base.GraphicDrawMode.Normal)
                 clsGangJinXiaoHe.MouseMove(picDrawBoard, g, ClientToGraphics(New PointF(e.X, e.Y)), X, Y, sngScale)
         End Select
+        g.Dispose()
     End Sub
 End Class
