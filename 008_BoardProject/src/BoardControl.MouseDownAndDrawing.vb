@@ -140,6 +140,7 @@ Partial Public Class BoardControl
                     clsGangJinXiaoHe.RButtonDown(Me.picDrawBoard)
             End Select
         End If
+        Grap.Dispose()
     End Sub
     Private Sub picDrawBoard_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picDrawBoard.Paint
         DrawTuYuan(e.Graphics)
