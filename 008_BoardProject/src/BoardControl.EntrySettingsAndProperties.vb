@@ -101,9 +101,9 @@ Partial Public Class BoardControl
             Dim tmpBasePara As New cls_Base
             Dim line As String = ""
 
-            Dim fs As System.IO.FileStream = New System.IO.FileStream(Application.StartupPath & "\Board.INI", IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
+            Using fs As System.IO.FileStream = New System.IO.FileStream(Application.StartupPath & "\Board.INI", IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
 
-            Dim sr As System.IO.StreamReader = New System.IO.StreamReader(fs)
+            Using sr As System.IO.StreamReader = New System.IO.StreamReader(fs)
 
             sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
 
@@ -136,6 +136,8 @@ Partial Public Class BoardControl
 
             sr.Close()
             fs.Close()
+            End Using
+            End Using
 
         Catch ex As Exception
 
