@@ -41,7 +41,7 @@
         cosfi = cosfi / Math.Sqrt(norm)
 
         If cosfi >= 1.0 Then Return 0
-        If cosfi <= -1.0 Then Return -180
+        If cosfi <= -1.0 Then Return 180
 
         fi = Math.Acos(cosfi)
 
