@@ -219,6 +219,7 @@ Public Class cls_CirlceHollow
                 ' The fill comes after the outline over the same rectangle. The marker lines are
                 ' drawn after the fill so they show on the black disc.
                 g.FillEllipse(MyBrush, rect1)
+                MyBrush.Dispose()
             End If
 
 
@@ -233,6 +234,7 @@ Public Class cls_CirlceHollow
             P2.X = L2.e.X - X
             P2.Y = L2.e.Y + Y
             g.DrawLine(MyPen, P1, P2)
+            MyPen.Dispose()
 
         Catch ex As Exception
         End Try
@@ -389,7 +391,7 @@ Public Class cls_CirlceHollow
 
         '********************************************************************
         If (mArc Is Nothing) Then
-            Arc.DrawMode = GraphicDrawMode.Normal
+            Me.DrawMode = GraphicDrawMode.Normal
             Return arr
         Else
             Me.DrawMode = GraphicDrawMode.Selected
