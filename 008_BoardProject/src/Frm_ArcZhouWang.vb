@@ -63,7 +63,7 @@ Public Class Frm_ArcZhouWang
         DrawArcKaiJian(Grap, clrLineColor)
 
         '画原点
-        Grap.FillEllipse(New SolidBrush(Color.Red), New Rectangle(-3, -3, 6, 6))
+        Grap.FillEllipse(Brushes.Red, New Rectangle(-3, -3, 6, 6))
 
         If bShowLabel = True Then
             ' Replacing the transform with a plain translation drops the Y flip and the rotation,
@@ -140,6 +140,7 @@ Public Class Frm_ArcZhouWang
 
             '画圆心角的总尺寸
             DrawArcLabel(iJiaoduSum.ToString & "°", New PointF(0, 0), clsArcZhouWang.sngBanJin + iJinshenSum, iJiaoduSum, Grap, clrLabLineColor, clrTxtColor)
+            pen.Dispose() : penLabLine.Dispose()
 
         Catch ex As Exception
         End Try
@@ -243,6 +244,7 @@ Public Class Frm_ArcZhouWang
                     Grap.DrawLine(pen, ptStart, ptEnd)
                 Loop
             Next
+            pen.Dispose() : penLabLine.Dispose()
 
         Catch ex As Exception
         End Try
@@ -295,7 +297,9 @@ Public Class Frm_ArcZhouWang
             myPoint.X = pt.X + (W - iTxtWidth) / 2
             myPoint.Y = pt.Y + H / 2
         End If
-        Grap.DrawString(sTxt, New Font("宋体", iTxtSize, FontStyle.Regular), myBrush, myPoint)
+        Dim fntTxt As New Font("宋体", iTxtSize, FontStyle.Regular)
+        Grap.DrawString(sTxt, fntTxt, myBrush, myPoint)
+        fntTxt.Dispose() : myBrush.Dispose() : penLabLine.Dispose()
     End Sub
 
     '画弧形的尺寸和标注
@@ -347,7 +351,9 @@ Public Class Frm_ArcZhouWang
         If myPoint.X < 0 Then myPoint.X = myPoint.X - iTxtWidth
         myPoint.Y = -1 * (iDia * sngScale + 5 + iDrawLabH) * Math.Sin((iJD / 2) * (Math.PI / 180))
 
-        Grap.DrawString(sTxt, New Font("宋体", iTxtSize, FontStyle.Regular), myBrush, myPoint)
+        Dim fntTxt As New Font("宋体", iTxtSize, FontStyle.Regular)
+        Grap.DrawString(sTxt, fntTxt, myBrush, myPoint)
+        fntTxt.Dispose() : myBrush.Dispose() : penLabLine.Dispose()
     End Sub
 
     '改变角度
@@ -393,8 +399,8 @@ Public Class Frm_ArcZhouWang
         Dim sngBH, sngBW, sngBMin As Integer
         Dim iJinShen As Integer
 
-        sngBH = (Grap.VisibleClipBounds.Height - iBianDis) / 2
-        sngBW = (Grap.VisibleClipBounds.Width - iBianDis) / 2
+        sngBH = (picZhouXian.ClientSize.Height - iBianDis) / 2
+        sngBW = (picZhouXian.ClientSize.Width - iBianDis) / 2
         sngBMin = Math.Min(sngBH, sngBW)
 
         iJinShen = GetArcZhouWangDia()
@@ -416,7 +422,7 @@ Public Class Frm_ArcZhouWang
 
         sngJD = clsArcZhouWang.sngZhuanJiao Mod 360
 
-        sngOrgX = Grap.VisibleClipBounds.Width / 2 : sngOrgY = Grap.VisibleClipBounds.Height / 2
+        sngOrgX = picZhouXian.ClientSize.Width / 2 : sngOrgY = picZhouXian.ClientSize.Height / 2
 
         sngOrgX += sngMoveShuiPingX : sngOrgY += sngMoveShuZhiY
         ' Y is flipped so that +Y is up. The origin is the picture centre plus the pan offsets,
@@ -776,7 +782,7 @@ Public Class Frm_ArcZhouWang
 
         If iType = 0 Then
             ' A new angle bay defaults to 30° and is refused if the total would pass 360.
-            If bCheckJiaoDuBound(0, 30) = False Then SetArcKaiJianData() : Exit Sub
+            If bCheckJiaoDuBound(0, 30) = False Then SetArrZhouSpanNo(iNo, arrZSpan, -1) : SetArcKaiJianData() : Exit Sub
             arcSpan.iNum = 1
             arcSpan.iData = 30
         Else
@@ -904,14 +910,15 @@ Public Class Frm_ArcZhouWang
 
             iSum = 0 '计算每个圆心角的值
 
-            sngJD = -(clsArcZhouWang.sngZhuanJiao Mod 360) * Math.PI / 180
+            sngJD = (clsArcZhouWang.sngZhuanJiao Mod 360) * Math.PI / 180
             '设置进深数据 Z1 Z2 Z3 按照从小到大的顺序
             For Each zspan In arrJiaoDu
 
                 n = 1
                 Do While (n <= zspan.iNum)
 
-                    If n = 1 Then
+                    If m = 1 Then
+                        m = m + 1
 
                         '画出看的起始的两条射线 原点到内圆周到外圆周
                         ptStart.X = 0 : ptStart.Y = 0
@@ -921,8 +928,8 @@ Public Class Frm_ArcZhouWang
                         ptEnd.X = iBanJin * Scale : ptEnd.Y = 0
 
                         Dim ptStartN, ptEndN As PointF
-                        ' Rotates by the grid angle θ as X = x·cosθ + y·sinθ, Y = y·cosθ − x·sinθ.
-                        ' For θ = 90°, (100, 0) becomes (0, −100). The same formula is repeated
+                        ' Rotates by the grid angle θ as X = x·cosθ − y·sinθ, Y = y·cosθ + x·sinθ.
+                        ' For θ = 90°, (100, 0) becomes (0, 100). The same formula is repeated
                         ' for every emitted point.
                         ptStartN.X = ptStart.X * Math.Cos(-(sngJD)) + ptStart.Y * Math.Sin(-(sngJD))
                         ptStartN.Y = ptStart.Y * Math.Cos(-(sngJD)) - ptStart.X * Math.Sin(-(sngJD))
