@@ -116,7 +116,7 @@ Partial Public Class Frm_BuBanJin
 
                 Dim aFileStream As New System.IO.FileStream(Application.StartupPath & "\" & "BuBanJin.INI", _
                                                             FileMode.OpenOrCreate, System.IO.FileAccess.Read)
-                Dim aStreamReader As New System.IO.StreamReader(aFileStream)
+                Using aStreamReader As New System.IO.StreamReader(aFileStream)
                 aStreamReader.BaseStream.Seek(0, SeekOrigin.Begin)
                 Dim num As Integer = CInt(Val(aStreamReader.ReadLine))
                 For n As Integer = 1 To num
@@ -136,6 +136,7 @@ Partial Public Class Frm_BuBanJin
                     barPara = Nothing
                 Next
                 aStreamReader.Close()
+                End Using
             End If
         Catch ex As Exception
         End Try
@@ -161,7 +162,7 @@ Partial Public Class Frm_BuBanJin
         Try
             Dim aFileStream As New System.IO.FileStream(Application.StartupPath & "\" & "BuBanJin.INI", _
                                                         FileMode.OpenOrCreate, System.IO.FileAccess.Write)
-            Dim aStreamWriter As New System.IO.StreamWriter(aFileStream)
+            Using aStreamWriter As New System.IO.StreamWriter(aFileStream)
             aStreamWriter.BaseStream.Seek(0, SeekOrigin.Begin)
             aStreamWriter.WriteLine(arrBuBanJinPara.Count)
             For Each pKey As Object In arrBuBanJinPara.Keys
@@ -179,8 +180,10 @@ Partial Public Class Frm_BuBanJin
 
             Next
             aStreamWriter.Close()
+            End Using
             aFileStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 
@@ -212,7 +215,7 @@ Partial Public Class Frm_BuBanJin
 #Region "获取/设置布板筋信息"
     ''' <summary>
     ''' cmbGJ text is grade letter, diameter, "-", spacing. For example, "B18-200" gives iJMDis 200,
-    ''' iGrade 2 and sngDia 18. Text without "-" fails at Split(...)(1). Mode 1 takes the parameters
+    ''' iGrade 2 and sngDia 18. Text without "-" keeps the spacing. Mode 1 takes the parameters
     ''' from the set named in lbParaName. Mode 2 reads the grid straight into clsBBJ's own set and
     ''' reruns GetGJNameCode only when the numbering text changed.
     ''' </summary>
@@ -221,7 +224,7 @@ Partial Public Class Frm_BuBanJin
             With cfg_BuBanJin
                 clsBBJ.iBuZhiFanWei = GetBuZhiFanWei()
                 clsBBJ.iBuZhiFangShi = GetBuZhiFangShi()
-                clsBBJ.iJMDis = CInt(Val(cmbGJ.Text.Split("-"c)(1)))
+                If cmbGJ.Text.Split("-"c).Length > 1 Then clsBBJ.iJMDis = CInt(Val(cmbGJ.Text.Split("-"c)(1)))
                 clsBBJ.iGrade = GetGangJinGrade(cmbGJ.Text)
                 clsBBJ.sngDia = GetGangJinDiameter(cmbGJ.Text)
                 Dim clsBBJPara As cls_BuBanJinPara = GetBuBanJinPara(lbParaName.Text)
@@ -232,7 +235,7 @@ Partial Public Class Frm_BuBanJin
             With cfg_BuBanJin
                 clsBBJ.iBuZhiFanWei = GetBuZhiFanWei()
                 clsBBJ.iBuZhiFangShi = GetBuZhiFangShi()
-                clsBBJ.iJMDis = CInt(Val(cmbGJ.Text.Split("-"c)(1)))
+                If cmbGJ.Text.Split("-"c).Length > 1 Then clsBBJ.iJMDis = CInt(Val(cmbGJ.Text.Split("-"c)(1)))
                 clsBBJ.iGrade = GetGangJinGrade(cmbGJ.Text)
                 clsBBJ.sngDia = GetGangJinDiameter(cmbGJ.Text)
                 Dim s As String = clsBBJ.clsBuBanJinPara.sGJNameFS
@@ -267,7 +270,7 @@ Partial Public Class Frm_BuBanJin
     End Function
     '获取钢筋直径
     Public Function GetGangJinDiameter(ByVal strGJ As String) As Single
-        strGJ.Trim()
+        strGJ = strGJ.Trim()
         Dim i As Integer = InStr(strGJ, "-", CompareMethod.Text)
         Dim strDia As String
         If i > 0 Then
@@ -448,7 +451,7 @@ Partial Public Class Frm_BuBanJin
                 .SetData(MianJinMaoGuRow, 0, "面筋锚固长") : .SetData(MianJinMaoGuRow, 1, clsPara.sMianJinMaoGu)
                 .Rows(MianJinMaoGuRow).ComboList = "|La|0.4*La+15*d|支座宽-保护层|支座轴线|支座宽/2|"
                 .SetData(DiJinShenRuChangRow, 0, "底筋伸入支座长") : .SetData(DiJinShenRuChangRow, 1, clsPara.sDiJinShenRuChang)
-                .Rows(DiJinShenRuChangRow).ComboList = "|Max(支座宽/2,5*d)|Max(支座宽/2,12*d)|la|支座宽/2|支座宽-保护层|支座宽/2+5*d|"
+                .Rows(DiJinShenRuChangRow).ComboList = "|Max(支座宽/2,5*d)|Max(支座宽/2,12*d)|la|支座宽/2|支座宽-保护层|支座宽/2+5*d|支座轴线|"
                 .SetData(LTiaoZhenLenRow, 0, "左调整长度") : .SetData(LTiaoZhenLenRow, 1, clsPara.sLTiaoZhenLen)
                 .SetData(RTiaoZhenLenRow, 0, "右调整长度") : .SetData(RTiaoZhenLenRow, 1, clsPara.sRTiaoZhenLen)
                 Dim cRange As C1.Win.C1FlexGrid.CellRange = .GetCellRange(PingJunRow, 1, PingJunRow, 1)
@@ -557,6 +560,8 @@ Partial Public Class Frm_BuBanJin
             If sFF.Length > 0 Then
                 If FindBuBanJinPara(sFF) Then
                     MsgBox("参数名称重复!", MsgBoxStyle.Critical, "")
+                ElseIf sFF.Contains("|") Then
+                    MsgBox("参数名称不能包含""|""!", MsgBoxStyle.Critical, "")
                 Else
                     Dim barPara As New cls_BuBanJinPara
                     barPara.sParaName = sFF
