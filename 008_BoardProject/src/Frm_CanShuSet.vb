@@ -42,8 +42,8 @@ Public Class Frm_CanShuSet
         Dim tmpStr As String
         tmpStr = ""
 
-        Dim fs As System.IO.FileStream
-        Dim sr As System.IO.StreamReader
+        Dim fs As System.IO.FileStream = Nothing
+        Dim sr As System.IO.StreamReader = Nothing
         Dim tmparr() As String
 
         Dim iCount As Integer
@@ -84,6 +84,9 @@ Public Class Frm_CanShuSet
                 fs.Close()
             End If
         Catch ex As Exception
+        Finally
+            If Not sr Is Nothing Then sr.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
         ' If the file is missing or unreadable, or yielded no set, one default set "bbjcs1" is
         ' added. InforBBJPara relies on this, because it selects Items(0) unconditionally.
@@ -96,8 +99,8 @@ Public Class Frm_CanShuSet
     Private Function GetZhiZhuoJinPara() As Boolean
         Dim tmpStr As String
         tmpStr = ""
-        Dim fs As System.IO.FileStream
-        Dim sr As System.IO.StreamReader
+        Dim fs As System.IO.FileStream = Nothing
+        Dim sr As System.IO.StreamReader = Nothing
         Dim tmparr() As String
 
         Dim iCount As Integer
@@ -143,6 +146,9 @@ Public Class Frm_CanShuSet
                 fs.Close()
             End If
         Catch ex As Exception
+        Finally
+            If Not sr Is Nothing Then sr.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
         ' Same fallback as for slab bars: at least one support-bar set ("zzjcs1") always exists
         ' before InforZZJPara selects Items(0).
@@ -206,6 +212,8 @@ Public Class Frm_CanShuSet
             End If
             If FindBuBanJinPara(strNewPara) = True Then
                 MsgBox("参数名称重复!", MsgBoxStyle.Critical)
+            ElseIf strNewPara.Contains("|") Then
+                MsgBox("参数名称不能包含""|""!", MsgBoxStyle.Critical)
             Else
                 Dim Newcls As cls_BuBanJinPara
                 Newcls = New cls_BuBanJinPara
@@ -286,12 +294,13 @@ Public Class Frm_CanShuSet
             tmpStreamWrite.Close()
             tmpStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
     ''' <summary>
     ''' Writes a count line, then one line per set with 9 "|"-separated fields. GetBuBanJinPara
     ''' reads them by position, so the order here is the file format. A failed write is caught and
-    ''' leaves no message.
+    ''' shown in a message box.
     ''' </summary>
     Private Sub WriteBBJFile()
         Try
@@ -321,6 +330,7 @@ Public Class Frm_CanShuSet
             tmpStreamWrite.Close()
             tmpStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
     Private Sub btnAddZZJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddZZJ.Click
@@ -345,6 +355,8 @@ Public Class Frm_CanShuSet
             End If
             If FindZhiZhuoJinPara(strNewPara) = True Then
                 MsgBox("参数名称重复!", MsgBoxStyle.Critical)
+            ElseIf strNewPara.Contains("|") Then
+                MsgBox("参数名称不能包含""|""!", MsgBoxStyle.Critical)
             Else
                 Dim Newcls As cls_ZhiZhuoJinPara
 
@@ -736,9 +748,9 @@ Public Class Frm_CanShuSet
         tmpStr = ""
 
         Dim r, g, b As Double
+        Dim fs As System.IO.FileStream = Nothing
+        Dim sr As System.IO.StreamReader = Nothing
         Try
-            Dim fs As System.IO.FileStream
-            Dim sr As System.IO.StreamReader
             tmpStr = ""
             fs = New System.IO.FileStream(System.Windows.Forms.Application.StartupPath & "\Board.INI", IO.FileMode.Open, IO.FileAccess.Read)
             sr = New System.IO.StreamReader(fs)
@@ -768,6 +780,9 @@ Public Class Frm_CanShuSet
             sr.Close()
             fs.Close()
         Catch ex As Exception
+        Finally
+            If Not sr Is Nothing Then sr.Close()
+            If Not fs Is Nothing Then fs.Close()
         End Try
     End Function
     Private Function WriteBoardPara() As Boolean
@@ -793,6 +808,7 @@ Public Class Frm_CanShuSet
             sw.Close()
             fs.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Function
 
