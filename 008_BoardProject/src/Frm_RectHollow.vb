@@ -37,6 +37,7 @@ Public Class Frm_RectHollow
             btnCancel.Show()
             Height = btnOK.Location.Y + btnOK.Height + 25
         End If
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub conAddHollow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -69,6 +70,7 @@ Public Class Frm_RectHollow
         Dim st As String
         Dim sValues() As String
 
+        If ltbHollow.SelectedItem Is Nothing Then Exit Sub
         st = ltbHollow.SelectedItem : sValues = st.Split(CChar(","))
         ' Fields are taken by position (width, height, X offset, Y offset, rotation), and the key
         ' before '=' is ignored. For example, "w=150,h=150" fills width and height with 150 and
@@ -110,6 +112,8 @@ Public Class Frm_RectHollow
             sr.Close()
             f.Close()
         Catch ex As Exception
+            If Not sr Is Nothing Then sr.Close()
+            If Not f Is Nothing Then f.Close()
             InforHollow()
         End Try
     End Sub
@@ -142,6 +146,7 @@ Public Class Frm_RectHollow
     ''' delete.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         WriteFile()
     End Sub
 
