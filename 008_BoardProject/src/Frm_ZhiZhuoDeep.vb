@@ -25,7 +25,7 @@ Public Class Frm_ZhiZhuoDeep
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
 
         ReadFile()
-
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub ltbDeep_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ltbDeep.SelectedIndexChanged
@@ -82,8 +82,12 @@ Public Class Frm_ZhiZhuoDeep
         If (tmpStr.Length <= 0) Then
             Exit Sub
         ElseIf (tmpStr.LastIndexOf(",") >= 0) Then
-            lngZhiZhoudeep = Val(tmpStr.Split(",")(0))
-            lngPianXing = Val(tmpStr.Split(",")(1))
+            Try
+                lngZhiZhoudeep = Val(tmpStr.Split(",")(0))
+                lngPianXing = Val(tmpStr.Split(",")(1))
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
 
             ' Zero or negative thickness is dropped. A zero eccentricity stores the thickness
             ' alone, so "300,0" becomes 300.
@@ -98,7 +102,11 @@ Public Class Frm_ZhiZhuoDeep
                 End If
             End If
         Else
-            lngZhiZhoudeep = Val(tmpStr)
+            Try
+                lngZhiZhoudeep = Val(tmpStr)
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
 
             If (lngZhiZhoudeep > 0) Then
 
@@ -120,7 +128,7 @@ Public Class Frm_ZhiZhuoDeep
         Try
             Dim I As Integer
             ltbDeep.Items.Clear()
-            Dim objfs As New IO.FileStream(Application.StartupPath & "\ZZDeep.INI", IO.FileMode.Open, IO.FileAccess.Read)
+            Using objfs As New IO.FileStream(Application.StartupPath & "\ZZDeep.INI", IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New IO.StreamReader(objfs)
             sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
             Dim xieDeepCnt As Integer
@@ -132,6 +140,7 @@ Public Class Frm_ZhiZhuoDeep
 
             sr.Close()
             objfs.Close()
+            End Using
         Catch ex As Exception
 
             Call InforDeep()
@@ -168,6 +177,7 @@ Public Class Frm_ZhiZhuoDeep
     ''' This saves whenever the form is shown or hidden, closing included.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         Call WriteFile()
     End Sub
 
@@ -183,8 +193,12 @@ Public Class Frm_ZhiZhuoDeep
         If (tmpStr.Length <= 0) Then
             Exit Sub
         ElseIf (tmpStr.LastIndexOf(",") >= 0) Then
-            lngZhiZhoudeep = Val(tmpStr.Split(",")(0))
-            lngPianXing = Val(tmpStr.Split(",")(1))
+            Try
+                lngZhiZhoudeep = Val(tmpStr.Split(",")(0))
+                lngPianXing = Val(tmpStr.Split(",")(1))
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
 
             If (lngZhiZhoudeep > 0) _
             Then
@@ -197,7 +211,11 @@ Public Class Frm_ZhiZhuoDeep
                 End If
             End If
         Else
-            lngZhiZhoudeep = Val(tmpStr)
+            Try
+                lngZhiZhoudeep = Val(tmpStr)
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
 
             If (lngZhiZhoudeep > 0) Then
 
