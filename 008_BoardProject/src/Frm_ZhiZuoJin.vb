@@ -86,6 +86,7 @@ Public Class Frm_ZhiZuoJin
                 Dim sTmp As String = ""
                 Dim FileS As FileStream = New FileStream(Application.StartupPath + "\ZhiZuoJin.INI", FileMode.OpenOrCreate, FileAccess.Read)
                 Dim textFile As StreamReader = New StreamReader(FileS)
+                Try
                 textFile.BaseStream.Seek(0, SeekOrigin.Begin)
                 ' Val of a missing or non-numeric first line is 0, so a new empty file loads
                 ' nothing.
@@ -110,7 +111,9 @@ Public Class Frm_ZhiZuoJin
                     Mdu_Data.arrZhiZhuoJinPara.Add(clsPara.sParaName, clsPara)
                     clsPara = Nothing
                 Next
-                textFile.Close()
+                Finally
+                    textFile.Close()
+                End Try
             End If
 
         Catch ex As Exception
@@ -169,6 +172,7 @@ Public Class Frm_ZhiZuoJin
             fs.Close()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
 
 
         End Try
@@ -223,8 +227,8 @@ Public Class Frm_ZhiZuoJin
                 clsZZJ.iLeftLenght = Val(Me.txtLeftLen.Text)
                 clsZZJ.iRigthLenght = Val(Me.txtRightLen.Text)
                 ' cmbGJ text needs a "-". For example, "A10-200" gives iJMDis 200, grade 1 and
-                ' diameter 10. Text without "-" throws at Split(...)(1).
-                clsZZJ.iJMDis = Val((Me.cmbGJ.Text.Split("-"))(1))
+                ' diameter 10. Text without "-" keeps iJMDis.
+                If Me.cmbGJ.Text.Contains("-") Then clsZZJ.iJMDis = Val((Me.cmbGJ.Text.Split("-"))(1))
                 clsZZJ.iGrade = Me.GetGangJinGrade(Me.cmbGJ.Text)
                 clsZZJ.sngDia = Me.GetGangJinDiameter(Me.cmbGJ.Text)
                 '参数
@@ -238,7 +242,7 @@ Public Class Frm_ZhiZuoJin
             clsZZJ.iBuZhiFanWei = Me.GetBuZhiFanWei
             clsZZJ.iLeftLenght = Val(Me.txtLeftLen.Text)
             clsZZJ.iRigthLenght = Val(Me.txtRightLen.Text)
-            clsZZJ.iJMDis = Val((Me.cmbGJ.Text.Split("-"))(1))
+            If Me.cmbGJ.Text.Contains("-") Then clsZZJ.iJMDis = Val((Me.cmbGJ.Text.Split("-"))(1))
             clsZZJ.iGrade = Me.GetGangJinGrade(Me.cmbGJ.Text)
             clsZZJ.sngDia = Me.GetGangJinDiameter(Me.cmbGJ.Text)
 
@@ -479,7 +483,7 @@ Public Class Frm_ZhiZuoJin
     Public Function GetGangJinDiameter(ByVal strGJ As String) As Single
         Dim strTmp As String
         Dim intMid As Integer
-        strGJ.Trim()
+        strGJ = strGJ.Trim()
         ' "B25-200": "-" is at 4, so Mid(strGJ, 2, 2) = "25" and the result is 25. A "-" in first
         ' position gives a negative length, which Mid rejects with an exception.
         intMid = InStr(strGJ, "-", CompareMethod.Text)
@@ -570,6 +574,8 @@ Public Class Frm_ZhiZuoJin
                 Exit Do
             ElseIf Me.FindZhiZhuoJinPara(strTmp) = True Then
                 MsgBox("参数名称重复!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
+            ElseIf strTmp.Contains("|") Then
+                MsgBox("参数名称不能包含""|""!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
             Else
                 clsPara = New cls_ZhiZhuoJinPara
                 clsPara.sParaName = strTmp
