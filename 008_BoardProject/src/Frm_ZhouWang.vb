@@ -90,7 +90,7 @@ Public Class Frm_ZhouWang
 
 
         ' This marks the grid origin, the point the rotation turns about.
-        Grap.FillEllipse(New SolidBrush(Color.Red), New Rectangle(-3, -3, 6, 6))
+        Grap.FillEllipse(Brushes.Red, New Rectangle(-3, -3, 6, 6))
 
         If bShowLabel Then
             ' The label transform keeps the grid origin but drops the Y flip, so text is drawn
@@ -157,6 +157,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画下开间标注
@@ -194,6 +195,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画左开间
@@ -240,6 +242,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画左开间标注
@@ -276,6 +279,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画上开间
@@ -322,6 +326,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画上开间标注
@@ -357,6 +362,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画右开间
@@ -402,6 +408,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画右开间标注
@@ -438,6 +445,7 @@ Public Class Frm_ZhouWang
                 j = j + 1
             End While
         Next
+        LinePen.Dispose()
     End Sub
 
     '画水平方向尺寸标注
@@ -481,7 +489,11 @@ Public Class Frm_ZhouWang
             Pt3.X = pt.X + (W - sngTxtW) / 2
             Pt3.Y = pt.Y + H / 2
         End If
-        Grap.DrawString(sTxt, New Font("宋体", iTxtSize, FontStyle.Regular), Br, Pt3)
+        Dim LblFont As New Font("宋体", iTxtSize, FontStyle.Regular)
+        Grap.DrawString(sTxt, LblFont, Br, Pt3)
+        LblFont.Dispose()
+        Br.Dispose()
+        LinePen.Dispose()
     End Sub
 
     '绘制垂直方向尺寸标注
@@ -524,7 +536,11 @@ Public Class Frm_ZhouWang
             Pt3.X = pt.X + W / 2
             Pt3.Y = pt.Y + H / 2 - sngTxtH / 2
         End If
-        Grap.DrawString(sTxt, New Font("宋体", iTxtSize, FontStyle.Regular), Br, Pt3)
+        Dim LblFont As New Font("宋体", iTxtSize, FontStyle.Regular)
+        Grap.DrawString(sTxt, LblFont, Br, Pt3)
+        LblFont.Dispose()
+        Br.Dispose()
+        LinePen.Dispose()
     End Sub
 
     '在picZhouXian中按下鼠标
@@ -569,8 +585,8 @@ Public Class Frm_ZhouWang
 
         ' The drawing area is the visible area less iBianDis on every side, stored as whole
         ' pixels.
-        H = Grap.VisibleClipBounds.Height - iBianDis * 2
-        W = Grap.VisibleClipBounds.Width - iBianDis * 2
+        H = picZhouXian.ClientSize.Height - iBianDis * 2
+        W = picZhouXian.ClientSize.Width - iBianDis * 2
         iYiBiaoH = GetZhouWangABSHeight()         '绝对高度
         iYiBiaoW = GetZhouWangABSWidth()          '绝对宽度
         iZhouH = GetZhouWangHeight()
@@ -589,12 +605,12 @@ Public Class Frm_ZhouWang
         sngScaleTemp = sngScaleTemp + sngFuScale            '再加放大倍数
         If sngScaleTemp <= 0.001 Then sngScaleTemp = 0.001
         sngScale = sngScaleTemp
-        sngLineAng = clsZhouWang.sngZhuanJiao Mod 360              '柱网轴线角度
+        sngLineAng = ((clsZhouWang.sngZhuanJiao Mod 360) + 360) Mod 360              '柱网轴线角度
 
         ' These place the unrotated bounding box centered. sngOrgX is its left edge and sngOrgY
         ' its bottom edge, because grid Y grows upward from the origin.
-        sngOrgX = (Grap.VisibleClipBounds.Width - sngScaleTemp * iYiBiaoW) / 2
-        sngOrgY = Grap.VisibleClipBounds.Height - (Grap.VisibleClipBounds.Height - sngScaleTemp * iYiBiaoH) / 2
+        sngOrgX = (picZhouXian.ClientSize.Width - sngScaleTemp * iYiBiaoW) / 2
+        sngOrgY = picZhouXian.ClientSize.Height - (picZhouXian.ClientSize.Height - sngScaleTemp * iYiBiaoH) / 2
 
         ' Rotating about the origin swings parts of the grid to the left of or below it. Each
         ' branch moves the origin by the amount that swings out, so the rotated bounding box stays
@@ -647,8 +663,8 @@ Public Class Frm_ZhouWang
         ' This is the height of the bounding box of the rotated grid. Example: 6000 wide and 3000
         ' high at 30° gives 3000·cos30 ≈ 2598 plus 6000·sin30 = 3000, so 5598. Intermediate
         ' results are rounded to whole numbers when stored in iTemp. Angles at or below 0.0001
-        ' return the unrotated height; this includes negative ones, because Mod keeps the sign.
-        Dim sngLineAng As Single = clsZhouWang.sngZhuanJiao Mod 360              '柱网轴线角度
+        ' return the unrotated height; negative angles are first turned into the same angle from 0 to 360.
+        Dim sngLineAng As Single = ((clsZhouWang.sngZhuanJiao Mod 360) + 360) Mod 360              '柱网轴线角度
         Dim iTemp As Integer
 
         If sngLineAng <= 0.0001 Then                            '小于0.0001度
@@ -689,7 +705,7 @@ Public Class Frm_ZhouWang
         Dim iW As Integer = GetZhouWangWidth()
         ' This is the bounding-box width for the same angles. The example above gives 3000·0.5 =
         ' 1500 plus 6000·cos30 ≈ 5196, about 6696.
-        Dim sngLineAng As Single = clsZhouWang.sngZhuanJiao Mod 360              '柱网轴线角度
+        Dim sngLineAng As Single = ((clsZhouWang.sngZhuanJiao Mod 360) + 360) Mod 360              '柱网轴线角度
         Dim iTemp As Integer
 
         If sngLineAng <= 0.0001 Then                            '小于0.0001度
