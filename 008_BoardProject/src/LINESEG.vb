@@ -100,6 +100,10 @@ Public Class LINESEG
         L.bse = bse
         L.bsP = bsP
         L.beP = beP
+        L.iNo = iNo
+        L.iZhiZhuoDeep = iZhiZhuoDeep
+        L.iPianXingDis = iPianXingDis
+        L.iFlag = iFlag
     End Sub
 
     ''' <summary>
@@ -113,6 +117,16 @@ Public Class LINESEG
         s.Y = s.Y * sgd
         e.X = e.X * sgd
         e.Y = e.Y * sgd
+        bsP.X = bsP.X * sgd
+        bsP.Y = bsP.Y * sgd
+        beP.X = beP.X * sgd
+        beP.Y = beP.Y * sgd
+        For i As Integer = 0 To InterP.Count - 1
+            Dim tempP As PointF = CType(InterP(i), PointF)
+            tempP.X = tempP.X * sgd
+            tempP.Y = tempP.Y * sgd
+            InterP(i) = tempP
+        Next
         If line1 Is Nothing = False Then
             line1.s.X = line1.s.X * sgd
             line1.s.Y = line1.s.Y * sgd
