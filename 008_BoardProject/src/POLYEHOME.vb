@@ -51,6 +51,7 @@ Public Class POLYEHOME
             End If
             sldbrh = New SolidBrush(clr)
             Grap.FillPolygon(sldbrh, pp) 'B面板
+            sldbrh.Dispose()
 
             '显示板编号
             If bShowBoardLab = True Then
@@ -65,6 +66,8 @@ Public Class POLYEHOME
                 P.Y = -(P.Y + y)
                 Call SetGraphicsLabelOrg(Grap, 1, 0, 0, 1, sngOrgX, sngOrgY)
                 Grap.DrawString(CStr(Me.iBanDeep), fnt, spBrush, P)
+                spBrush.Dispose()
+                fnt.Dispose()
                 Call SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
             End If
         End If
@@ -100,6 +103,7 @@ Public Class POLYEHOME
             Next
             spBrush = New SolidBrush(clrBoardColor)
             Grap.FillPolygon(spBrush, pp) 'B面板
+            spBrush.Dispose()
         End If
     End Sub
     '设置多边型的画图模式
