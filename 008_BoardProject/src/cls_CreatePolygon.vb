@@ -68,7 +68,9 @@
         Dim r As RectangleF
         If selObj IsNot Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Using lg As Graphics = picDrawBoard.CreateGraphics
+                DrawLenDis(lg, selObj, aPos, X, Y)
+            End Using
             Exit Sub
         Else
             If arrTempPolygon.Count > 0 Then
@@ -90,7 +92,9 @@
         If selObj Is Nothing Then
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If selObj IsNot Nothing Then
-                DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Using lg As Graphics = picDrawBoard.CreateGraphics
+                    DrawLenDis(lg, selObj, aPos, X, Y)
+                End Using
             Else
                 ppos.Hide()
             End If
@@ -151,15 +155,21 @@
                     Case 1
                     Case 2
                         Dim tLine As New cls_Line(mFormPoint(m_step - 2), mFormPoint((m_step - 1)), False)   '只求边线
-                        tLine.Draw(picDrawBoard.CreateGraphics, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        Using lg As Graphics = picDrawBoard.CreateGraphics
+                            tLine.Draw(lg, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        End Using
                         arrTempPolygon.Add(tLine)
                     Case 3
                         Dim tLine As New cls_Line(mFormPoint(m_step - 2), mFormPoint((m_step - 1)), False)   '只求边线
-                        tLine.Draw(picDrawBoard.CreateGraphics, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        Using lg As Graphics = picDrawBoard.CreateGraphics
+                            tLine.Draw(lg, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        End Using
                         arrTempPolygon.Add(tLine)
                     Case Else
                         Dim tLine As New cls_Line(mFormPoint(m_step - 2), mFormPoint((m_step - 1)), False)   '只求边线
-                        tLine.Draw(picDrawBoard.CreateGraphics, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        Using lg As Graphics = picDrawBoard.CreateGraphics
+                            tLine.Draw(lg, cls_Base.SelShowMode.OnlyMe, X, Y)
+                        End Using
                         arrTempPolygon.Add(tLine)
                         tLine = Nothing
                         '判断是否可以画区域
