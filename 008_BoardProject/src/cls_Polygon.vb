@@ -76,6 +76,7 @@
             Dim p As New Pen(clr1, w1)
             p.DashStyle = DashStyle1
             Grap.DrawLine(p, line1, line2)
+            p.Dispose()
             ' The temporary modes draw a copy carrying the depth and offset from frmZhiZhuo, so
             ' the stored segment keeps its own values. Val turns non-numeric text into 0.
             If DrawMode = GraphicDrawMode.TempZZ1 Or DrawMode = GraphicDrawMode.TempZZ2 Then
@@ -145,6 +146,7 @@
             tempP2.Y = L.linee.e.Y + y
             Grap.DrawLine(pen1, tempP, tempP2)
         End If
+        pen1.Dispose()
     End Sub
 
     Private Function GetZhenTiDrawMode() As cls_Base.GraphicDrawMode
