@@ -57,7 +57,9 @@ Partial Public Class Frm_MaDengJin
     Public Sub SetMaDengJinData(ByRef clsMDJ As cls_MaDengJin)
         clsMDJ.iBuZhiFanWei = GetBuZhiFanWei()
         ' The spacing is the part after the dash, so "A10-1000" gives 1000.
-        clsMDJ.iJMDis = CInt(Val(Me.cmbGJ.Text.Split("-"c)(1)))
+        If Me.cmbGJ.Text.Split("-"c).Length > 1 Then
+            clsMDJ.iJMDis = CInt(Val(Me.cmbGJ.Text.Split("-"c)(1)))
+        End If
         clsMDJ.iGrade = GetGangJinGrade(Me.cmbGJ.Text)
         clsMDJ.sngDia = GetGangJinDiameter(Me.cmbGJ.Text)
         clsMDJ.iKuaLiLen = CInt(Val(Me.txtKuaLiLen.Text))
@@ -103,19 +105,21 @@ Partial Public Class Frm_MaDengJin
     Public Function GetGangJinDiameter(ByVal strGJ As String) As Single
         Dim strDji As String
         Dim i As Integer
-        strGJ.Trim()
+        Dim iStart As Integer
+        strGJ = strGJ.Trim()
+        iStart = If(IsNumeric(Mid(strGJ, 1, 1)), 1, 2)
         i = InStr(strGJ, "-", CompareMethod.Text)
         If i > 0 Then
-            ' The grade letter takes one character, so the diameter starts at position 2 and runs
+            ' The grade letter, when given, takes one character, so the diameter starts at position 2 and runs
             ' up to the dash. For "A10-1000", i = 4, giving "10"; for "A6.5-1000", i = 5, giving
             ' "6.5".
-            strDji = Mid(strGJ, 2, i - 2)
+            strDji = Mid(strGJ, iStart, i - iStart)
             If IsNumeric(strDji) = False Then
                 Return 0.0F
             End If
             Return CType(strDji, Single)
         Else
-            strDji = Mid(strGJ, 2, strGJ.Length - 1)
+            strDji = Mid(strGJ, iStart, strGJ.Length - iStart + 1)
             If IsNumeric(strDji) = False Then
                 Return 0.0F
             End If
