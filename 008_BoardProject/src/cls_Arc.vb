@@ -114,6 +114,7 @@
                 DrawAux(g, arc, DrawMode, x, y)
             End If
         Next
+        pen.Dispose()
     End Sub
     ''' <summary>
     ''' Draws nothing unless bShowAux is set; every auxiliary line uses clsAuxLineColor whatever the
@@ -166,6 +167,7 @@
                 p2.Y = arc.linee.e.Y + y
                 g.DrawLine(pen, p1, p2)
             End If
+            pen.Dispose()
         End If
     End Sub
 
