@@ -222,6 +222,7 @@ Public Class cls_Arc2P
                     DrawAux(g, arc, mGDM, x, y)
                 End If
             Next
+            drawpen.Dispose()
         Catch ex As Exception
         End Try
     End Sub
@@ -288,6 +289,7 @@ Public Class cls_Arc2P
             ptOver = New PointF(arc.linee.e.X - x, arc.linee.e.Y + y)
             g.DrawLine(drawpen, ptStart, ptOver)
         End If
+        drawpen.Dispose()
     End Sub
 
     ''' <summary>
