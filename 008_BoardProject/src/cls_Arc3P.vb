@@ -108,6 +108,7 @@ Public Class cls_Arc3P
             End If
 
         Next
+        Pen1.Dispose()
     End Sub
 
     Private Sub DrawAux(ByRef g As Graphics, ByRef arc As ARCSEG, ByVal DrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
@@ -170,6 +171,7 @@ Public Class cls_Arc3P
                 p2.Y = arc.linee.e.Y + y
                 g.DrawLine(Pen1, p1, p2)
             End If
+            Pen1.Dispose()
         End If
     End Sub
     Private Function GetZhenTiDrawMode() As GraphicDrawMode
