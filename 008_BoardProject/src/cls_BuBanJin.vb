@@ -161,6 +161,10 @@ Public Class cls_BuBanJin
                 Grap.ResetTransform()
                 SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
             End If
+            Pen1.Dispose()
+            txtLabelLine.Dispose()
+            nF.Dispose()
+            sB.Dispose()
         Else
             c = element(0)
             Dim iWidth As Integer = element(1)
@@ -241,6 +245,10 @@ Public Class cls_BuBanJin
             End If
             Grap.ResetTransform()
             SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
+            Pen1.Dispose()
+            txtLabelLine.Dispose()
+            nF.Dispose()
+            sB.Dispose()
         End If
     End Sub
 
@@ -429,7 +437,7 @@ Public Class cls_BuBanJin
                 lg.s = Me.ArcGJ.pCenter
                 lg.e = Me.ArcGJ.e
                 Dim iResultR As Integer = ClPoint(Me.ArcGJ.e, iDeep, lg, pL, pR)
-                If iResultL = 1 Then
+                If iResultR = 1 Then
                     If DistPtoP(Me.ArcGJ.pCenter, pL) < DistPtoP(Me.ArcGJ.pCenter, pR) Then
                         RP1 = pL
                     Else
