@@ -123,6 +123,8 @@ Imports BoardProject.Mdu_Const
 
         Catch ex As Exception
 
+        Finally
+            If Not Pen Is Nothing Then Pen.Dispose()
         End Try
 
     End Sub
@@ -185,6 +187,7 @@ Imports BoardProject.Mdu_Const
                 g.DrawLine(Pen, p1, p2)
             End If
 
+            Pen.Dispose()
         End If
     End Sub
 
