@@ -69,11 +69,15 @@ Public Class cls_CreateArc
         selObj = OnTuYuanPointF(aPos, sngScale)
         If selObj IsNot Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim ptGrap As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(ptGrap, selObj, aPos, X, Y)
+            ptGrap.Dispose()
         Else
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If selObj IsNot Nothing Then
-                DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Dim meGrap As Graphics = picDrawBoard.CreateGraphics
+                DrawLenDis(meGrap, selObj, aPos, X, Y)
+                meGrap.Dispose()
             Else
                 Ppos.Hide()
             End If
@@ -190,12 +194,16 @@ ByVal x As Single, ByVal y As Single)
                         m_Begin = aPos
                         m_End = aPos
                         Dim sArc As cls_Arc = New cls_Arc(m_Center, aPos, aPos, False)
-                        sArc.Draw(picDrawBoard.CreateGraphics, cls_Base.SelShowMode.No, X, Y)
+                        Dim sGrap As Graphics = picDrawBoard.CreateGraphics
+                        sArc.Draw(sGrap, cls_Base.SelShowMode.No, X, Y)
+                        sGrap.Dispose()
                         sArc = Nothing
                     Case 3
                         tmpArc = New cls_Arc(m_Center, m_Begin, aPos, True)
 
-                        tmpArc.Draw(picDrawBoard.CreateGraphics, SelShowMode.AllYiZhi, X, Y)
+                        Dim aGrap As Graphics = picDrawBoard.CreateGraphics
+                        tmpArc.Draw(aGrap, SelShowMode.AllYiZhi, X, Y)
+                        aGrap.Dispose()
                         clsTuYuans.AddTuYuan(tmpArc, sngScale)
 
                         clsCreateHome.CreateAllHome()
@@ -282,6 +290,7 @@ ByVal x As Single, ByVal y As Single)
             m_Step = 0
         End If
 
+        m_Grap.Dispose()
         Return aPos
 
     End Function
