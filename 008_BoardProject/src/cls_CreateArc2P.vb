@@ -65,12 +65,16 @@ TryAgain:
         selObj = OnTuYuanPointF(aPos, sngScale)        ' 抓取图元端点
         If Not selObj Is Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)        ' 高亮度显示图元端点
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gLen As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gLen, selObj, aPos, X, Y)
+            gLen.Dispose()
             Exit Sub
         End If
         selObj = OnTuYuanMeFObj(aPos, sngScale)        ' 抓取图元本身
         If Not selObj Is Nothing Then
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gLen As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gLen, selObj, aPos, X, Y)
+            gLen.Dispose()
             Exit Sub
         End If
         Ppos.Hide()
@@ -104,7 +108,9 @@ TryAgain:
                         End If
                         m_End = aPos
                         tuyuan = New cls_Arc2P(m_Begin, m_End, iDu, True)
-                        tuyuan.Draw(picDrawBoard.CreateGraphics, SelShowMode.XiangSu, X, Y)
+                        Dim gArc As Graphics = picDrawBoard.CreateGraphics
+                        tuyuan.Draw(gArc, SelShowMode.XiangSu, X, Y)
+                        gArc.Dispose()
                         clsTuYuans.AddTuYuan(tuyuan, sngScale)
                         clsCreateHome.CreateAllHome()
                         m_Step = 0
