@@ -62,11 +62,15 @@ Public Class cls_CreateArc3P
         selObj = OnTuYuanPointF(aPos, sngScale)
         If Not selObj Is Nothing Then
             Call FillOnPointRect(g, aPos, X, Y, sngScale)
-            Call DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Using gLen As Graphics = picDrawBoard.CreateGraphics
+                Call DrawLenDis(gLen, selObj, aPos, X, Y)
+            End Using
         Else
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If Not selObj Is Nothing Then
-                Call DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Using gLen As Graphics = picDrawBoard.CreateGraphics
+                    Call DrawLenDis(gLen, selObj, aPos, X, Y)
+                End Using
             Else
                 ppos.Hide()
             End If
@@ -88,7 +92,9 @@ Public Class cls_CreateArc3P
                         m_Center = aPos
                     Case 3
                         Dim canh As New cls_Arc3P(m_Begin, m_Center, aPos, True)
-                        canh.Draw(picDrawBoard.CreateGraphics, SelShowMode.AllYiZhi, X, Y)
+                        Using gArc As Graphics = picDrawBoard.CreateGraphics
+                            canh.Draw(gArc, SelShowMode.AllYiZhi, X, Y)
+                        End Using
                         clsTuYuans.AddTuYuan(canh, sngScale)
                         clsCreateHome.CreateAllHome()
                         m_Step = 0
