@@ -290,7 +290,7 @@ Public Class cls_CreateBuBanJin
                                 fm.txtLenDisPos.Text = Int(CType(objtemp1, ARCSEG).r / sngBiLiChi)
                                 ' Cancel leaves the handler with m_Step still 1 and the slab kept,
                                 ' so the user can click an arc again.
-                                If fm.ShowDialog = DialogResult.Cancel Then Exit Sub
+                                If fm.ShowDialog = DialogResult.Cancel Then fm.Dispose() : Exit Sub
 
                                 objTemp = New cls_BuBanJin
                                 frmBuBanJin.SetBuBanJinData(objTemp)
@@ -304,6 +304,7 @@ Public Class cls_CreateBuBanJin
                                     m_Step = 0
                                 End If
                                 bOK = True
+                                fm.Dispose()
                                 fm = Nothing
                                 Exit For
                             End If
@@ -450,7 +451,7 @@ Public Class cls_CreateBuBanJin
 
                         Dim fm As New Frm_LenDisPos
                         fm.txtLenDisPos.Text = Int(CType(objtemp1, ARCSEG).r / sngBiLiChi)
-                        If fm.ShowDialog = DialogResult.Cancel Then Exit Sub
+                        If fm.ShowDialog = DialogResult.Cancel Then fm.Dispose() : Exit Sub
 
                         objTemp = New cls_BuBanJin
                         frmBuBanJin.SetBuBanJinData(objTemp)
@@ -462,6 +463,7 @@ Public Class cls_CreateBuBanJin
                             m_Step = 0
                             arrHomes.Clear()
                         End If
+                        fm.Dispose()
                         fm = Nothing
                         Exit For
                     End If
@@ -652,12 +654,10 @@ Public Class cls_CreateBuBanJin
                             If objtemp1.GetType Is GetType(LINESEG) Then
                                 If CType(objtemp1, LINESEG).OnMeF(aPos, sngScale, pIntesect) Then
                                     bOK = True
-                                    Exit For
                                 End If
                             ElseIf objtemp1.GetType Is GetType(ARCSEG) Then
                                 If CType(objtemp1, ARCSEG).OnMeF(aPos, sngScale, pIntesect) Then
                                     bOK = True
-                                    Exit For
                                 End If
                             End If
                             If bOK Then
@@ -670,6 +670,7 @@ Public Class cls_CreateBuBanJin
                                     arrHomes.Clear()
                                     m_Step = 0
                                 End If
+                                Exit For
                             End If
                         Next
                     End If
@@ -800,7 +801,7 @@ Public Class cls_CreateBuBanJin
 
                                 Dim fm As New Frm_LenDisPos
                                 fm.txtLenDisPos.Text = Int(CType(objtemp1, ARCSEG).r / sngBiLiChi)
-                                If fm.ShowDialog = DialogResult.Cancel Then Exit Sub
+                                If fm.ShowDialog = DialogResult.Cancel Then fm.Dispose() : Exit Sub
 
                                 Dim objTemp As cls_BuBanJin
                                 objTemp = New cls_BuBanJin
@@ -813,6 +814,7 @@ Public Class cls_CreateBuBanJin
                                     m_Step = 0
                                     arrHomes.Clear()
                                 End If
+                                fm.Dispose()
                                 fm = Nothing
                                 Exit For
                             End If
