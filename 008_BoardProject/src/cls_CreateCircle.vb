@@ -57,11 +57,15 @@ Imports BoardProject.cls_Base
         selObj = OnTuYuanPointF(aPos, sngScale) '点的“设为起始点”实现及信息显示，并高亮
         If Not selObj Is Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gPoint As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gPoint, selObj, aPos, X, Y)
+            gPoint.Dispose()
         Else
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If Not selObj Is Nothing Then
-                DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Dim gSeg As Graphics = picDrawBoard.CreateGraphics
+                DrawLenDis(gSeg, selObj, aPos, X, Y)
+                gSeg.Dispose()
             Else
                 Ppos.Hide()
             End If
@@ -179,6 +183,7 @@ Imports BoardProject.cls_Base
             m_Step = 0
         End If
 
+        g.Dispose()
         Return aPos
 
     End Function
@@ -233,7 +238,9 @@ Imports BoardProject.cls_Base
                         m_pCircle = aPos
                     Case 2
                         Circle = New cls_Circle(m_Center, aPos, True)
-                        Circle.Draw(picDrawBoard.CreateGraphics, cls_Base.SelShowMode.AllYiZhi, X, Y)
+                        g = picDrawBoard.CreateGraphics
+                        Circle.Draw(g, cls_Base.SelShowMode.AllYiZhi, X, Y)
+                        g.Dispose()
 
                         clsTuYuans.AddTuYuan(Circle, sngScale)
                         clsCreateHome.CreateAllHome()
