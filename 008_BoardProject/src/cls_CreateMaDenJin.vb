@@ -509,6 +509,7 @@ End Class
             colorSel = SelDataArr(0)
             width = SelDataArr(1)
             style = SelDataArr(2)
+            If Aaaaa IsNot Nothing Then Aaaaa.Dispose()
             Aaaaa = New Pen(colorSel, width)
             Aaaaa.DashStyle = style
             Grap.DrawLine(Aaaaa, Pt1F, Pt2F)
@@ -539,10 +540,14 @@ End Class
                 PtF.Y += 15
 
                 .DrawString("(" & iKuaLiLen & "," & iZhiChenLen & ")", Font1, Bursh, PtF)
+                PenT.Dispose()
+                Font1.Dispose()
+                Bursh.Dispose()
 
             End With
             SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
         End If
+        Aaaaa.Dispose()
 
 
     End Sub
@@ -773,9 +778,9 @@ End Class
             arrLinesPointLK(3).e = arrLineRECT.s
 
 
-            ' The test uses only the segment from PsGJ(0) to PsGJ(1). A crossing of any rectangle
-            ' edge, or either end of that segment inside the rectangle, selects the support.
-            i = 0
+            ' Each segment from PsGJ(0) to PsGJ(5) is tested. A crossing of any rectangle
+            ' edge, or either end of a segment inside the rectangle, selects the support.
+            For i = 0 To 4
             arrLinesPoint1.s = PsGJ(i)
             arrLinesPoint1.e = PsGJ(i + 1)
             If Intersection((arrLinesPoint1), (arrLineRECT), tPTF) Then
@@ -800,8 +805,9 @@ End Class
 
 
                 Me.DrawMode = GraphicDrawMode.Steel
-                Return False
             End If
+            Next
+            Return False
 
 
         Else
