@@ -54,12 +54,16 @@ Public Class cls_CreateRectangle
         selObj = OnTuYuanPointF(aPos, sngScale)
         If selObj IsNot Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gLen As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gLen, selObj, aPos, X, Y)
+            gLen.Dispose()
             GoTo 1
         End If
         selObj = OnTuYuanMeFObj(aPos, sngScale)
         If selObj IsNot Nothing Then
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gLen As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gLen, selObj, aPos, X, Y)
+            gLen.Dispose()
             GoTo 1
         End If
         Ppos.Hide()
@@ -134,6 +138,7 @@ Public Class cls_CreateRectangle
             t = Nothing
             TuY = New cls_Rectangle(mStartP, aPos, False)
             TuY.Draw(g, SelShowMode.AllYiZhi, X, Y)
+            g.Dispose()
             clsTuYuans.AddTuYuan(TuY, sngScale)
 
             clsCreateHome.CreateAllHome()
@@ -185,12 +190,14 @@ Public Class cls_CreateRectangle
                         psgd = mStartP
                         t2 = New cls_Rectangle(mStartP, mEndP, False)
                         t2.bShowLabel = True
-                        t2.Draw(picDrawBoard.CreateGraphics, SelShowMode.Normal, X, Y)
+                        g = picDrawBoard.CreateGraphics
+                        t2.Draw(g, SelShowMode.Normal, X, Y)
                         t2 = Nothing
                         mStartP = psgd
                         mEndP = aPos
                         mTuYuan = New cls_Rectangle(mStartP, mEndP, False)
-                        mTuYuan.Draw(picDrawBoard.CreateGraphics, SelShowMode.AllYiZhi, X, Y)
+                        mTuYuan.Draw(g, SelShowMode.AllYiZhi, X, Y)
+                        g.Dispose()
                         clsTuYuans.AddTuYuan(mTuYuan, sngScale)
                         clsCreateHome.CreateAllHome()
                         m_Step = 0
