@@ -74,6 +74,7 @@ Public Class cls_CreateShowData
             byeChange = 1
 
         End If
+        frmBBJ.Dispose()
     End Sub
 
     Private Sub SetMdiZhiZhuoJin(ByRef clsZZJ As cls_ZhiZuoJin)
@@ -98,6 +99,7 @@ Public Class cls_CreateShowData
             byeChange = 1
 
         End If
+        frmZZJ.Dispose()
     End Sub
     Private Sub SetMdiMaDengJin(ByRef clsMDJ As cls_MaDengJin)
         Dim frmMDJ As New Frm_MaDengJin
@@ -117,6 +119,7 @@ Public Class cls_CreateShowData
             byeChange = 1
 
         End If
+        frmMDJ.Dispose()
     End Sub
     Private Sub SetRectHollow(ByRef clsRectHollow As cls_RectHollow)
         Dim frmRectHollow As New Frm_RectHollow
@@ -175,6 +178,7 @@ Public Class cls_CreateShowData
 
             byeChange = 1
         End If
+        frmRectHollow.Dispose()
     End Sub
 
     Private Sub SetCirlceHollow(ByRef clsCirlceHollow As cls_CirlceHollow)
@@ -225,6 +229,7 @@ Public Class cls_CreateShowData
             byeChange = 1
 
         End If
+        frmCirlceHollow.Dispose()
     End Sub
 
     ''' <summary>
@@ -428,6 +433,7 @@ Public Class cls_CreateShowData
                                 Penf.DashStyle = ds
 
                                 g.DrawLine(Penf, p1, p2)
+                                Penf.Dispose()
 
 
                             ElseIf p.GetType Is GetType(ARCSEG) Then
@@ -453,6 +459,7 @@ Public Class cls_CreateShowData
                                 ' DrawArc takes BeginAngle and AngleLen in degrees, measured
                                 ' clockwise on screen.
                                 g.DrawArc(Penf, rect, clsArc.BeginAngle, clsArc.AngleLen)
+                                Penf.Dispose()
 
                             End If
                         Next
