@@ -155,11 +155,13 @@ Imports System.Windows.Forms
     Private Function GetHomeZhouXianObj1(ByRef obj As Object, ByVal p As PointF) As ArrayList
         Dim tmpArr As New ArrayList
         Dim objTmp As Object
-        ' Ends only when GetNextZhiZuo finds no continuation. bse picks whichever end of the new
-        ' segment lies away from the shared point, so the walk keeps moving outward.
+        Dim objFirst As Object = obj
+        ' Ends when GetNextZhiZuo finds no continuation or the chain closes back on its first
+        ' segment. bse picks whichever end of the new segment lies away from the shared point,
+        ' so the walk keeps moving outward.
         While 1 = 1
             objTmp = GetNextZhiZuo(obj, p)
-            If objTmp Is Nothing Then
+            If objTmp Is Nothing OrElse objTmp Is objFirst Then
                 Exit While
             Else
                 tmpArr.Add(objTmp)
@@ -219,12 +221,12 @@ Imports System.Windows.Forms
             If arr.Count = 2 Then
                 If arr.Item(0).GetType Is GetType(ARCSEG) And arr.Item(1).GetType Is GetType(ARCSEG) Then
                     If arr.Item(0) IsNot obj Then
-                        ' Arcs continue only when the two arcs at p have different centres.
-                        If DistPtoP(CType(arr.Item(0), ARCSEG).pCenter, CType(arr.Item(1), ARCSEG).pCenter) <> 0 Then
+                        ' Arcs continue only when the two arcs at p have the same centre.
+                        If DistPtoP(CType(arr.Item(0), ARCSEG).pCenter, CType(arr.Item(1), ARCSEG).pCenter) = 0 Then
                             Return arr.Item(0)
                         End If
                     ElseIf arr.Item(1) IsNot obj Then
-                        If DistPtoP(CType(arr.Item(0), ARCSEG).pCenter, CType(arr.Item(1), ARCSEG).pCenter) <> 0 Then
+                        If DistPtoP(CType(arr.Item(0), ARCSEG).pCenter, CType(arr.Item(1), ARCSEG).pCenter) = 0 Then
                             Return arr.Item(1)
                         End If
                     End If
