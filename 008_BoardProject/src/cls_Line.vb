@@ -60,12 +60,16 @@ Imports System.Math
         selObj = OnTuYuanPointF(aPos, sngScale)
         If selObj IsNot Nothing Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Dim gLen As Graphics = picDrawBoard.CreateGraphics
+            DrawLenDis(gLen, selObj, aPos, X, Y)
+            gLen.Dispose()
         Else
             '移动到线上
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If Not selObj Is Nothing Then
-                DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Dim gSeg As Graphics = picDrawBoard.CreateGraphics
+                DrawLenDis(gSeg, selObj, aPos, X, Y)
+                gSeg.Dispose()
             Else
                 Ppos.Hide()
             End If
@@ -152,13 +156,17 @@ Imports System.Math
                         sLine = New cls_Line(m_Begin, m_End, False) '辅助线 cls_Line 실선
                         sLine.bShowLabel = True
                         sLine.bShowLabelArc = True
-                        sLine.Draw(picDrawBoard.CreateGraphics, SelShowMode.Temp, X, Y)
+                        Dim gPos As Graphics = picDrawBoard.CreateGraphics
+                        sLine.Draw(gPos, SelShowMode.Temp, X, Y)
+                        gPos.Dispose()
                         sLine = Nothing
                         m_Begin = bPos
                         '유도선 생성
                         m_End = aPos
                         sLine = New cls_Line(m_Begin, m_End, True)
-                        sLine.Draw(picDrawBoard.CreateGraphics, SelShowMode.AllYiZhi, X, Y)
+                        gPos = picDrawBoard.CreateGraphics
+                        sLine.Draw(gPos, SelShowMode.AllYiZhi, X, Y)
+                        gPos.Dispose()
                         Mdu_Data.clsTuYuans.AddTuYuan(sLine, sngScale)
                         '망 생성
                         Mdu_Data.clsCreateHome.CreateAllHome()
@@ -228,6 +236,7 @@ Imports System.Math
             m_Begin = aPos '起点
             m_End = aPos '終点
             m_Step = 1
+            Grap.Dispose()
             Return aPos
         End If
     End Function
@@ -320,6 +329,7 @@ End Class
             Dim myPen As New Pen(penColor, penSize)
             myPen.DashStyle = penStyle
             Grap.DrawLine(myPen, p1, p2)
+            myPen.Dispose()
             ' For TempZZ modes the aux lines are worked out on a separate LINESEG t, from
             ' frmZhiZhuo's current depth and offset on every draw. Otherwise the aux stored on obj
             ' is drawn.
@@ -396,6 +406,7 @@ End Class
                 p2.Y = L.linee.e.Y + y
                 Grap.DrawLine(myPen, p1, p2)
             End If
+            myPen.Dispose()
         End If
     End Sub
     Private Sub DrawArcLabel(ByRef Grap As Graphics, ByVal x As Long, ByVal y As Long)
@@ -478,6 +489,9 @@ End Class
                 End If
 
             Next
+            myPen.Dispose()
+            f.Dispose()
+            bs.Dispose()
         Catch ex As Exception
 
         End Try
@@ -529,6 +543,9 @@ End Class
             pCenter.Y = -(obj.s.Y + (obj.e.Y - obj.s.Y) / 2 + y + 20)
             Grap.DrawString(LongSTotal.ToString("0.00"), f, bs, pCenter)
         Next
+        myPen.Dispose()
+        f.Dispose()
+        bs.Dispose()
     End Sub
     ''' <summary>
     ''' Returns Selected if any LINESEG is, otherwise Normal. It reads the DrawMode set by
