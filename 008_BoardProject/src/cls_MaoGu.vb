@@ -120,9 +120,9 @@
     ''' too. The 130 default rows give 1 + 130 × 11 = 1431 lines.
     ''' </summary>
     Public Sub Write03G101LaeData()
-        ' Seeding an empty table first means an unloaded table is saved as the defaults rather
-        ' than as a zero count.
-        If arr03G101Lae.Count <= 0 Then Init03G101LaeData()
+        ' Loading an empty table first means an unloaded table is saved as its file contents, or
+        ' as the defaults when the file is absent, rather than as a zero count.
+        If arr03G101Lae.Count <= 0 Then Load03G101LaeData()
 
         ' OpenOrCreate keeps an existing file's length, so when the new content is shorter, old
         ' lines remain after it. The loader stops after the counted records, so those trailing
@@ -168,9 +168,9 @@
     ''' La row sets them and Get03G101La does not read them.
     ''' </summary>
     Public Sub Write03G101LaData()
-        ' Seeding an empty table first means an unloaded table is saved as the defaults rather
-        ' than as a zero count.
-        If arr03G101La.Count <= 0 Then Init03G101LaData()
+        ' Loading an empty table first means an unloaded table is saved as its file contents, or
+        ' as the defaults when the file is absent, rather than as a zero count.
+        If arr03G101La.Count <= 0 Then Load03G101LaData()
         ' As in Write03G101LaeData, a longer old file keeps its tail; the loader reads only the
         ' counted records.
         Dim FStream As New IO.FileStream(GetDirOrFile(CurExeDir, DirOrFile.iDir) & "\LA03G101.INI", IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
@@ -1414,7 +1414,7 @@
         ojb = New CMaoGuData
         ojb.iRow = 11
         ojb.iCol = 6
-        ojb.iMaoGu = 67
+        ojb.iMaoGu = 58
         ojb.iGrade = 3
         ojb.iTopDia = 25
         ojb.iDownDia = 0
@@ -2026,7 +2026,7 @@
         ojb = New CMaoGuData
         ojb.iRow = 11
         ojb.iCol = 6
-        ojb.iMaoGu = 67
+        ojb.iMaoGu = 58
         ojb.iGrade = 4
         ojb.iTopDia = 25
         ojb.iDownDia = 0
