@@ -101,6 +101,7 @@ Public Class cls_PolygonHollow
                 Grap.DrawArc(Pen, r, a.BeginAngle, a.AngleLen)
             End If
         Next
+        Pen.Dispose()
         ' The fill uses the flattened outline. The transparent hatch background lets the outline
         ' drawn above show between the hatch lines.
         Call GetPolygonPoints(pIntason)
@@ -117,6 +118,7 @@ Public Class cls_PolygonHollow
             Dim s_HBrush As HatchBrush
             s_HBrush = New HatchBrush(HatchStyle.BackwardDiagonal, Color.Gray, Color.Transparent)
             Grap.FillPolygon(s_HBrush, pX)
+            s_HBrush.Dispose()
         End If
 
 
