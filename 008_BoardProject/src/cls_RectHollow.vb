@@ -145,6 +145,7 @@ Public Class cls_RectHollow
         '填充颜色探
         br = New SolidBrush(Color.Black)
         Grap.FillPolygon(br, pTemp)
+        br.Dispose()
         Pfrom.X = L1.s.X - x
         Pfrom.Y = L1.s.Y + y
         Pto.X = L1.e.X - x
@@ -155,6 +156,7 @@ Public Class cls_RectHollow
         Pto.X = L2.e.X - x
         Pto.Y = L2.e.Y + y
         Grap.DrawLine(drawPen, Pfrom, Pto)
+        drawPen.Dispose()
     End Sub
 
     '判断鼠标点击的位置是否在矩形镂空区域内
