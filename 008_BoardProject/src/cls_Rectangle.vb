@@ -74,6 +74,11 @@ Imports System.Math
     Public Sub New(ByVal arectangle As cls_Rectangle)
         Me.mRectStartP = arectangle.mRectStartP
         Me.mRectEndP = arectangle.mRectEndP
+        For Each srcLine As LINESEG In arectangle.arrLines
+            Dim newLine As New LINESEG
+            srcLine.CopyLine(newLine)
+            Me.arrLines.Add(newLine)
+        Next
     End Sub
 
     Public Sub New()
@@ -111,6 +116,7 @@ Imports System.Math
             Dim aPen As New Pen(bTemp, thick)
             aPen.DashStyle = isdashstyle
             Grap.DrawLine(aPen, sPointtemp, ePointTemp)
+            aPen.Dispose()
             ' For these modes the depth and offset come from the form through Val, so text that is
             ' not numeric gives 0. They are set on aline1, not on the stored edge.
             If DrawMode = cls_Base.GraphicDrawMode.TempZZ1 Or DrawMode = cls_Base.GraphicDrawMode.TempZZ2 Then
@@ -189,6 +195,7 @@ Imports System.Math
             e.Y = L.linee.e.Y + y
             Grap.DrawLine(aPen, s, e)
         End If
+        aPen.Dispose()
     End Sub
     '************************************************************
     '功能:画圆弧标注
@@ -258,6 +265,9 @@ Imports System.Math
                 Grap.DrawString(ang.ToString("0.00") + "°", aFont, aBrush, printpoint)
             End If
         Next
+        aPen.Dispose()
+        aFont.Dispose()
+        aBrush.Dispose()
     End Sub
     '***********************************************************
     '功能:画长度标注
@@ -313,6 +323,9 @@ Imports System.Math
             newPoint.Y = -(aLine.s.Y + (aLine.e.Y - aLine.s.Y) / 2 + y + 20)
             Grap.DrawString(dist.ToString("0.00"), aFont, aBrush, newPoint)
         Next
+        aPen.Dispose()
+        aFont.Dispose()
+        aBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the mode of the first edge, in arrLines order, that is Selected or SelRect. Returns
