@@ -1958,6 +1958,7 @@ Imports System.Math
                             Else
                                 Exit For
                             End If
+                            If arc1.bse Then arc1.BeginAngle = GetAngleBegin(arc1.pCenter, arc1.s)
                             ' The sweeps add up because the two arcs share a center and meet at p.
                             arc1.AngleLen += arc2.AngleLen
                             arc1.CountAuxL12Dist(sngBiLiChi)
