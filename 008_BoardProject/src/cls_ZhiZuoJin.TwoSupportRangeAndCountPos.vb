@@ -471,8 +471,8 @@ Partial Public Class cls_ZhiZuoJin
 
             arcL.r = CType(arrObjLeft.Item(0), ARCSEG).r
             arcL.pCenter = CType(arrObjLeft.Item(0), ARCSEG).pCenter
-            arcL.BeginAngle = Me.GetAngleBegin(arcR.pCenter, arcR.s)
-            arcL.AngleLen = Me.GetAngleEnd(arcR.pCenter, arcR.s, arcR.e) - arcR.BeginAngle
+            arcL.BeginAngle = Me.GetAngleBegin(arcL.pCenter, arcL.s)
+            arcL.AngleLen = Me.GetAngleEnd(arcL.pCenter, arcL.s, arcL.e) - arcL.BeginAngle
 
             '计算分布筋的轮廓点
             linetmp = New LINESEG
