@@ -122,6 +122,7 @@ Partial Public Class cls_ZhiZuoJin
             If iCountGsFs = 2 Or iCountGsFs = 3 Then
                 If sglcurangle1 > RotateAngle Then
                     sglcurangle1 = RotateAngle
+                    CurPos = arc.e
                     bOk = True
                 End If
             End If
