@@ -429,11 +429,15 @@ End Class
         selObj = OnTuYuanPointF(aPos, sngScale)
         If Not (selObj Is Nothing) Then
             FillOnPointRect(g, aPos, X, Y, sngScale)
-            DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+            Using gTmp As Graphics = picDrawBoard.CreateGraphics
+                DrawLenDis(gTmp, selObj, aPos, X, Y)
+            End Using
         Else
             selObj = OnTuYuanMeFObj(aPos, sngScale)
             If selObj IsNot Nothing Then
-                DrawLenDis(picDrawBoard.CreateGraphics, selObj, aPos, X, Y)
+                Using gTmp As Graphics = picDrawBoard.CreateGraphics
+                    DrawLenDis(gTmp, selObj, aPos, X, Y)
+                End Using
             Else
                 Ppos.Hide()
             End If
@@ -476,7 +480,9 @@ End Class
                 lsTmp = selObj
                 aPos = GetLinePointF(lsTmp, sngPosLen * sngBiLiChi)
                 selObj = lsTmp
-                MoveZhouWangTU(picDrawBoard.CreateGraphics, aPos.X, aPos.Y, sngScale)
+                Using gTmp As Graphics = picDrawBoard.CreateGraphics
+                    MoveZhouWangTU(gTmp, aPos.X, aPos.Y, sngScale)
+                End Using
                 AddZhouWangTU(sngScale)
                 Ppos.Hide()
             End If
