@@ -113,6 +113,7 @@ Partial Public Class cls_ZhiZuoJin
 
             SetGraphicsLabelOrg(Grap, 1, 0, 0, 1, sngOrgX, sngOrgY)
 
+            Pen1.Dispose()
             Pen1 = New Pen(txtLabelLineColor, 1)
             Pen1.DashStyle = txtLabelLineStyle
             tmpFont = New System.Drawing.Font("宋体", txtLabelSize)
@@ -142,6 +143,9 @@ Partial Public Class cls_ZhiZuoJin
             ' or turned.
             Grap.ResetTransform()
             SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
+            Pen1.Dispose()
+            tmpFont.Dispose()
+            TextBrush.Dispose()
 
         Catch ex As Exception
         End Try
