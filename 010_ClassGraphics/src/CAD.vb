@@ -409,6 +409,7 @@ Public Class cCircle
         mCircleGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mCircleGrapPath.AddEllipse(aR)
         g.DrawPath(aPen, mCircleGrapPath)
+        aPen.Dispose()
     End Sub
     ''' <summary>
     ''' Only the Hatch and Solid fill modes paint anything. Any other mode leaves the shape
@@ -420,10 +421,12 @@ Public Class cCircle
             Case ClassGraphics.CElement.GraphicFillMode.Hatch
                 Dim aHBrush As New Drawing2D.HatchBrush(FillStyle, ForeColor, BackColor)
                 g.FillPath(aHBrush, mCircleGrapPath)
+                aHBrush.Dispose()
 
             Case ClassGraphics.CElement.GraphicFillMode.Solid
                 Dim aSBrush As New SolidBrush(FillColor)
                 g.FillPath(aSBrush, mCircleGrapPath)
+                aSBrush.Dispose()
 
         End Select
     End Sub
