@@ -104,6 +104,7 @@ Namespace ClassGraphics
         mCircleGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mCircleGrapPath.AddEllipse(aCircle)
         g.DrawPath(aPen, mCircleGrapPath)
+        aPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -115,9 +116,11 @@ Namespace ClassGraphics
             Case CElement.GraphicFillMode.Hatch
                 Dim aFill As New Drawing2D.HatchBrush(FillStyle, ForeColor, BackColor)
                 g.FillPath(aFill, mCircleGrapPath)
+                aFill.Dispose()
             Case CElement.GraphicFillMode.Solid
                 Dim aFill As New SolidBrush(FillColor)
                 g.FillPath(aFill, mCircleGrapPath)
+                aFill.Dispose()
         End Select
     End Sub
 
