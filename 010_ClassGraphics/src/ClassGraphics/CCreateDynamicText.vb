@@ -70,6 +70,7 @@ Public Class CCreateDynamicText
                     CShared.CurrentIndex += 1
                     Dim g As Graphics = CShared.DrawBoard.CreateGraphics
                     newText.Draw(g, CElement.GraphicDrawMode.Normal, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+                    g.Dispose()
                     ' A new text gets a unique variable name, which is also its first debug value.
                     newText.sName = CSharedSect.GetDynamicTxtName(newText.Content)
                     newText.sDebugText = newText.sName
