@@ -40,6 +40,7 @@ Public Class CCreatePolygon
                 ' Closing is tested only from the fourth click, so the smallest shape is a
                 ' triangle whose fourth click returns to the start.
                 If Judge() Then
+                    ReDim Preserve mFormPoint(m_step - 1)
                     Dim p As CPolygon
                     p = New CPolygon(mFormPoint)
                     CShared.NormalElements.Add(p)
