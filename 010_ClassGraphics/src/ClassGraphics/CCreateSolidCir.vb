@@ -36,6 +36,7 @@ Public Class CCreateSolidCir
         newRadius = New EditRadius
         newRadius.StartPosition = FormStartPosition.CenterScreen
         newRadius.ShowDialog()
+        newRadius.Dispose()
     End Sub
     Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ICommand.Click
     End Sub
