@@ -59,6 +59,7 @@ Public Class CCreateStaticText
                 Dim g As Graphics = DrawBoard.CreateGraphics
                 ' Drawn at once on a fresh Graphics so the label shows before the next repaint.
                 curTxt.Draw(g, CElement.GraphicDrawMode.Normal, HScrollBar1.Value, VScrollBar1.Value)
+                g.Dispose()
                 NormalElements.Add(curTxt)
                 sText.Dispose()
             Case System.Windows.Forms.Keys.Escape
@@ -71,6 +72,8 @@ Public Class CCreateStaticText
                 ' Blank or whitespace-only text is refused and the box stays open for another try.
                 If eText.Text.Trim.Length <= 0 Then
                     MsgBox("文本不能为空", MsgBoxStyle.Critical)
+                    eText.Show()
+                    eText.Focus()
                     Exit Select
                 End If
                 ' An edit replaces the element. Only the content changes, while font, size,
@@ -81,7 +84,9 @@ Public Class CCreateStaticText
 
                 Dim g As Graphics = DrawBoard.CreateGraphics
                 curTxt.Draw(g, CElement.GraphicDrawMode.Normal, HScrollBar1.Value, VScrollBar1.Value)
+                g.Dispose()
                 NormalElements.Add(curTxt)
+                DrawBoard.Invalidate()
                 eText.Dispose()
 
             Case System.Windows.Forms.Keys.Escape
