@@ -59,14 +59,16 @@ Namespace ClassGraphics
         p = New Pen(aColor, aSize)
         ReDim newP(mFormPoint.GetUpperBound(0))
         p.DashStyle = aStyle
-        For i = 0 To mFormPoint.GetUpperBound(0) - 1
+        For i = 0 To mFormPoint.GetUpperBound(0)
             newP(i).X = mFormPoint(i).X - x
             newP(i).Y = mFormPoint(i).Y - y
         Next
         ' A new path each time stops segments from piling up across redraws.
+        mCurveGrapPath.Dispose()
         mCurveGrapPath = New GraphicsPath
         mCurveGrapPath.AddCurve(newP, 0, newP.GetUpperBound(0) - 1, 0.5)
         g.DrawPath(p, mCurveGrapPath)
+        p.Dispose()
     End Sub
 
     Public Overrides Sub Fill(ByRef g As System.Drawing.Graphics)
@@ -76,7 +78,7 @@ Namespace ClassGraphics
         Dim i As Integer
         Dim deltaX As Single = desPos.X - basePos.X
         Dim deltaY As Single = desPos.Y - basePos.Y
-        For i = 0 To mFormPoint.GetUpperBound(0) - 1
+        For i = 0 To mFormPoint.GetUpperBound(0)
             mFormPoint(i).X = mFormPoint(i).X + deltaX
             mFormPoint(i).Y = mFormPoint(i).Y + deltaY
         Next
@@ -101,7 +103,7 @@ Namespace ClassGraphics
     ''' </summary>
     Public Overrides Sub Scale(ByRef g As System.Drawing.Graphics, ByVal scalex As Single, ByVal scaley As Single)
         Dim i As Integer
-        For i = 0 To mFormPoint.GetUpperBound(0) - 1
+        For i = 0 To mFormPoint.GetUpperBound(0)
             mFormPoint(i).X = mFormPoint(i).X * scalex
             mFormPoint(i).Y = mFormPoint(i).Y * scaley
         Next
