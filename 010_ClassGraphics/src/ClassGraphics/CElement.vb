@@ -120,10 +120,10 @@ Namespace ClassGraphics
     End Property
     Public ReadOnly Property SelectColor() As Color
         Get
-            ' Not on a Byte gives 255 minus the value. The complements of A, B and G become red,
+            ' Not on a Byte gives 255 minus the value. The complements of R, G and B become red,
             ' green and blue of an opaque colour, e.g. opaque red (A255,R255,G0,B0) gives
             ' (0,255,255).
-            Return Color.FromArgb(Not mLineColor.A, Not mLineColor.B, Not mLineColor.G)
+            Return Color.FromArgb(Not mLineColor.R, Not mLineColor.G, Not mLineColor.B)
         End Get
     End Property
 
@@ -159,15 +159,17 @@ Namespace ClassGraphics
 
 
         ' Pen(Color) is 1 px wide. Testing the 8 neighbours as well gives roughly a 3x3 pixel
-        ' tolerance. Or evaluates all nine tests even after a hit.
-        If aObj.GPath.IsOutlineVisible(aPos, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos1, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos2, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos3, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos4, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos5, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos6, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos7, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos8, New Pen(aColor)) Then
-            Pick = True
-            Exit Function
-        End If
+        ' tolerance. OrElse stops at the first hit.
+        Using aPen As New Pen(aColor)
+            If aObj.GPath.IsOutlineVisible(aPos, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos1, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos2, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos3, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos4, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos5, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos6, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos7, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos8, aPen) Then
+                Pick = True
+                Exit Function
+            End If
+        End Using
 
         Pick = False
     End Function
