@@ -112,6 +112,7 @@ Namespace ClassGraphics
         mEllipseGrapPath = New GraphicsPath
         mEllipseGrapPath.AddEllipse(rect)
         g.DrawPath(tempPen, mEllipseGrapPath)
+        tempPen.Dispose()
     End Sub
 
     Public Overrides Sub Fill(ByRef g As Graphics)
@@ -120,9 +121,11 @@ Namespace ClassGraphics
             Case GraphicFillMode.Hatch
                 Dim hB As New HatchBrush(FillStyle, ForeColor, BackColor)
                 g.FillPath(hB, mEllipseGrapPath)
+                hB.Dispose()
             Case GraphicFillMode.Solid
                 Dim sB As New SolidBrush(FillColor)
                 g.FillPath(sB, mEllipseGrapPath)
+                sB.Dispose()
         End Select
     End Sub
 
