@@ -53,8 +53,9 @@ Public Class CGridLine
         If mGirdGrapPath Is Nothing Then
             mGirdGrapPath = New GraphicsPath()
         End If
-        ' AddLine appends to the existing path, so each call adds another segment instead of
-        ' replacing the one built by the constructor.
+        ' The path is cleared first, so it holds only the current segment instead of adding
+        ' to the one built by the constructor.
+        mGirdGrapPath.Reset()
         mGirdGrapPath.AddLine(mStartP, mEndP)
     End Sub
 
@@ -73,9 +74,10 @@ Public Class CGridLine
         pen.DashStyle = mLineStyle
         ' Draw replaces the path with one shifted by (x, y), so after a Draw GPath no longer
         ' matches mStartP and mEndP.
-        mGirdGrapPath = New GraphicsPath()
+        mGirdGrapPath.Reset()
         mGirdGrapPath.AddLine(p1, p2)
         g.DrawPath(pen, mGirdGrapPath)
+        pen.Dispose()
     End Sub
 
 End Class
