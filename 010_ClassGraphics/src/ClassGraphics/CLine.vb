@@ -131,6 +131,7 @@ Namespace ClassGraphics
         mLineGrapPath.AddLine(p1, p2)
         pen.DashStyle = thisLineStyle
         g.DrawLine(pen, p1, p2)
+        pen.Dispose()
     End Sub
 
     ''' <summary>
