@@ -107,6 +107,7 @@ Namespace ClassGraphics
         Call AddPath(x, y)
 
         g.DrawPath(pen1, mRoundRectGrapPath)
+        pen1.Dispose()
     End Sub
 
     Public Overrides Sub Fill(ByRef g As Graphics)
@@ -114,9 +115,11 @@ Namespace ClassGraphics
             Case GraphicFillMode.Hatch
                 Dim HBrush As HatchBrush = New HatchBrush(FillStyle, ForeColor, BackColor)
                 g.FillPath(HBrush, mRoundRectGrapPath)
+                HBrush.Dispose()
             Case GraphicFillMode.Solid
                 Dim SBrush As SolidBrush = New SolidBrush(FillColor)
                 g.FillPath(SBrush, mRoundRectGrapPath)
+                SBrush.Dispose()
         End Select
 
     End Sub
