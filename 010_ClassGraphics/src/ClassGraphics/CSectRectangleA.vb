@@ -116,6 +116,7 @@ Namespace ClassGraphics
         ' coordinates.
         aSectionRec = New Rectangle(pointLT.X - x, pointLT.Y - y, pointRB.X - pointLT.X, pointRB.Y - pointLT.Y)
         aPen.DashStyle = aStyle
+        If mRectangleGrapPath IsNot Nothing Then mRectangleGrapPath.Dispose()
         mRectangleGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mRectangleGrapPath.AddRectangle(aSectionRec)
         g.DrawPath(aPen, mRectangleGrapPath)
@@ -124,7 +125,12 @@ Namespace ClassGraphics
         Dim aFont As New Font("宋体", 20, FontStyle.Bold, GraphicsUnit.Pixel)
         ' The label is indented 10 pixels from the left edge and centred vertically. The 9 pixels
         ' allow for the 20-pixel font.
-        g.DrawString(sTxt, aFont, New SolidBrush(Color.Red), aSectionRec.X + 10, aSectionRec.Y + aSectionRec.Height / 2 - 9)
+        Dim aTextBrush As New SolidBrush(Color.Red)
+        g.DrawString(sTxt, aFont, aTextBrush, aSectionRec.X + 10, aSectionRec.Y + aSectionRec.Height / 2 - 9)
+        aTextBrush.Dispose()
+        aFont.Dispose()
+        aFill.Dispose()
+        aPen.Dispose()
     End Sub
 
     ''' <summary>
