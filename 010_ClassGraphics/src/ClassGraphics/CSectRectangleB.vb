@@ -117,6 +117,7 @@ Namespace ClassGraphics
         ' no longer matches the board coordinates that Move and the constructors use.
         aSectionRec = New Rectangle(pointLT.X - x, pointLT.Y - y, pointRB.X - pointLT.X, pointRB.Y - pointLT.Y)
         aPen.DashStyle = aStyle
+        If mRectangleGrapPath IsNot Nothing Then mRectangleGrapPath.Dispose()
         mRectangleGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mRectangleGrapPath.AddRectangle(aSectionRec)
         g.DrawPath(aPen, mRectangleGrapPath)
@@ -125,7 +126,12 @@ Namespace ClassGraphics
         Dim aFont As New Font("宋体", 20, FontStyle.Bold, GraphicsUnit.Pixel)
         ' The label starts at the left edge and is centred vertically. The 9 pixels allow for the
         ' 20-pixel font.
-        g.DrawString(sTxt, aFont, New SolidBrush(Color.Red), aSectionRec.X, aSectionRec.Y + aSectionRec.Height / 2 - 9)
+        Dim aBrush As New SolidBrush(Color.Red)
+        g.DrawString(sTxt, aFont, aBrush, aSectionRec.X, aSectionRec.Y + aSectionRec.Height / 2 - 9)
+        aBrush.Dispose()
+        aFont.Dispose()
+        aFill.Dispose()
+        aPen.Dispose()
     End Sub
 
     ''' <summary>
