@@ -35,11 +35,13 @@ Public Class CSelect
                     '未被选中
                     If CShared.IsIntersection(CShared.NormalElements(I).gpath, SelectRectang.GPath) Then
                         '且在矩形中包含
+                        Dim selG As System.Drawing.Graphics = CShared.DrawBoard.CreateGraphics()
                         Call CShared.NormalElements(I).Draw( _
-                                CShared.DrawBoard.CreateGraphics(), CElement.GraphicDrawMode.Selected, _
+                                selG, CElement.GraphicDrawMode.Selected, _
                                 CShared.HScrollBar1.Value, _
                                 CShared.VScrollBar1.Value _
                                 )
+                        selG.Dispose()
                         CShared.SelectedElements.Add(CShared.NormalElements(I))
                     End If
                 End If
@@ -97,7 +99,9 @@ Public Class CSelect
             CShared.ReDrawBoard()
 
             SelectRectang.EndP = aPos
-            SelectRectang.Draw(CShared.DrawBoard.CreateGraphics(), CElement.GraphicDrawMode.Delete, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+            Dim rectG As System.Drawing.Graphics = CShared.DrawBoard.CreateGraphics()
+            SelectRectang.Draw(rectG, CElement.GraphicDrawMode.Delete, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+            rectG.Dispose()
             m_Step += 1
 
         End If
@@ -164,9 +168,10 @@ Public Class CSelect
     Private Sub AllSelectMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllSelectMenuItem.Click
         Dim I As Integer
 
+        Dim allG As System.Drawing.Graphics = CShared.DrawBoard.CreateGraphics()
         For I = 0 To CShared.NormalElements.Count - 1
             Call CShared.NormalElements(I).Draw( _
-                        CShared.DrawBoard.CreateGraphics(), CElement.GraphicDrawMode.Selected, _
+                        allG, CElement.GraphicDrawMode.Selected, _
                         CShared.HScrollBar1.Value, _
                         CShared.VScrollBar1.Value _
                         )
@@ -176,6 +181,7 @@ Public Class CSelect
                 CShared.SelectedElements.Add(CShared.NormalElements(I))
             End If
         Next
+        allG.Dispose()
 
         CShared.CurrentCommand = CShared.Move
         CShared.CurTypeOp = CShared.TypeOp.Move
