@@ -189,6 +189,10 @@ Public Class CSharedSect
             Return False
         Catch ex As Exception
             Return False
+        Finally
+            If Not SelPen Is Nothing Then
+                SelPen.Dispose()
+            End If
         End Try
 
 
@@ -242,10 +246,10 @@ Public Class CSharedSect
     Private Shared Function OnSegment(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Boolean
         Dim flag As Boolean
 
-        If Math.Min(Pi.X, Pj.X) <= pk.X <= Math.Max(Pi.X, Pj.X) And Math.Min(Pi.X, Pj.X) <= pk.Y <= Math.Max(Pi.Y, Pj.Y) Then
-            flag = False
-        Else
+        If Math.Min(Pi.X, Pj.X) <= pk.X And pk.X <= Math.Max(Pi.X, Pj.X) And Math.Min(Pi.Y, Pj.Y) <= pk.Y And pk.Y <= Math.Max(Pi.Y, Pj.Y) Then
             flag = True
+        Else
+            flag = False
         End If
         Return flag
     End Function
@@ -348,6 +352,7 @@ Public Class CSharedSect
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
             CShared.CurrentCommand.RButtonDown(g, ep)
         End If
+        g.Dispose()
         ' Any tool other than None, including Selected, marks the drawing as changed on mouse
         ' down.
         If CurTypeOp <> CSharedSect.TypeOp.None Then
@@ -360,6 +365,7 @@ Public Class CSharedSect
         g = DrawBoard.CreateGraphics
         ep = New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value)
         CShared.CurrentCommand.MouseMove(g, ep, e.Button)
+        g.Dispose()
         ' While moving, only a left-button drag marks the drawing as changed.
         If CurTypeOp = CSharedSect.TypeOp.Move And e.Button = System.Windows.Forms.MouseButtons.Left Then
             blnChange = True
@@ -373,6 +379,7 @@ Public Class CSharedSect
         g = DrawBoard.CreateGraphics
         ep = New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value)
         CShared.CurrentCommand.MouseUp(g, ep, e)
+        g.Dispose()
     End Sub
     Private Shared Sub DrawBoard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DrawBoard.Click
         CShared.CurrentCommand.Click(CurrentPos)
@@ -429,6 +436,8 @@ Public Class CSharedSect
             pStyle = FontD.Font.Style
             CBoxFont.Text = pFontName.Name & " " & GetFontStyleName(pStyle.ToString) & " " & pSize.ToString
         End If
+        pFont.Dispose()
+        FontD.Dispose()
     End Sub
     ''' <summary>
     ''' Style strings not listed here, such as ones including Underline, return Nothing.
@@ -457,6 +466,7 @@ Public Class CSharedSect
                 g = DrawBoard.CreateGraphics
                 ScaleZoom(g, 0.8, 0.8)
             End If
+            g.Dispose()
         End If
     End Sub
     Private Shared Sub eText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles eText.KeyDown
@@ -481,13 +491,13 @@ Public Class CSharedSect
                     ' the end of NormalElements and is drawn after the others. Index, name, type,
                     ' color, help text and debug text are copied over to keep its identity.
                     CShared.NormalElements.Remove(CCreateDynamicText.CurrentText)
-                    CCreateDynamicText.CurrentText = New CDynamicText(eText.Text.ToUpper.Trim, CCreateDynamicText.CurrentText.Position)
+                    CCreateDynamicText.CurrentText = New CDynamicText(IIf(blnDrawState, CCreateDynamicText.CurrentText.Content, eText.Text.ToUpper.Trim), CCreateDynamicText.CurrentText.Position)
                     CCreateDynamicText.CurrentText.Index = k
                     CCreateDynamicText.CurrentText.sName = sName
                     CCreateDynamicText.CurrentText.iType = i
                     CCreateDynamicText.CurrentText.LineColor = colorc
                     CCreateDynamicText.CurrentText.ContentHelp = sContext
-                    CCreateDynamicText.CurrentText.sDebugText = sDebugText
+                    CCreateDynamicText.CurrentText.sDebugText = IIf(blnDrawState, eText.Text.Trim, sDebugText)
                     CShared.NormalElements.Add(CCreateDynamicText.CurrentText)
                     eText.Dispose()
                     CShared.ReDrawBoard()
@@ -585,6 +595,7 @@ Public Class CSharedSect
                     CCreateDynamicText.newText = New CDynamicText(sText.Text.ToUpper.Trim, pFontName, pSize, CCreateDynamicText.curPos, pStyle) : CCreateDynamicText.newText.Index = CShared.CurrentIndex : CShared.CurrentIndex = CShared.CurrentIndex + 1
                     g = CShared.DrawBoard.CreateGraphics
                     CCreateDynamicText.newText.Draw(g, CElement.GraphicDrawMode.Normal, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
+                    g.Dispose()
                     CCreateDynamicText.newText.sName = GetDynamicTxtName(CCreateDynamicText.newText.Content)
                     CCreateDynamicText.newText.sDebugText = CCreateDynamicText.newText.sName
                     CShared.NormalElements.Add(CCreateDynamicText.newText)
