@@ -97,6 +97,7 @@ Namespace ClassGraphics
         Dim aPen As New Pen(cColor, sSize)
         aPen.DashStyle = sDashStyle
 
+        mSolidCirGrapPath.Dispose()
         mSolidCirGrapPath = New GraphicsPath
         ' The offset rebuilds GPath in view coordinates, so Fill and Pick use the scrolled
         ' position until Move, Rotate or Scale rebuilds it in document coordinates. Call Draw
@@ -106,12 +107,14 @@ Namespace ClassGraphics
         mSolidCirGrapPath.AddEllipse(rect)
 
         g.DrawPath(aPen, mSolidCirGrapPath)
+        aPen.Dispose()
     End Sub
 
     ' 绘制实心圆
     Public Overrides Sub Fill(ByRef g As System.Drawing.Graphics)
         Dim aSolidBrush As New SolidBrush(FillColor)
         g.FillPath(aSolidBrush, mSolidCirGrapPath)
+        aSolidBrush.Dispose()
     End Sub
 
     ' 移动圆
@@ -243,18 +246,21 @@ End Class
 
         Dim aPen As New Pen(cColor, sSize)
         aPen.DashStyle = sDashStyle
+        mSolidRectGrapPath.Dispose()
         mSolidRectGrapPath = New GraphicsPath
         ' The same scroll-offset rule as the circle applies: after this, GPath holds view
         ' coordinates.
         Dim rect As New Rectangle(mCenter.X - x - mDistance, mCenter.Y - y - mDistance, 2 * mDistance, 2 * mDistance)
         mSolidRectGrapPath.AddRectangle(rect)
         g.DrawPath(aPen, mSolidRectGrapPath)
+        aPen.Dispose()
 
     End Sub
 
     Public Overrides Sub Fill(ByRef g As System.Drawing.Graphics)
         Dim aSolidBrush As New SolidBrush(FillColor)
         g.FillPath(aSolidBrush, mSolidRectGrapPath)
+        aSolidBrush.Dispose()
     End Sub
 
     ' 移动矩形
@@ -470,6 +476,10 @@ End Class
         ' Unlike the shapes, this subtracts the scroll offset only for painting. The text path
         ' stays in document coordinates.
         g.DrawString(mContent, aFont, aSolidBrush, mPosition.X - x, mPosition.Y - y, sf)
+        aFont.Dispose()
+        sf.Dispose()
+        aSolidBrush.Dispose()
+        aPen.Dispose()
 
     End Sub
 
@@ -533,9 +543,11 @@ End Class
         Dim newPoint7 As New PointF(aPos.X + 1, aPos.Y - 1)
         Dim newPoint8 As New PointF(aPos.X - 1, aPos.Y - 1)
         ' Or does not short-circuit, so all nine points are tested even after a hit.
-        If aObj.GPath.IsOutlineVisible(aPos, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint1, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint2, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint3, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint4, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint5, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint6, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint7, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(newPoint8, New Pen(aColor)) Then
-            Return True
-        End If
+        Using aPen As New Pen(aColor)
+            If aObj.GPath.IsOutlineVisible(aPos, aPen) Or aObj.GPath.IsOutlineVisible(newPoint1, aPen) Or aObj.GPath.IsOutlineVisible(newPoint2, aPen) Or aObj.GPath.IsOutlineVisible(newPoint3, aPen) Or aObj.GPath.IsOutlineVisible(newPoint4, aPen) Or aObj.GPath.IsOutlineVisible(newPoint5, aPen) Or aObj.GPath.IsOutlineVisible(newPoint6, aPen) Or aObj.GPath.IsOutlineVisible(newPoint7, aPen) Or aObj.GPath.IsOutlineVisible(newPoint8, aPen) Then
+                Return True
+            End If
+        End Using
 
         Return False
     End Function
