@@ -153,6 +153,7 @@ Namespace ClassGraphics
         mArcGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mArcGrapPath.AddArc(aR, AngleBegin, AngleEnd - AngleBegin) 'aArc
         g.DrawPath(aPen, mArcGrapPath)
+        aPen.Dispose()
     End Sub
     ''' <summary>
     ''' Arcs are never filled.
