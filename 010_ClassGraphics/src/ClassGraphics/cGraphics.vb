@@ -483,9 +483,9 @@ Public Class cGraphics
                         NormalElements.Add(DeleteElements(i).Item(j))
                     Next
                     DeleteElements(i) = New ArrayList()
+                    blnChange = True
                     Exit For
                 End If
-                blnChange = True
             Next
             ReDrawBoard()
 
