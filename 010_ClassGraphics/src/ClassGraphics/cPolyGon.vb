@@ -64,9 +64,11 @@ Namespace ClassGraphics
             aDrawPoint(i).X = mFormPoint(i).X - x
             aDrawPoint(i).Y = mFormPoint(i).Y - y
         Next
+        Me.mPolygonGrapPath.Dispose()
         Me.mPolygonGrapPath = New System.Drawing.Drawing2D.GraphicsPath
         mPolygonGrapPath.AddPolygon(aDrawPoint)
         g.DrawPath(aPen, mPolygonGrapPath)
+        aPen.Dispose()
     End Sub
     ''' <summary>
     ''' Paints the path left by the latest Draw, Move, Rotate or Scale; only after Draw is that path
@@ -77,9 +79,11 @@ Namespace ClassGraphics
             Case GraphicFillMode.Hatch
                 Dim aBrush1 As HatchBrush = New HatchBrush(Me.FillStyle, Me.ForeColor, Me.BackColor)
                 g.FillPath(aBrush1, mPolygonGrapPath)
+                aBrush1.Dispose()
             Case GraphicFillMode.Solid
                 Dim aBrush2 As SolidBrush = New SolidBrush(Me.FillColor)
                 g.FillPath(aBrush2, mPolygonGrapPath)
+                aBrush2.Dispose()
         End Select
     End Sub
     Public Overrides Sub Move(ByRef g As System.Drawing.Graphics, ByVal basePos As System.Drawing.PointF, ByVal desPos As System.Drawing.PointF)
@@ -89,7 +93,7 @@ Namespace ClassGraphics
         ' Translate by the delta, e.g. base (5,5) to des (8,3) shifts by (3,-2).
         ox = desPos.X - basePos.X
         oy = desPos.Y - basePos.Y
-        For i = 0 To mFormPoint.GetUpperBound(0) - 1
+        For i = 0 To mFormPoint.GetUpperBound(0)
             mFormPoint(i).X = mFormPoint(i).X + ox
             mFormPoint(i).Y = mFormPoint(i).Y + oy
         Next i
