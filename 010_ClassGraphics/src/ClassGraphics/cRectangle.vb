@@ -104,9 +104,11 @@ Namespace ClassGraphics
         ' Only the top-left corner is shifted by x and y; width and height come from the unshifted
         ' corners, which gives the same size.
         rPt = New Rectangle(CInt(pointLT.X - x), CInt(pointLT.Y - y), pointRB.X - pointLT.X, pointRB.Y - pointLT.Y)
+        mRectangleGrapPath.Dispose()
         Me.mRectangleGrapPath = New GraphicsPath
         mRectangleGrapPath.AddRectangle(rPt)
         g.DrawPath(aPen, mRectangleGrapPath)
+        aPen.Dispose()
     End Sub
     Public Overrides Sub Fill(ByRef g As Graphics)
         Select Case Me.FillMode
@@ -115,9 +117,11 @@ Namespace ClassGraphics
                 ' Uses the path of the latest Draw, Move, Rotate or Scale, shifted only after
                 ' Draw.
                 g.FillPath(aBrush1, mRectangleGrapPath)
+                aBrush1.Dispose()
             Case GraphicFillMode.Solid
                 Dim aBrush2 As SolidBrush = New SolidBrush(Me.FillColor)
                 g.FillPath(aBrush2, mRectangleGrapPath)
+                aBrush2.Dispose()
         End Select
     End Sub
     Public Overrides Sub Move(ByRef g As System.Drawing.Graphics, ByVal basePos As System.Drawing.PointF, ByVal desPos As System.Drawing.PointF)
