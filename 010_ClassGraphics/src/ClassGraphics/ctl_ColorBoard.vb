@@ -49,6 +49,7 @@ Public Class ctl_ColorBoard
 
     Private CurSelBox As clsColorBox
     Private CurSelFill As clsFillBox
+    Private bInitDone As Boolean
 
     ' Given a coordinate in the form of an (x,y) pair,
     ' find the box that the given point is contained within.
@@ -128,9 +129,12 @@ Public Class ctl_ColorBoard
         Dim cubeTemp As clsColorBox
         Dim cubeFillTemp As clsFillBox
 
-        ' Init clears and rebuilds both lists, so every resize replaces the swatch objects with
-        ' fresh ones.
-        Init()
+        ' Init clears and rebuilds both lists, so it runs only on the first resize and later
+        ' resizes keep the existing swatch objects.
+        If Not bInitDone Then
+            Init()
+            bInitDone = True
+        End If
 
         ShowSelBox.SetPosition(newX, newY, ShowBoxSize)
         newX = newX + ShowBoxSize + boxSpacing
@@ -180,6 +184,7 @@ Public Class ctl_ColorBoard
 
 
         Invalidate()
+        MyBase.OnResize(e)
     End Sub
 
 
@@ -255,6 +260,7 @@ Public Class ctl_ColorBoard
                 End If
             End If
         End If
+        clrSelColor.Dispose()
     End Sub
 
     Private Sub LiftMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -423,15 +429,18 @@ Public Class clsFillBox
 
 
             graphics.FillRectangle(br, rectRectangle)
+            br.Dispose()
         ElseIf FilType = FillType.Solid Then
             br = New SolidBrush(backColor)
 
 
             graphics.FillRectangle(br, rectRectangle)
+            br.Dispose()
         End If
         ' FillType.None draws this outline only.
         Pen = New Pen(System.Drawing.Color.Black)
         graphics.DrawRectangle(Pen, rectRectangle)
+        Pen.Dispose()
 
     End Sub
 End Class
@@ -472,9 +481,11 @@ Public Class clsColorBox
 
 
         graphics.FillRectangle(br, rectRectangle)
+        br.Dispose()
 
         Dim Pen As Pen = New Pen(System.Drawing.Color.Black)
         graphics.DrawRectangle(Pen, rectRectangle)
+        Pen.Dispose()
 
     End Sub
 End Class
