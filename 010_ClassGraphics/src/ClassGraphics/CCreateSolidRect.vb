@@ -35,6 +35,7 @@ Public Class CCreateSolidRect
         newRadius = New EditRadius
         newRadius.StartPosition = FormStartPosition.CenterScreen
         newRadius.ShowDialog()
+        newRadius.Dispose()
     End Sub
     Public Sub Click(ByVal aPos As System.Drawing.PointF) Implements ICommand.Click
     End Sub
