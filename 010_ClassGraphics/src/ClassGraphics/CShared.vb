@@ -366,6 +366,7 @@ Namespace ClassGraphics
             ElseIf e.Button() = Windows.Forms.MouseButtons.Right Then
                 CurrentCommand.RButtonDown(g, cp)
             End If
+            g.Dispose()
             ' Any mouse press under an operation other than None marks the drawing as changed.
             If CurTypeOp <> TypeOp.None Then
                 blnChange = True
@@ -381,6 +382,7 @@ Namespace ClassGraphics
             ' Move positions are not snapped, unlike MouseDown.
             cp = New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value)
             CurrentCommand.MouseMove(g, cp, e.Button)
+            g.Dispose()
             If CurTypeOp = TypeOp.Move And e.Button() = Windows.Forms.MouseButtons.Left Then
                 blnChange = True
             End If
@@ -403,6 +405,7 @@ Namespace ClassGraphics
             For m As Integer = 0 To SelectedElements.Count - 1
                 SelectedElements.Item(m).Draw(g, CElement.GraphicDrawMode.Normal, HScrollBar1.Value, VScrollBar1.Value)
             Next
+            g.Dispose()
             SelectedElements.Clear()
             ReDrawBoard()
         End Sub
@@ -480,6 +483,7 @@ Namespace ClassGraphics
                     g = DrawBoard.CreateGraphics
                     ScaleZoom(g, 0.8, 0.8)
                 End If
+                g.Dispose()
             End If
         End Sub
         Private Shared Sub DrawBoard_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DrawBoard.MouseUp
@@ -488,6 +492,7 @@ Namespace ClassGraphics
             Dim cp As PointF
             cp = New PointF(e.X + HScrollBar1.Value, e.Y + VScrollBar1.Value)
             CurrentCommand.MouseUp(g, cp, e)
+            g.Dispose()
         End Sub
     End Class
 End Namespace
