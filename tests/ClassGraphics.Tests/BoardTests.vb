@@ -102,6 +102,34 @@ Public Class BoardTests
     End Sub
 
     <Fact>
+    Public Sub A_selected_line_is_drawn_in_the_inverse_of_its_colour()
+        Press("直线") : Click(30, 30) : Click(90, 30)
+        Board1.GetAllLine()(0).LineColor = Color.FromArgb(0, 255, 0)
+        Press("选择") : Click(60, 30)
+        Dim bmp As New Bitmap(100, 60)
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        CShared.DrawSel(g)
+        g.Dispose()
+        Assert.Equal(Color.FromArgb(255, 0, 255).ToArgb, bmp.GetPixel(60, 30).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub A_recoloured_swatch_stays_when_the_window_is_resized()
+        Dim box As clsColorBox = CShared.ColorBoard.ColorBoxs(5)
+        Dim old As Color = box.clrColor
+        Dim f As Form = Board1.FindForm()
+        Try
+            box.clrColor = Color.Orange
+            f.Width += 40
+            Assert.Same(box, CShared.ColorBoard.ColorBoxs(5))
+            Assert.Equal(Color.Orange, box.clrColor)
+        Finally
+            box.clrColor = old
+            f.Width -= 40
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Scrolling_shifts_the_view_and_picks_still_hit()
         Press("动态文本") : Click(200, 300) : Type(CCreateDynamicText.sText, "l1")
         Press("直线") : Click(30, 30) : Click(90, 60)
