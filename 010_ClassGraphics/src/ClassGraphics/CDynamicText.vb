@@ -187,6 +187,10 @@ Namespace ClassGraphics
         ' A Nothing text is passed as an empty string so the path can still be built.
         mDynamicTextGrapPath.AddString(IIf(sShow Is Nothing, "", sShow), FontName, CInt(mStyle), mSize, gPos, Sf)
         g.DrawString(sShow, aFont, aBrush, gPos.X, gPos.Y, Sf)
+        aFont.Dispose()
+        Sf.Dispose()
+        aBrush.Dispose()
+        p.Dispose()
     End Sub
 
     ''' <summary>
@@ -233,14 +237,16 @@ Namespace ClassGraphics
 
         ' Tests aObj's outline, not Me, at the point and its 8 neighbours, which widens the hit
         ' zone to about one pixel around the 1-px pen.
-        If aObj.GPath.IsOutlineVisible(aPos, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos1, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos2, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos3, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos4, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos5, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos6, New Pen(aColor)) Or aObj.GPath.IsOutlineVisible(aPos7, New Pen(aColor)) _
-        Or aObj.GPath.IsOutlineVisible(aPos8, New Pen(aColor)) Then
-            Pick = True
-            Exit Function
-        End If
+        Using aPen As New Pen(aColor)
+            If aObj.GPath.IsOutlineVisible(aPos, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos1, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos2, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos3, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos4, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos5, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos6, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos7, aPen) _
+            OrElse aObj.GPath.IsOutlineVisible(aPos8, aPen) Then
+                Pick = True
+                Exit Function
+            End If
+        End Using
 
         Pick = False
     End Function
