@@ -1103,7 +1103,7 @@ Imports System.Drawing.Drawing2D
     End Function
     ''' <summary>
     ''' Returns the angle from s to e about o in degrees, in [0,360), counterclockwise in math axes.
-    ''' Exactly opposite vectors return -180. For s=(1,0) and e=(0,-1), the cross product is -1, so
+    ''' Exactly opposite vectors return 180. For s=(1,0) and e=(0,-1), the cross product is -1, so
     ''' 360-90=270 is returned.
     ''' </summary>
     Public Function angle(ByVal o As PointF, ByVal s As PointF, ByVal e As PointF) As Single
@@ -1116,7 +1116,7 @@ Imports System.Drawing.Drawing2D
         norm = (dsx * dsx + dsy * dsy) * (dex * dex + dey * dey)
         cosfi /= Math.Sqrt(norm)
         If (cosfi >= 1.0) Then Return 0
-        If (cosfi <= -1.0) Then Return -180
+        If (cosfi <= -1.0) Then Return 180
         fi = Math.Acos(cosfi)
         If (dsx * dey - dsy * dex > 0) Then
             Return CType(fi * (180 / PI), Single)
