@@ -30,6 +30,7 @@ Public Class Frm_CircleHollow
 
             Me.Height = Me.btnOK.Location.Y + Me.btnOK.Height + 25
         End If
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub ltbHollow_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ltbHollow.SelectedIndexChanged
@@ -75,13 +76,12 @@ Public Class Frm_CircleHollow
 
     Private Sub ReadFile()
         Try
-            Dim fsr As FileStream
             Dim iHollowCount As Integer
             Dim i As Integer
             Dim sr As StreamReader
 
             Me.ltbHollow.Items.Clear()
-            fsr = New FileStream(Application.StartupPath & "\CircleHollow.INI", FileMode.OpenOrCreate, FileAccess.Read)
+            Using fsr As New FileStream(Application.StartupPath & "\CircleHollow.INI", FileMode.OpenOrCreate, FileAccess.Read)
             sr = New StreamReader(fsr)
             sr.BaseStream.Seek(0, 0)
 
@@ -96,6 +96,7 @@ Public Class Frm_CircleHollow
 
             sr.Close()
             fsr.Close()
+            End Using
         Catch ex As Exception
             InforHollow()
         End Try
