@@ -354,8 +354,10 @@ Imports System.Drawing.Drawing2D
         Dim sngZ As Single = 10 / sngScale
         Dim rec As New Rectangle(CType(aPos.X - sngW - X, Integer), CType(aPos.Y - sngW + Y, Integer), CType(sngZ, Integer), CType(sngZ, Integer))
         Dim mySolidbrush As New SolidBrush(Color.Red)
-        Grap.DrawRectangle(New Pen(Color.White, sngW), rec)
+        Dim myPen As New Pen(Color.White, sngW)
+        Grap.DrawRectangle(myPen, rec)
         Grap.FillRectangle(mySolidbrush, rec)
+        myPen.Dispose() : mySolidbrush.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the first bar in arrGangJin order whose OnMeF reports a hit.
