@@ -263,4 +263,58 @@ Public Class BoardJobTests
         Assert.True(shown)
         Assert.Equal(42, bb.arrSteels.Count)
     End Sub
+
+    <Fact>
+    Public Sub Axes_PolarGridTurnedWithTwoAngleGroups()
+        Dim b As BoardControl = NewBoard()
+        Dim lines As New List(Of cls_Line)
+        WithDialog(Sub() Command(b, "极坐标轴网"), Sub(f)
+                                                   Dim jd As Control = f.Controls.Find("cmbJiaoDu", True)(0)
+                                                   Dim cfg As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfg_JiaoDu", True)(0)
+                                                   Dim menu As Menu = f.Controls.Find("TabCtlKaiJian", True)(0).ContextMenu
+                                                   ' A bay group of 1 x 30 inserted before the 2 x 30 one, and a quarter turn.
+                                                   cfg.Row = 1 : menu.MenuItems(0).PerformClick()
+                                                   jd.Text = "90"
+                                                   CType(Find(f, "确定"), Button).PerformClick()
+                                                   lines.AddRange(CType(f, Frm_ArcZhouWang).arrArcZhouWangTY.OfType(Of cls_Line)())
+                                                   jd.Text = "0" : cfg.Row = 1 : menu.MenuItems(2).PerformClick()
+                                               End Sub)
+        ' One start radius and one radius per bay; turned counter-clockwise as in the preview.
+        Assert.Equal(4, lines.Count)
+        Assert.Equal(0, lines(0).mEndP.X, 3)
+        Assert.True(lines(0).mEndP.Y > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ArcCrossings_OppositeTheStartRay_SortMidArc()
+        ' Crossings on a circle of radius 100 about the origin, at 270, 180 and 90 degrees.
+        Dim arr As New ArrayList
+        For Each p As PointF In {New PointF(0, -100), New PointF(-100, 0), New PointF(0, 100)}
+            arr.Add(New cls_GangJinInterP With {.pInter = p, .ir = 100})
+        Next
+        arr.Sort(New clsSortArcPointF)
+        Assert.Equal(New PointF(-100, 0), CType(arr(1), cls_GangJinInterP).pInter)
+        Assert.Equal(180.0F, New cls_Base().angle(PointF.Empty, New PointF(100, 0), New PointF(-100, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub Bars_SpecWithoutSpacing_KeepsTheSpacing()
+        Dim b As BoardControl = TwoSlabs()
+        Command(b, "布板筋")
+        Dim gj As Control = Application.OpenForms.OfType(Of Frm_BuBanJin)().Single().Controls.Find("cmbGJ", True)(0)
+        Dim spec As String = gj.Text
+        gj.Text = "A10"
+        Press(b, 300, 300)
+        gj.Text = spec
+        Command(b, "板支座")
+        Press(b, 398, 300) : Press(b, 402, 300)
+        Command(b, "支座筋")
+        gj = Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single().Controls.Find("cmbGJ", True)(0)
+        spec = gj.Text
+        gj.Text = "A10"
+        Press(b, 400, 300)
+        gj.Text = spec
+        Assert.Equal(100, b.arrGangJins.OfType(Of cls_BuBanJin)().Single().iJMDis)
+        Assert.Equal(100, b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single().iJMDis)
+    End Sub
 End Class
