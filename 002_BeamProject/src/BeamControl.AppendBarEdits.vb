@@ -19,6 +19,7 @@ Partial Public Class BeamControl
                 clsT.sSteelName = "附加筋"
 
                 Me.clsBeamInfor.clsAppendSteel.Add(clsT)
+                Me.byeChange = 1
                 ' Recalculates only the bar just added, which is the last item in the list.
                 Me.clsBeamInfor.CountAppendSteel(Me.clsBeamInfor.clsAppendSteel(Me.clsBeamInfor.clsAppendSteel.Count - 1))
                 ParentBeamClass.clsPara.SetVBarValue(Me.VbarAppend, Me.clsBeamInfor.clsAppendSteel.Count)
@@ -29,7 +30,7 @@ Partial Public Class BeamControl
                 Me.byeChange = 1
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
 
     End Sub
