@@ -62,6 +62,18 @@ Public Class BeamControlTests
         Return CType(Beam.clsBeamInfor.clsBeamSpans(i), BeamSpanClass)
     End Function
 
+    ' Counts the beam and returns the first listed bar of this name, shape code and diameter.
+    Private Function Counted(ByVal sName As String, ByVal sCode As String, ByVal sngDia As Single) As SteelClass
+        Beam.CountBeamSteel()
+        Dim steels As cls_BeamSteel = Beam.clsBeamInfor.clsBeamSteel
+        For i As Integer = 0 To steels.Count() - 1
+            With steels.GetclsSteel(i)
+                If .sSteelName = sName And .sSteelCode = sCode And .sngDiameter = sngDia Then Return steels.GetclsSteel(i)
+            End With
+        Next
+        Return Nothing
+    End Function
+
     <Fact>
     Public Sub DrawsTheSpansWithTheirHitRectangles()
         Dim bmp As New Bitmap(1100, 700)
@@ -243,5 +255,43 @@ Public Class BeamControlTests
         Assert.Equal("A10", p.GetYaoLaSteelDis("A10-150", iDis)) : Assert.Equal(150, iDis)
         Assert.Equal(0.25F, p.GetFractionValue("1/4"))
         Assert.Equal(12.0F, p.GetZj("2B12+2B14"))
+    End Sub
+
+    <Fact>
+    Public Sub AdditionalBarOverAllSpansEndsInTheLastSupport()
+        Beam.Refurbish()
+        CType(Member("VbarSelAppend"), VScrollBar).Value = 2
+        Run("ctlSteelSelAppend2_DoubleClick", Member("ctlSteelSelAppend2"), EventArgs.Empty)
+        Dim bar As AppendSteelClass = Beam.clsBeamInfor.clsAppendSteel(0)
+        ' 1003 over spans 1-3, both ends reached: 19600 of spans and supports less a cover at each end.
+        Assert.Equal("1003", bar.sSteelCode)
+        Assert.Equal(19550, CInt(bar.lLs("L1")))
+        Assert.Equal(1, CType(Member("VbarAppend"), VScrollBar).Minimum)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingPastTheLastSpanRemovesOnlyTheSpansThere()
+        Beam.clsBeamInfor.DeleSpans(3, 2)
+        Assert.Equal(2, Beam.clsBeamInfor.iBeamSpans)
+        Assert.Equal(2, Span(2).iSpanIDs)
+    End Sub
+
+    <Fact>
+    Public Sub EveryBarGroupOfASupportRunsAsFarAsTheFirst()
+        ' Span 1's left top bars go on through span 1 (跨两端负筋拉通) to span 2's left cut-off.
+        Span(1).blnTtoRConnect = True
+        Span(1).sLTopSteel = "2B20+2B22"
+        Assert.Equal(Counted("梁负筋", "1003.2", 20).lLs("L1"), Counted("梁负筋", "1003.2", 22).lLs("L1"))
+    End Sub
+
+    <Fact>
+    Public Sub SideBarsEndingBeforeAnEndSpanAnchorOnceAtEachEnd()
+        ' Span 3 without middle bottom bars: 12400 between the outer faces of the supports of span 1
+        ' and span 3, la = 0.14*300*16/1.43 = 470 into span 3's support, 375 - 25 into span 1's.
+        Span(1).sMBFullSteel = "2B16" : Span(2).sMBFullSteel = "2B16" : Span(3).sMBFullSteel = ""
+        Assert.Equal(13220, CInt(Counted("梁腰筋", "0001", 16).lLs("L1")))
+        ' Span 1 without them is the mirror.
+        Span(1).sMBFullSteel = "" : Span(3).sMBFullSteel = "2B16"
+        Assert.Equal(13220, CInt(Counted("梁腰筋", "0001", 16).lLs("L1")))
     End Sub
 End Class
