@@ -36,6 +36,7 @@ Public Class SectEditType
         Try
             InitializeComponent()
         Catch ex As Exception
+            Throw
         End Try
 
         '在 InitializeComponent() 调用之后添加任何初始化
@@ -146,7 +147,7 @@ Public Class SectEditType
             arrSaveData.Add(ScroolBarInfo)
             If clsPara Is Nothing Then clsPara = New clsWallCoutPara
             arrSaveData.Add(clsPara)
-            fs = System.IO.File.OpenWrite(sCompPath)
+            fs = System.IO.File.Create(sCompPath)
             fs.Seek(0, IO.SeekOrigin.Begin)
             Dim bf As BinaryFormatter = New BinaryFormatter()
             bf.Serialize(fs, arrSaveData)
@@ -156,6 +157,8 @@ Public Class SectEditType
             blnChang = False
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Function
     Private Sub InitDyTxtBackColor()
@@ -299,6 +302,8 @@ Public Class SectEditType
         Catch ex As Exception
             MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
             Return False
+        Finally
+            If ffs IsNot Nothing Then ffs.Close()
         End Try
     End Function
     Private Sub CreateStaticTextGrapPath(ByRef clsStaticText As CStaticText)
@@ -918,7 +923,7 @@ Public Class SectEditType
                 End If
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     
@@ -1010,6 +1015,8 @@ Public Class SectEditType
                 sDis = Mid(Steel, i + 1, Steel.Length - i)
                 If IsNumeric(sDis) Then
                     Dis = CInt(sDis)
+                Else
+                    Return False
                 End If
                 Steel = Mid(Steel, 1, i - 1)
             End If
@@ -1028,7 +1035,7 @@ Public Class SectEditType
                 End If
             Next
             Dj = GetGradeInteger(sGs)
-            If Gs <= 0 Or Zj <= 0 Or Dj <= 0 Or Dis <= 0 Then
+            If Gs <= 0 Or Zj <= 0 Or Dj <= 0 Or Dis < 0 Then
                 Return False
             Else
                 Return True
@@ -1154,7 +1161,7 @@ Public Class SectEditType
                 Exit Sub
             End If
             strSel = CStr(frm.LBoxInitData.SelectedItem)
-            sCurGetArrName = Mid(strSel, 1, InStr(strSel.Trim(), " ", CompareMethod.Text) - 1)
+            sCurGetArrName = Mid(strSel, 1, InStrRev(strSel, "     ") - 1)
             For i = 0 To arrTxts.Count - 1
                 clsDy = CType(arrTxts(i), CDynamicText)
                 '检查是不是在要查找的哈希表中
