@@ -18,7 +18,7 @@ Public Class FrmInitData
     Private Sub ButDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButDel.Click
         Dim strKey As String = LBoxInitData.SelectedItem
         If strKey Is Nothing Then Exit Sub
-        arrDel.Add(Mid(strKey, 1, InStr(strKey.Trim, " ", CompareMethod.Text) - 1))
+        arrDel.Add(Mid(strKey, 1, InStrRev(strKey, "     ") - 1))
         LBoxInitData.Items.Remove(strKey)
     End Sub
 End Class
