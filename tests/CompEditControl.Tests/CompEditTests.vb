@@ -164,6 +164,13 @@ Public Class CompEditTests
         Assert.Equal(3200, ctl.clsParaValue.lngWallDeep)
     End Sub
 
+    <Fact> Public Sub CountSteelData_TakesTheBarOfEachSpecInsideSqrt()
+        Load()
+        CType(ctl.arrSteelExp(0), clsSteelExp).sL2Exp = "SQRT(ZJ.D*ZJ.D)*10"
+        ctl.CountSteelData()
+        Assert.Equal({120L, 65L}, ctl.arrSteelExpData.Cast(Of clsSteelExpData).Select(Function(d) CType(d.arrSteelData(0), clsSteelData).lngL2).ToArray)
+    End Sub
+
     <Fact> Public Sub CountSteelData_SplitsGroupsWithTheirLengthSteps()
         MakeComp(IO.Path.Combine(dir, "x.CLIB"))
         Dim d As New clsSteelExpData With {.sSteelCode = "1001", .iSteelTotal = 5, .iSteelGroup = 2, .iSteelGrade = 2, .sngSteelDia = 10, .lngL1Leng = 1000, .lngL1dx = 100}
@@ -193,5 +200,26 @@ Public Class CompEditTests
         Dim hook As clsSteelExpData = ctl.arrSteelExpData(2)
         '4 stirrups a section: 6 + 6 in the two 500 dense ranges, 11 in the 2000 range, 1 appended
         Assert.Equal({"3001", "96", "10"}, {hook.sSteelCode, CStr(CType(hook.arrSteelData(0), clsSteelData).iSteelNum), CStr(hook.sngSteelDia)})
+    End Sub
+
+    <Fact> Public Sub SectionTypeA_CommonSpecWithTwoPartsTakesTheFirst()
+        Dim sLib As String = IO.Path.Combine(dir, "CompLib") & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(sLib)
+        MakeComp(sLib & "KZ_RECT_A1_7.CLIB", Nothing, "4A10-100/200", "3001")
+        Load(New CSectRectangleA(New PointF(150, 150), New PointF(600, 370)))
+        ctl.sLibDir = sLib
+        Answer(Sub(f)
+                   Dim tv As TreeView = Find(Of TreeView)(f, "tv_SelSectLib")
+                   tv.SelectedNode = tv.Nodes(0).Nodes(0)
+                   Press(f, "确定")
+               End Sub)
+        Find(Of Button)(ctl.SectEditTypeA, "ButSelHookLib").PerformClick()
+        Find(Of Button)(ctl.SectEditTypeA, "ButCountHook").PerformClick()
+        Dim tb As TextBox = Find(Of TextBox)(ctl.SectEditTypeA, "TBoxHookSteel")
+        tb.Text = "A8-100/200+A10-150"
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New KeyEventArgs(Keys.Enter)})
+        ctl.CountSteelData()
+        Dim hook As clsSteelExpData = ctl.arrSteelExpData(2)
+        Assert.Equal({"96", "8"}, {CStr(CType(hook.arrSteelData(0), clsSteelData).iSteelNum), CStr(hook.sngSteelDia)})
     End Sub
 End Class
