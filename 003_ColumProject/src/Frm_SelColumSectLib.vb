@@ -225,6 +225,7 @@ Public Class Frm_SelColumSectLib
                     sectName = CType(nodeChd.Tag, clsSectNameInif)
                     img = sectName.image
                     gr_g.DrawImage(img, New Rectangle(0, 0, imgPage.Width, imgPage.Height), New Rectangle(0, 0, img.Width * nWidthScal, img.Height * nHightScal), GraphicsUnit.Pixel)
+                    gr_g.Dispose()
 
                     ' The title row shows iCol + 1, so numbering starts at 1.
                     cfg_ShowSectLib.SetData(iTitleRow, iCol, iCol + 1)
@@ -274,6 +275,7 @@ Public Class Frm_SelColumSectLib
         GetCompLibData(sCurDir)  'sCurDir 构件库目录＋柱截面类型库
         Call ClearDynamicArrayData()
         Call ClassGraphics.ClassGraphics.CShared.DrawAll(gr_g)
+        gr_g.Dispose()
         Return img
     End Function
     '======================================================================
@@ -300,6 +302,7 @@ Public Class Frm_SelColumSectLib
                 sBmpdir = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\SteelBmp\" & arrSectLib.Item(i) & "_8.bmp"
                 img.Save(sBmpdir, System.Drawing.Imaging.ImageFormat.Bmp)
             Next
+            gr_g.Dispose()
             img.Dispose()
             img = Nothing
         Catch err As Exception
@@ -343,8 +346,11 @@ Public Class Frm_SelColumSectLib
             Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
             ' The file must hold an ArrayList serialized with the same ClassGraphics types. A
             ' mismatch throws and lands in the Catch.
-            arrLibData = bf.Deserialize(fs)
-            fs.Close()
+            Try
+                arrLibData = bf.Deserialize(fs)
+            Finally
+                fs.Close()
+            End Try
 
             i = 0           '计数器（打开文本次数）
             ' Cleared only after deserializing succeeds, so a failed read leaves the previous
@@ -728,7 +734,7 @@ Public Class Frm_SelColumSectLib
         Else        '返回文件
             sFile = Mid(sDirFile, iPos + 1, sDirFile.Length - iPos)
             i = InStrRev(sDirFile, ".", -1, CompareMethod.Text)         '找小路径
-            If i <= 0 Then Return sFile   '不存在小路径返回原字符
+            If i <= iPos Then Return sFile   '不存在小路径返回原字符
             Return Mid(sDirFile, iPos + 1, i - iPos - 1)
         End If
     End Function
