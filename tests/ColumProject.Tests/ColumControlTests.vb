@@ -36,6 +36,22 @@ Public Class ColumControlTests
     End Sub
 
     <Fact>
+    Public Sub ReducesToTheSmallestScaleAndStartsAgainAtOne()
+        Dim lLen As Long = Span(ctl, 1).lDrawSpanLen
+        For i As Integer = 1 To 11
+            ctl.Reduce()
+        Next
+        Assert.Equal(lLen, Span(ctl, 1).lDrawSpanLen)
+    End Sub
+
+    <Fact>
+    Public Sub PutsTheFootingLabelsOnTheFooting()
+        ' storey 1 stands on a 1000 deep footing under a 120 slab: the stirrup count sits at its top
+        Dim s As cls_ColumSpan = Span(ctl, 1)
+        Assert.InRange(s.RectDownAppHookNum.Y, s.RectSpan.Bottom, s.RectSpan.Bottom + s.lDrawDownBoardH)
+    End Sub
+
+    <Fact>
     Public Sub EditsTheGeometryOfThePickedStorey()
         ctl.SetSpanDataToDlg(2)
         KeyIn(ctl, "txtSpanLen", "3900")
@@ -50,6 +66,15 @@ Public Class ColumControlTests
         m.Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
         KeyIn(ctl, "txtEditColum", "3300")
         Assert.Equal(3300L, Span(ctl, 1).lSpanLen)
+    End Sub
+
+    <Fact>
+    Public Sub GivesAnEditedSlabToTheStoreyAboveAsItsFloor()
+        Dim r As Rectangle = Span(ctl, 1).RectTopBoardDeepTxt
+        Dim m As MethodInfo = GetType(ColumControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        m.Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+        KeyIn(ctl, "txtEditColum", "150")
+        Assert.Equal({150L, 150L, 120L}, {Span(ctl, 1).lTopBoardH, Span(ctl, 2).lDownBoardH, Span(ctl, 2).lTopBoardH})
     End Sub
 
     <Fact>
@@ -101,6 +126,28 @@ Public Class ColumControlTests
     End Sub
 
     <Fact>
+    Public Sub RetypesAStoreysStirrupInTheSectionBrowser()
+        ' grade and diameter alone keep both spacings; one "-" spacing sets all of them
+        For i As Integer = 1 To 3
+            ctl.SetSpanDataToDlg(i)
+            KeyIn(ctl, "HK1NumTxt", "3,3009")
+            CType(Span(ctl, i).clsHook(0), cls_SteelHookType).iDis = 200
+        Next
+        Dim sSeen As String = ""
+        Answering(Sub() Invoke("ButBrowse_Click", Field(ctl, "ButBrowse"), EventArgs.Empty), Sub(f)
+                                                                                               Dim sLab As String = Field(f, "Lab").Text
+                                                                                               Dim hook As cls_SteelHookType = Span(ctl, Val(sLab.Substring(sLab.IndexOf("第") + 1))).clsHook(0)
+                                                                                               For Each sType As String In {"A10", "A10-150"}
+                                                                                                   Field(f, "txtHKType1").Text = sType
+                                                                                                   GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Field(f, "txtHKType1"), New Object() {New KeyEventArgs(Keys.Enter)})
+                                                                                                   sSeen &= "|" & hook.sngDiameter & "," & hook.iJMDis & "," & hook.iDis
+                                                                                               Next
+                                                                                               f.Close()
+                                                                                           End Sub)
+        Assert.Equal("|10,100,200|10,150,0", sSeen)
+    End Sub
+
+    <Fact>
     Public Sub ChoosesASectionAndComputesEveryStoreysStirrups()
         ' 截面选择 in the all-storeys view: pick GB > RECT > A in Frm_SelColumSectLib, fill B, H, GJ, then 计算
         Answering(Sub() Invoke("ButSelHookLib_Click"), Sub(f)
@@ -138,6 +185,18 @@ Public Class ColumControlTests
     End Sub
 
     <Fact>
+    Public Sub CopiesTheRoofStoreyAndDeletesPastTheTop()
+        ' the roof joint goes up to the copy, which stands on a plain joint and keeps the spacing
+        Span(ctl, 3).lHookDis = 200
+        Answering(Sub() Field(ctl, "conMenCopy").PerformClick(), Sub(f) AnswerSpans(f, "3", "1"))
+        Assert.Equal({1L, 1L, 4L, 200L}, {Span(ctl, 3).iTopNodeType, Span(ctl, 4).iDownNodeType, Span(ctl, 4).iTopNodeType, Span(ctl, 4).lHookDis})
+        ' three storeys from storey 4 asked, one there
+        Answering(Sub() Field(ctl, "conMenDel").PerformClick(), Sub(f) AnswerSpans(f, "4", "3"))
+        Assert.Equal(3, cls_ParentColum.iSpanNos)
+        Assert.Equal(3, ctl.clsColumInfor.clsColumSpans.Count)
+    End Sub
+
+    <Fact>
     Public Sub RecountsFromTheGlobalParameters()
         ' Max{500,柱长边尺寸,Hn/6}: the 600 wide side beats 500 and (3600-120)/6
         Assert.Equal(600L, Span(ctl, 2).lTopHookJMLen)
@@ -165,6 +224,12 @@ Public Class ColumControlTests
     Private Sub Answer12(ByVal f As Form)
         CallByName(f, "TextBox1", CallType.Get).Text = "2"
         CallByName(f, "TextBox2", CallType.Get).Text = "2"
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub AnswerSpans(ByVal f As Form, ByVal sStart As String, ByVal sNum As String)
+        CallByName(f, "TextBox1", CallType.Get).Text = sStart
+        CallByName(f, "TextBox2", CallType.Get).Text = sNum
         f.DialogResult = DialogResult.OK
     End Sub
 
