@@ -207,10 +207,11 @@ Public Class FrmSelSectLib
     Private Function GetCompLibData(ByVal sCompPath As String) As Boolean
         Dim arrCompList As ArrayList = New ArrayList
         Dim blnAdd As Boolean = False
+        Dim fs As System.IO.FileStream
         Try
             If sCompPath Is Nothing Then Exit Function
             If Dir(sCompPath) = "" Then Exit Function
-            Dim fs As System.IO.FileStream = File.OpenRead(sCompPath)
+            fs = File.OpenRead(sCompPath)
             fs.Seek(0, SeekOrigin.Begin)
             Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
             arrCompList = CType(bf.Deserialize(fs), ArrayList)
@@ -275,6 +276,7 @@ Public Class FrmSelSectLib
             GetCompLibData = True
         Catch ex As Exception
             MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "错误")
+            If Not fs Is Nothing Then fs.Close()
             GetCompLibData = False
         End Try
     End Function
@@ -324,7 +326,7 @@ Public Class FrmSelSectLib
         Else
             sTemp = Mid(sDirFile, i + 1, sDirFile.Length - i)
             Dim k As Integer = InStrRev(sDirFile, ".")
-            If k <= 0 Then
+            If k <= i Then
                 GetDirOrFile = sTemp
                 Exit Function
             End If

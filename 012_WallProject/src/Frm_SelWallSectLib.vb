@@ -293,6 +293,7 @@ Partial Public Class Frm_SelWallSectLib
     Private Function GetCompLibData(ByVal sCompPath As String) As Boolean
         Dim arrsaveData As ArrayList = New ArrayList
         Dim freturnflag As Boolean = False
+        Dim myStream As System.IO.FileStream
         Try
 
             If sCompPath Is Nothing Then
@@ -305,7 +306,6 @@ Partial Public Class Frm_SelWallSectLib
                 GetCompLibData = False
                 Exit Function
             End If
-            Dim myStream As System.IO.FileStream
             myStream = System.IO.File.OpenRead(sCompPath)
             myStream.Seek(0, IO.SeekOrigin.Begin)
 
@@ -381,6 +381,7 @@ Partial Public Class Frm_SelWallSectLib
 
         Catch ex As Exception
             MsgBox("读取构件数据库时候发生未知错误," & "你检查构件库版本是否正确!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
+            If Not myStream Is Nothing Then myStream.Close()
             GetCompLibData = False
         End Try
     End Function
@@ -649,7 +650,7 @@ Partial Public Class Frm_SelWallSectLib
             Else
                 sTemp = Mid(sDirFile, lpos + 1, sDirFile.Length - lpos)
                 ilpos = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-                If ilpos <= 0 Then
+                If ilpos <= lpos Then
                     Return sTemp
                 Else
                     Return Mid(sDirFile, lpos + 1, ilpos - lpos - 1)

@@ -523,7 +523,7 @@ Public Class cls_SectLib
         Else
             sFile = Mid(sDirFile, i + 1, sDirFile.Length - i)
             iEnd = InStrRev(sDirFile, ".")
-            If iEnd <= 0 Then
+            If iEnd <= i Then
                 Return sFile
             Else
                 Return Mid(sDirFile, i + 1, iEnd - i - 1)

@@ -75,7 +75,7 @@ Public Class cls_HookLib
         End If
         disName = Mid(sDirFile, iptr + 1, sDirFile.Length - iptr)
         Dim iDotPtr As Integer = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
-        If iDotPtr <= 0 Then Return disName
+        If iDotPtr <= iptr Then Return disName
         Return Mid(sDirFile, iptr + 1, iDotPtr - iptr - 1)
     End Function
 End Class
