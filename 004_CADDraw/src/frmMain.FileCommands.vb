@@ -568,6 +568,7 @@ Partial Public Class frmMain
 
             ' On failure the error text is shown and the change flags keep their values.
             MsgBox(Err.Description)
+            If Not fs Is Nothing Then fs.Close()
         End Try
         Me.Cursor = Cursors.Default
 

@@ -248,6 +248,7 @@ Partial Public Class Frm_BrowseSect
             Return True
         Catch ex As Exception
             MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", MsgBoxStyle.Critical, "错误")
+            If Not fs Is Nothing Then fs.Close()
             Return False
         End Try
     End Function
