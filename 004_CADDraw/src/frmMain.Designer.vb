@@ -436,7 +436,7 @@ Partial Public Class frmMain
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(176, 16)
         Me.Label2.TabIndex = 1
-        Me.Label2.Text = "PI=3.141597"
+        Me.Label2.Text = "PI=3.141593"
         '
         'Label4
         '
