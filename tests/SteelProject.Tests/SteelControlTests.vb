@@ -132,6 +132,9 @@ Public Class SteelControlTests
         ctl.CSteel.sGeoFormula = "L1+L2*SIN(30)+SQRT(L2*L2)"
         ctl.CountSteelData()
         Assert.Equal(9800 + 720, ctl.lGeoLength)
+        ctl.CSteel.sGeoFormula = "L1 + 2 * L2" ' spaces as typed in the shape editor
+        ctl.CountSteelData()
+        Assert.Equal(10620, ctl.lGeoLength)
         ctl.CSteel.sGeoFormula = "L1/(L2-200)"
         ctl.CountSteelData()
         Assert.Equal(0, ctl.lGeoLength)
