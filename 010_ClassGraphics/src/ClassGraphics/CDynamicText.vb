@@ -219,38 +219,6 @@ Namespace ClassGraphics
         Me.Draw(g, GraphicDrawMode.Selected, CLng(HScrollBar1.Value), CLng(VScrollBar1.Value))
     End Sub
 
-    Public Overrides Function Pick(ByVal aPos As System.Drawing.PointF, ByVal aColor As System.Drawing.Color, ByVal aObj As CElement) As Boolean
-        Dim bln As Boolean = False
-        Dim aPos1, aPos2, aPos3, aPos4, aPos5, aPos6, aPos7, aPos8 As PointF
-        ' The mouse point is moved into screen coordinates to match the path built by Draw.
-        aPos.X = aPos.X - HScrollBar1.Value
-        aPos.Y = aPos.Y - VScrollBar1.Value
-
-        aPos1 = New PointF(aPos.X + 1, aPos.Y)
-        aPos2 = New PointF(aPos.X - 1, aPos.Y)
-        aPos3 = New PointF(aPos.X, aPos.Y + 1)
-        aPos4 = New PointF(aPos.X, aPos.Y - 1)
-        aPos5 = New PointF(aPos.X + 1, aPos.Y + 1)
-        aPos6 = New PointF(aPos.X - 1, aPos.Y + 1)
-        aPos7 = New PointF(aPos.X + 1, aPos.Y - 1)
-        aPos8 = New PointF(aPos.X - 1, aPos.Y - 1)
-
-        ' Tests aObj's outline, not Me, at the point and its 8 neighbours, which widens the hit
-        ' zone to about one pixel around the 1-px pen.
-        Using aPen As New Pen(aColor)
-            If aObj.GPath.IsOutlineVisible(aPos, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos1, aPen) _
-            OrElse aObj.GPath.IsOutlineVisible(aPos2, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos3, aPen) _
-            OrElse aObj.GPath.IsOutlineVisible(aPos4, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos5, aPen) _
-            OrElse aObj.GPath.IsOutlineVisible(aPos6, aPen) OrElse aObj.GPath.IsOutlineVisible(aPos7, aPen) _
-            OrElse aObj.GPath.IsOutlineVisible(aPos8, aPen) Then
-                Pick = True
-                Exit Function
-            End If
-        End Using
-
-        Pick = False
-    End Function
-
     ''' <summary>
     ''' Rotate and Scale leave the label unchanged.
     ''' </summary>
