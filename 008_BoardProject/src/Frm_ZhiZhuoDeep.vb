@@ -71,7 +71,7 @@ Public Class Frm_ZhiZhuoDeep
         Call WriteFile()
     End Sub
 
-    Private Sub conAddZZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conAddZZ.Click
+    Private Sub conAddZZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conAddZZ.Click, btAdd.Click
 
         Dim lngZhiZhoudeep As Integer
         Dim lngPianXing As Integer
@@ -178,52 +178,6 @@ Public Class Frm_ZhiZhuoDeep
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
         MyBase.OnVisibleChanged(e)
-        Call WriteFile()
-    End Sub
-
-    ''' <summary>
-    ''' This parses input the same way as the context-menu Add.
-    ''' </summary>
-    Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
-        Dim lngZhiZhoudeep As Integer
-        Dim lngPianXing As Integer
-        Dim tmpStr As String
-        tmpStr = InputBox("输入支座厚度与偏心距,中间用','分开", "输入", "300,50") & ""
-
-        If (tmpStr.Length <= 0) Then
-            Exit Sub
-        ElseIf (tmpStr.LastIndexOf(",") >= 0) Then
-            Try
-                lngZhiZhoudeep = Val(tmpStr.Split(",")(0))
-                lngPianXing = Val(tmpStr.Split(",")(1))
-            Catch ex As OverflowException
-                Exit Sub
-            End Try
-
-            If (lngZhiZhoudeep > 0) _
-            Then
-                If (lngPianXing > 0) Then
-                    arrSectDeep.Add(CStr(lngZhiZhoudeep) & "," & CStr(lngPianXing))
-                    ltbDeep.Items.Add(CStr(lngZhiZhoudeep) & "," & CStr(lngPianXing))
-                Else
-                    arrSectDeep.Add(lngZhiZhoudeep)
-                    ltbDeep.Items.Add(lngZhiZhoudeep)
-                End If
-            End If
-        Else
-            Try
-                lngZhiZhoudeep = Val(tmpStr)
-            Catch ex As OverflowException
-                Exit Sub
-            End Try
-
-            If (lngZhiZhoudeep > 0) Then
-
-                arrSectDeep.Add(lngZhiZhoudeep)
-                ltbDeep.Items.Add(lngZhiZhoudeep)
-
-            End If
-        End If
         Call WriteFile()
     End Sub
 
