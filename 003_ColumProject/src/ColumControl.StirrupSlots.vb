@@ -12,26 +12,7 @@ Partial Public Class ColumControl
         If e.KeyCode = Keys.Delete Then
             byeChange = 1
             ' Needs a code on screen and a real index. An empty slot has ID -1.
-            If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then
-                If CurSelSpanID > 0 Then
-                    CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(CurShowHookID2)
-                Else
-                    Dim clsTmpBarType As cls_Steel = DirectCast(clsColumInfor.ArrHookEqual(CurShowHookID2), cls_Steel)
-                    Dim KeySpan As Object, Key1 As Integer
-                    For Each KeySpan In clsColumInfor.clsColumSpans.Keys
-                        For Key1 = 1 To CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.Count
-                            If clsTmpBarType.blnCompSteelEqual(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key1 - 1)) Then
-                                CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.RemoveAt(Key1 - 1)
-                                Exit For
-                            End If
-                        Next
-                    Next
-                End If
-                ' SetHookVBar must run first: it clamps HookVBar.Value to the shorter list, and
-                ' SetHookInFor then reads that value.
-                SetHookVBar(CurSelSpanID)
-                SetHookInFor(CurSelSpanID, HookVBar.Value)
-            End If
+            If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then RemoveHook(CurShowHookID2)
         End If
     End Sub
     Private Sub SetHookSteelControl(ByRef SteelControl As SteelProject.SteelControl, ByVal CurSpan As Integer, _
@@ -179,94 +160,49 @@ Partial Public Class ColumControl
 
     End Sub
     Private Sub HkSteelControl1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles HkSteelControl1.DoubleClick
-        Dim clsTmpBarType As New cls_Steel
-        Dim KeySpan As Object, Key1 As Integer
         ' Deletion happens only after a Yes in the confirmation box.
         If MsgBox("你确定删除该箍筋", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
-
             byeChange = 1
             '当双击时删除该钢筋
-            If CurSelSpanID > 0 Then
-                If Len(Trim(HkSteelControl1.CSteel.SteelsCode)) > 0 And CurShowHookID1 >= 0 Then
-
-                    CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(CurShowHookID1)
-                    ' SetHookVBar must run first: it clamps HookVBar.Value to the shorter list,
-                    ' and SetHookInFor then reads that value.
-                    SetHookVBar(CurSelSpanID)
-                    SetHookInFor(CurSelSpanID, HookVBar.Value)
-                End If
-            Else
-                If Len(Trim(HkSteelControl1.CSteel.SteelsCode)) > 0 And CurShowHookID1 >= 0 Then
-                    ' The merged entry is the reference, and each span removes its own equal copy
-                    ' by blnCompSteelEqual.
-                    clsTmpBarType = DirectCast(clsColumInfor.ArrHookEqual(CurShowHookID1), cls_Steel)
-
-
-
-                    For Each KeySpan In clsColumInfor.clsColumSpans.Keys
-                        For Key1 = 1 To CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.Count
-                            If clsTmpBarType.blnCompSteelEqual(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key1 - 1)) Then
-
-                                CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.RemoveAt(Key1 - 1)
-                                ' Exit is required after RemoveAt: the For bound was fixed when
-                                ' the loop started, so going on would index one past the shortened
-                                ' list. It also means only the first matching stirrup in each span
-                                ' is removed.
-                                Exit For
-                            End If
-                        Next
-                    Next
-                    ' In all-spans mode SetHookVBar also rebuilds ArrHookEqual after the removals,
-                    ' so the indices shown afterwards refer to the new merged list.
-                    Me.SetHookVBar(CurSelSpanID)
-                    Me.SetHookInFor(CurSelSpanID, HookVBar.Value)
-
-
-                End If
-            End If
+            If Len(Trim(HkSteelControl1.CSteel.SteelsCode)) > 0 And CurShowHookID1 >= 0 Then RemoveHook(CurShowHookID1)
         End If
+    End Sub
 
-
+    ''' <summary>
+    ''' Removes stirrup iHookID of the picked storey. In the all-storeys view the merged entry is
+    ''' the reference, and each storey removes its own equal copy by blnCompSteelEqual.
+    ''' </summary>
+    Private Sub RemoveHook(ByVal iHookID As Integer)
+        If CurSelSpanID > 0 Then
+            CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(iHookID)
+        Else
+            Dim clsTmpBarType As cls_Steel = DirectCast(clsColumInfor.ArrHookEqual(iHookID), cls_Steel)
+            Dim KeySpan As Object, Key1 As Integer
+            For Each KeySpan In clsColumInfor.clsColumSpans.Keys
+                For Key1 = 1 To CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.Count
+                    '调用钢筋的比较函数，比较是否相同钢筋
+                    If clsTmpBarType.blnCompSteelEqual(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key1 - 1)) Then
+                        CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.RemoveAt(Key1 - 1)
+                        ' Exit is required after RemoveAt: the For bound was fixed when the loop
+                        ' started, so going on would index one past the shortened list. It also
+                        ' means only the first matching stirrup in each storey is removed.
+                        Exit For
+                    End If
+                Next
+            Next
+        End If
+        ' SetHookVBar must run first: it clamps HookVBar.Value to the shorter list, and
+        ' SetHookInFor then reads that value. In all-storeys mode SetHookVBar also rebuilds
+        ' ArrHookEqual after the removals, so the indices shown afterwards refer to the new list.
+        SetHookVBar(CurSelSpanID)
+        SetHookInFor(CurSelSpanID, HookVBar.Value)
     End Sub
 
     Private Sub HkSteelControl2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles HkSteelControl2.DoubleClick
-        Dim clsTmpBarType As New cls_Steel
-        Dim KeySpan As Object, Key1 As Integer
         If MsgBox("你确定删除该箍筋", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
             '当双击时删除该钢筋
             byeChange = 1
-            If CurSelSpanID > 0 Then
-                If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then
-
-                    CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook.RemoveAt(CurShowHookID2)
-                    SetHookVBar(CurSelSpanID)
-                    SetHookInFor(CurSelSpanID, HookVBar.Value)
-                End If
-            Else
-                If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then
-                    clsTmpBarType = DirectCast(clsColumInfor.ArrHookEqual(CurShowHookID2), cls_Steel)
-
-
-                    For Each KeySpan In clsColumInfor.clsColumSpans.Keys
-                        For Key1 = 1 To CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.Count
-
-                            '调用钢筋的比较函数，比较是否相同钢筋
-                            If clsTmpBarType.blnCompSteelEqual(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key1 - 1)) Then
-
-                                ' Exit is required after RemoveAt: the For bound was fixed when
-                                ' the loop started, so going on would index one past the shortened
-                                ' list. It also means only the first matching stirrup in each span
-                                ' is removed.
-                                CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook.RemoveAt(Key1 - 1)
-                                Exit For
-                            End If
-                        Next
-                    Next
-                    Me.SetHookVBar(CurSelSpanID)
-                    Me.SetHookInFor(CurSelSpanID, HookVBar.Value)
-
-                End If
-            End If
+            If Len(Trim(HkSteelControl2.CSteel.SteelsCode)) > 0 And CurShowHookID2 >= 0 Then RemoveHook(CurShowHookID2)
         End If
     End Sub
 
