@@ -219,8 +219,10 @@ Partial Public Class Frm_BrowseSect
                 ' only with a "-" spacing; "A8-100" then clears the "/" one.
                 If GetHookGrade(strTemp) > 0 Then .iGrade = GetHookGrade(strTemp)
                 If GetHookDiameter(strTemp) > 0 Then .sngDiameter = GetHookDiameter(strTemp)
-                If GetHookJMDis(strTemp) > 0 Then .iJMDis = GetHookJMDis(strTemp)
-                If GetHookJMDis(strTemp) > 0 Then .iDis = GetHookDis(strTemp)
+                If GetHookJMDis(strTemp) > 0 Then
+                    .iJMDis = GetHookJMDis(strTemp)
+                    .iDis = GetHookDis(strTemp)
+                End If
             End With
         End If
 
