@@ -608,7 +608,7 @@ Partial Public Class BeamControl
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down And Len(Trim(StrText)) > 0 Then
             ' IsNumeric accepts decimals, and CInt rounds half to even, so "2.5" stores 2 and
             ' "3.5" stores 4. A number beyond the Integer range is treated as a bad entry.
-            If IsNumeric(Trim(StrText)) AndAlso CDbl(Trim(StrText)) >= Integer.MinValue AndAlso CDbl(Trim(StrText)) <= Integer.MaxValue Then
+            If IsNumeric(Trim(StrText)) AndAlso FitsInteger(CDbl(Trim(StrText))) Then
                 byeChange = 1 '有改变
 
                 Dim strBeamSpanID As Object
@@ -664,7 +664,7 @@ Partial Public Class BeamControl
         End If
 
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down And Len(Trim(StrText)) > 0 Then
-            If IsNumeric(Trim(StrText)) AndAlso CDbl(Trim(StrText)) >= Integer.MinValue AndAlso CDbl(Trim(StrText)) <= Integer.MaxValue Then
+            If IsNumeric(Trim(StrText)) AndAlso FitsInteger(CDbl(Trim(StrText))) Then
                 byeChange = 1 '有改变
 
                 Dim strBeamSpanID As Object
@@ -722,7 +722,7 @@ Partial Public Class BeamControl
         ' Here the length test attaches only to Enter. It is always true for the same reason, so
         ' the three keys behave as in the other length handlers.
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter And Len(Trim(StrText)) > 0 Then
-            If IsNumeric(Trim(StrText)) AndAlso CDbl(Trim(StrText)) >= Integer.MinValue AndAlso CDbl(Trim(StrText)) <= Integer.MaxValue Then
+            If IsNumeric(Trim(StrText)) AndAlso FitsInteger(CDbl(Trim(StrText))) Then
                 byeChange = 1 '有改变
 
                 Dim strBeamSpanID As Object

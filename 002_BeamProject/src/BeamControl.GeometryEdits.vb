@@ -71,7 +71,7 @@ Partial Public Class BeamControl
             ' IsNumeric also accepts decimals, and CInt rounds half to even: "250.5" stores 250
             ' and "251.5" stores 252. A number that would round beyond Integer range is
             ' rejected like any other bad entry.
-            If IsNumeric(Trim(strSectH)) AndAlso Math.Round(CDbl(Trim(strSectH))) >= Integer.MinValue AndAlso Math.Round(CDbl(Trim(strSectH))) <= Integer.MaxValue Then
+            If IsNumeric(Trim(strSectH)) AndAlso FitsInteger(Math.Round(CDbl(Trim(strSectH)))) Then
                 'changed
                 byeChange = 1
                 If CurSelSpanID = 0 Then
@@ -452,7 +452,7 @@ Partial Public Class BeamControl
             strLTDuanDianLen = "0"
         End If
         If e.KeyCode = System.Windows.Forms.Keys.Return Or e.KeyCode = System.Windows.Forms.Keys.Up Or e.KeyCode = System.Windows.Forms.Keys.Down And Len(Trim(strLTDuanDianLen)) > 0 Then
-            If IsNumeric(Trim(strLTDuanDianLen)) AndAlso CDbl(Trim(strLTDuanDianLen)) >= Integer.MinValue AndAlso CDbl(Trim(strLTDuanDianLen)) <= Integer.MaxValue Then
+            If IsNumeric(Trim(strLTDuanDianLen)) AndAlso FitsInteger(CDbl(Trim(strLTDuanDianLen))) Then
                 'changed
                 byeChange = 1
 
@@ -486,5 +486,12 @@ Partial Public Class BeamControl
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' True when a typed number converts to Integer without overflow.
+    ''' </summary>
+    Private Function FitsInteger(ByVal dValue As Double) As Boolean
+        Return dValue >= Integer.MinValue AndAlso dValue <= Integer.MaxValue
+    End Function
 
 End Class
