@@ -62,8 +62,7 @@ Public Class ColumControlTests
     <Fact>
     Public Sub EditsADimensionLabelOnThePicture()
         Dim r As Rectangle = Span(ctl, 1).RectSpanLenTxt
-        Dim m As MethodInfo = GetType(ColumControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        m.Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+        Invoke("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0))
         KeyIn(ctl, "txtEditColum", "3300")
         Assert.Equal(3300L, Span(ctl, 1).lSpanLen)
     End Sub
@@ -71,8 +70,7 @@ Public Class ColumControlTests
     <Fact>
     Public Sub GivesAnEditedSlabToTheStoreyAboveAsItsFloor()
         Dim r As Rectangle = Span(ctl, 1).RectTopBoardDeepTxt
-        Dim m As MethodInfo = GetType(ColumControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        m.Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+        Invoke("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0))
         KeyIn(ctl, "txtEditColum", "150")
         Assert.Equal({150L, 150L, 120L}, {Span(ctl, 1).lTopBoardH, Span(ctl, 2).lDownBoardH, Span(ctl, 2).lTopBoardH})
     End Sub
