@@ -37,9 +37,12 @@ Public Class FrmSelSectLib
             VScrollBar1.Minimum = 1
             VScrollBar1.Maximum = SectLibNum \ 4
             If SectLibNum Mod 4 > 0 Then VScrollBar1.Maximum += 1
-            VScrollBar1.Value = 1
-            aBitmap.Dispose()
+            VScrollBar1.Value = VScrollBar1.Minimum
         Catch ex As Exception
+            MsgBox("生成构件库图片时发生错误:" & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "错误")
+        Finally
+            objGraphics.Dispose()
+            aBitmap.Dispose()
         End Try
     End Sub
     Private Sub InitBrowse()
@@ -65,21 +68,27 @@ Public Class FrmSelSectLib
             VScrollBar1.Minimum = 1
             VScrollBar1.Maximum = SectLibNum \ 4
             If SectLibNum Mod 4 > 0 Then VScrollBar1.Maximum += 1
-            VScrollBar1.Value = 1
-            aBitmap.Dispose()
-            aBitmap = Nothing
+            VScrollBar1.Value = VScrollBar1.Minimum
+        Catch ex As Exception
+            MsgBox("生成截面图片时发生错误:" & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "错误")
+        Finally
             objGraphics.Dispose()
             objGraphics = Nothing
-        Catch ex As Exception
+            aBitmap.Dispose()
+            aBitmap = Nothing
         End Try
     End Sub
     Overloads Sub SetSectLib(ByVal VBar As Integer)
         Dim i As Integer
         Dim ArrayCount As Integer = arrSectLib.Count
         If VBar <= 0 Then VBar = 1
+        If Not PictureBox1.Image Is Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
+        If Not PictureBox2.Image Is Nothing Then PictureBox2.Image.Dispose()
         PictureBox2.Image = Nothing
+        If Not PictureBox3.Image Is Nothing Then PictureBox3.Image.Dispose()
         PictureBox3.Image = Nothing
+        If Not PictureBox4.Image Is Nothing Then PictureBox4.Image.Dispose()
         PictureBox4.Image = Nothing
         PictureBox1.BorderStyle = BorderStyle.Fixed3D
         PictureBox2.BorderStyle = BorderStyle.Fixed3D
@@ -99,28 +108,41 @@ Public Class FrmSelSectLib
             If i <= ArrayCount Then
                 BmpStr = GetDirOrFile(sCurExeDir, DirOrFile.iDir) + "\SteelBmp\" + arrSectLib(i - 1) + "_8.bmp"
                 If (VBar - 1) * 4 + 1 = i Then
-                    PictureBox1.Image = Image.FromFile(BmpStr)
+                    PictureBox1.Image = LoadBmp(BmpStr)
                     PictureBox1.Tag = arrSectLib(i - 1)
                     Label1.Text = PictureBox1.Tag
                 End If
                 If (VBar - 1) * 4 + 2 = i Then
-                    PictureBox2.Image = Image.FromFile(BmpStr)
+                    PictureBox2.Image = LoadBmp(BmpStr)
                     PictureBox2.Tag = arrSectLib(i - 1)
                     Label2.Text = PictureBox2.Tag
                 End If
                 If (VBar - 1) * 4 + 3 = i Then
-                    PictureBox3.Image = Image.FromFile(BmpStr)
+                    PictureBox3.Image = LoadBmp(BmpStr)
                     PictureBox3.Tag = arrSectLib(i - 1)
                     Label3.Text = PictureBox3.Tag
                 End If
                 If (VBar - 1) * 4 + 4 = i Then
-                    PictureBox4.Image = Image.FromFile(BmpStr)
+                    PictureBox4.Image = LoadBmp(BmpStr)
                     PictureBox4.Tag = arrSectLib(i - 1)
                     Label4.Text = PictureBox4.Tag
                 End If
             End If
         Next
     End Sub
+    Private Function LoadBmp(ByVal sPath As String) As Image
+        Dim fs As FileStream = File.OpenRead(sPath)
+        Try
+            Dim img As Image = Image.FromStream(fs)
+            Try
+                Return New Bitmap(img)
+            Finally
+                img.Dispose()
+            End Try
+        Finally
+            fs.Close()
+        End Try
+    End Function
     Private Function GetSectLibName() As Integer
         Dim fileItem As FileInfo
         Dim dirInfo As New DirectoryInfo(GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib")
@@ -212,10 +234,13 @@ Public Class FrmSelSectLib
             If sCompPath Is Nothing Then Exit Function
             If Dir(sCompPath) = "" Then Exit Function
             fs = File.OpenRead(sCompPath)
-            fs.Seek(0, SeekOrigin.Begin)
-            Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            arrCompList = CType(bf.Deserialize(fs), ArrayList)
-            fs.Close()
+            Try
+                fs.Seek(0, SeekOrigin.Begin)
+                Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                arrCompList = CType(bf.Deserialize(fs), ArrayList)
+            Finally
+                fs.Close()
+            End Try
             Dim k As Integer = 0
             Dim j As Integer
             CShared.NormalElements.Clear()
