@@ -119,6 +119,7 @@ Partial Public Class Frm_BrowseSect
             clsWallSteelL.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             clsWallSteelL.iGrade = IIf(iGrade <= 0, 1, iGrade)
             clsWallSteelL.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            clsWallSteelL.iSteelDis = iSteelDis
             clsWallSteelL.iBoundType = 4
             clsWallSteelL.lngBound = lngBound
 
