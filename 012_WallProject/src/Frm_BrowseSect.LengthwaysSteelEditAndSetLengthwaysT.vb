@@ -355,6 +355,7 @@ Partial Public Class Frm_BrowseSect
             lstype.iHookNum = CInt(IIf(hookNo <= 0, 1, hookNo))
             lstype.iGrade = CInt(IIf(Srade <= 0, 1, Srade))
             lstype.sngDiameter = CSng(IIf(dblSteelDiameter <= 0, 18, dblSteelDiameter))
+            lstype.iSteelDis = disSteel
             lstype.iBoundType = 1
             lstype.lngBound = lngBound
             With CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan)
