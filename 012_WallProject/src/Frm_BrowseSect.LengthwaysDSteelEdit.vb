@@ -16,7 +16,7 @@ Partial Public Class Frm_BrowseSect
     ''' <summary>
     ''' Builds a new bar for slot iNo of span iSpanNo from that slot's specification and spacing
     ''' boxes, and stores it in the span's horizontal through-bar collection. Any exception, such as
-    ''' a spacing box holding non-integer text, is swallowed and nothing is stored.
+    ''' a spacing box holding non-integer text, is passed on to the caller and nothing is stored.
     ''' </summary>
     Private Sub SetLengthwaysDSteel(ByVal iSpanNo As Integer, ByVal iNo As Integer, ByVal sCode As String)
         Try
@@ -119,7 +119,7 @@ Partial Public Class Frm_BrowseSect
             clsWallInfor.clsWallSpans.Item(iSpanNo).clsLengwaysSteelD.Add(L1.iNo, L1)
             L1 = Nothing
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     '修改级别钢筋输入
