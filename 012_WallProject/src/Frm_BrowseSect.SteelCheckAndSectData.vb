@@ -436,6 +436,7 @@ Partial Public Class Frm_BrowseSect
         Else
             cfgSectLibClick()
         End If
+        frm_Sel.Dispose()
 
     End Sub
 #Region "重新计算"
