@@ -201,6 +201,7 @@ Partial Public Class Frm_SelWallSectLib
 
                     '若只包括PictureBox的边框余下的区域绘制以下图形
                     grT.DrawImage(bmpImage, rectV, rectT, GraphicsUnit.Pixel)
+                    grT.Dispose()
 
                     .SetData(iRowsMin, iCol, iCol + 1)
                     .SetData(iRowsMiddle, iCol, clsSectNameIni.sFilePath)
@@ -238,9 +239,11 @@ Partial Public Class Frm_SelWallSectLib
         grT = Graphics.FromImage(bmpT)
 
         sFilePathName = GetDirOrFile(sCurExeDir, DirOrFile.iDir) & "\CompLib\" & sFilePath
-        Call GetCompLibData(sFilePathName)
-        Call ClearDynamicArrayData()
-        CShared.DrawAll(grT)
+        If GetCompLibData(sFilePathName) Then
+            Call ClearDynamicArrayData()
+            CShared.DrawAll(grT)
+        End If
+        grT.Dispose()
 
         Return bmpT
     End Function
@@ -307,13 +310,15 @@ Partial Public Class Frm_SelWallSectLib
                 Exit Function
             End If
             myStream = System.IO.File.OpenRead(sCompPath)
-            myStream.Seek(0, IO.SeekOrigin.Begin)
+            Try
+                myStream.Seek(0, IO.SeekOrigin.Begin)
 
-            Dim mybinaryformatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                Dim mybinaryformatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
-            arrsaveData = CType(mybinaryformatter.Deserialize(myStream), ArrayList)
-
-            myStream.Close()   '关闭文件
+                arrsaveData = CType(mybinaryformatter.Deserialize(myStream), ArrayList)
+            Finally
+                myStream.Close()   '关闭文件
+            End Try
 
             Dim i As Integer = 0
             CShared.NormalElements.Clear()
