@@ -408,6 +408,7 @@ Public Class cls_ParentWall
         Catch ex As Exception
             If Not wallstreamWri Is Nothing Then wallstreamWri.Close()
             If Not wallFilestream Is Nothing Then wallFilestream.Close()
+            MsgBox("墙面参数保存失败：" + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "错误")
         End Try
 
     End Sub
