@@ -322,6 +322,7 @@ Partial Public Class WallControl
 		If dlgBrowse.beChange = 1 Then
 			byeChange = 1
 		End If
+		dlgBrowse.Dispose()
 		Refurbish()
 	End Sub
 	Private Sub SetAllDytxtData()
