@@ -210,8 +210,12 @@ Partial Public Class WallControl
         Dim sngX As Long = 100
         Dim sngY As Long = 10
         Try
-            clsWallInfor.DrawWallPlan(0, 0, Me.picWallPlan.Width, Me.picWallPlan.Height, Me.picWallPlan.CreateGraphics)
-            dPos = clsWallInfor.DrawWallPic(CLng(Me.sngX - Me.HScrollBar1.Value), CLng(Me.sngY - Me.VScrollBar1.Value), Me.CreateGraphics)
+            Using gPlan As System.Drawing.Graphics = Me.picWallPlan.CreateGraphics
+                clsWallInfor.DrawWallPlan(0, 0, Me.picWallPlan.Width, Me.picWallPlan.Height, gPlan)
+            End Using
+            Using gWall As System.Drawing.Graphics = Me.CreateGraphics
+                dPos = clsWallInfor.DrawWallPic(CLng(Me.sngX - Me.HScrollBar1.Value), CLng(Me.sngY - Me.VScrollBar1.Value), gWall)
+            End Using
 
             Me.HScrollBar1.Maximum = CInt(IIf(dPos.X > 0, dPos.X + 10, 1))
             Me.VScrollBar1.Maximum = CInt(IIf(dPos.Y > 0, dPos.Y + 100, 1))
@@ -238,8 +242,12 @@ Partial Public Class WallControl
         Dim sngY As Long = 10
 
         Try
-            clsWallInfor.DrawWallPlan(0, 0, Me.picWallPlan.Width, Me.picWallPlan.Height, Me.picWallPlan.CreateGraphics)
-            dPos = clsWallInfor.DrawWallPic(CLng(Me.sngX - Me.HScrollBar1.Value), CLng(Me.sngY - Me.VScrollBar1.Value), Me.CreateGraphics)
+            Using gPlan As System.Drawing.Graphics = Me.picWallPlan.CreateGraphics
+                clsWallInfor.DrawWallPlan(0, 0, Me.picWallPlan.Width, Me.picWallPlan.Height, gPlan)
+            End Using
+            Using gWall As System.Drawing.Graphics = Me.CreateGraphics
+                dPos = clsWallInfor.DrawWallPic(CLng(Me.sngX - Me.HScrollBar1.Value), CLng(Me.sngY - Me.VScrollBar1.Value), gWall)
+            End Using
             If blnSetBar = True Then
                 Me.HScrollBar1.Maximum = CInt(IIf(dPos.X > 0, dPos.X + 10, 1))
                 Me.VScrollBar1.Maximum = CInt(IIf(dPos.Y > 0, dPos.Y + 100, 1))
