@@ -68,7 +68,7 @@ Partial Public Class WallControl
                             MovetxtEditWall()
                         End If
                     Case CurSelEditType.DownDaJieLen
-                        CType(clsWallInfor.clsWallSpans(CurEditSpanID), cls_WallSpan).sDownDaJieLen = txtEditWall.Text.Trim()
+                        CType(clsWallInfor.clsWallSpans(CurEditSpanID), cls_WallSpan).sDownDaJieLen = txtEditWall.Text.Trim().ToUpper()
                         '修改上一跨的下大脚距离
                         If CurEditSpanID > 1 Then
                             ' This is the mirror of the TopDaJieLen case. Span 1 has no previous
@@ -105,7 +105,7 @@ Partial Public Class WallControl
                 Case CurSelEditType.TopBoardDeep
                     CType(clsWallInfor.clsWallSpans(CurEditSpanID), cls_WallSpan).lTopBoardH = CLng(Trim(txtEditWall.Text))
                     If CurEditSpanID < iSpanNos Then
-                        CType(clsWallInfor.clsWallSpans(CurEditSpanID + 1), cls_WallSpan).lTopBoardH = CLng(Trim(txtEditWall.Text))
+                        CType(clsWallInfor.clsWallSpans(CurEditSpanID + 1), cls_WallSpan).lDownBoardH = CLng(Trim(txtEditWall.Text))
                     End If
                     '查询下一个编辑数据
                     If FindNextEditData() = True Then
