@@ -17,7 +17,7 @@ Partial Public Class WallControl
         Dim i, strNewValue
 
         strNewValue = txtSpanLen.Text.Trim
-        ' Any exception is discarded. If a store fails partway through the all-spans loop, the
+        ' Any exception is reported to the user. If a store fails partway through the all-spans loop, the
         ' spans already written keep the new value and no redraw happens.
         Try
             If Len(Trim(txtSpanLen.Text)) = 0 Then
@@ -61,6 +61,7 @@ Partial Public Class WallControl
             End If
 
         Catch ex As Exception
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
         End Try
 
     End Sub
@@ -107,6 +108,7 @@ Partial Public Class WallControl
             End If
 
         Catch ex As Exception
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
         End Try
 
 
@@ -149,7 +151,7 @@ Partial Public Class WallControl
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
         End Try
 
 
@@ -463,6 +465,7 @@ Partial Public Class WallControl
             End If
 
         Catch ex As Exception
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
         End Try
 
     End Sub
@@ -502,7 +505,7 @@ Partial Public Class WallControl
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
         End Try
 
     End Sub
