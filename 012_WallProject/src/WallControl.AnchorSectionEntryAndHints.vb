@@ -117,11 +117,9 @@ Partial Public Class WallControl
             End If
 
             If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down And Len(Trim(BaseAnchorLen)) > 0 Then
-                ' Under Option Strict Off the Boolean and InStr's Integer position are combined
-                ' bitwise. False Or 3 gives 3, which is nonzero, so "15*D" passes. Only text that
-                ' is not numeric and has no "*" gives 0 and is rejected, and any text with a "*"
-                ' anywhere is accepted.
-                If IsNumeric(BaseAnchorLen) = True Or InStr(BaseAnchorLen, "*") Then
+                ' This accepts either a plain number or text that blnCheckAnchorFormat approves,
+                ' such as "15*D".
+                If IsNumeric(BaseAnchorLen) = True Or Me.blnCheckAnchorFormat(BaseAnchorLen) Then
                     Me.byeChange = 1
                     If CurSelSpanID <= 0 Then
                         ' For the whole wall the base value goes to span 1 only, and only when its
@@ -161,7 +159,7 @@ Partial Public Class WallControl
             End If
 
             If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down And Len(Trim(TopAnchorLen)) > 0 Then
-                If IsNumeric(TopAnchorLen) = True Or InStr(TopAnchorLen, "*") Then
+                If IsNumeric(TopAnchorLen) = True Or Me.blnCheckAnchorFormat(TopAnchorLen) Then
                     Me.byeChange = 1
                     If CurSelSpanID <= 0 Then
                         ' This mirrors the base case: the top value goes to the last span, index
