@@ -147,11 +147,12 @@ Partial Public Class WallControl
 	End Sub
 
 	Private Function FindSteelLevel(ByRef arrList As ArrayList, ByVal iNo As Integer) As cls_SteelType
-		' Returns the first level whose iNo matches. An empty list returns Nothing, and the
+		' Returns the first level whose iNo matches. With no match it returns Nothing, and the
 		' callers then skip the update.
 		For Each FindSteelLevel In arrList
 			If FindSteelLevel.iNo = iNo Then Exit Function
 		Next
+		FindSteelLevel = Nothing
 	End Function
 
 	Private Function GetSteelNewNo(ByRef arrList As Hashtable) As Integer
