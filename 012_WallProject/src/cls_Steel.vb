@@ -43,6 +43,7 @@ Public Class cls_Steel
             .iTextNum = iTextNum
             .iHookNum = iHookNum
         End With
+        Return True
     End Function
 
     ''' <summary>
