@@ -532,6 +532,7 @@ Partial Public Class WallControl
             ' On cancel the span's current library details are shown again.
             SetSectLibInfor(CurSelSpanID)
         End If
+        Frm_WallSelCompLib.Dispose()
     End Sub
 #End Region
 
