@@ -109,6 +109,7 @@ Partial Public Class Frm_BrowseSect
 
 
             ' Every horizontal through-bar stored here uses bound type 2.
+            L1.iSteelDis = iNumber
             L1.iBoundType = 2
             L1.lngBound = iDis
             ' Removing before adding keeps one entry per key, so Add does not fail on a duplicate

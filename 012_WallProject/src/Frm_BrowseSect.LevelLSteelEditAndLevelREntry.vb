@@ -279,6 +279,7 @@ Partial Public Class Frm_BrowseSect
             clsSteel.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             clsSteel.iGrade = IIf(iGrade <= 0, 1, iGrade)
             clsSteel.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            clsSteel.iSteelDis = iSteelDis
             clsSteel.iBoundType = 5  'du lieu hien hanh danh dau =none
             clsSteel.lngBound = lBound   'du lieu hien hanh danh dau =none
             'Save du lieu vao clevelL

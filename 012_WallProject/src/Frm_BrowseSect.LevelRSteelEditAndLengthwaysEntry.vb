@@ -280,6 +280,7 @@ Partial Public Class Frm_BrowseSect
             clsSteelType.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             clsSteelType.iGrade = IIf(iGrade <= 0, 1, iGrade)
             clsSteelType.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            clsSteelType.iSteelDis = iSteelNo
             clsSteelType.iBoundType = 0
             clsSteelType.lngBound = lngBoundtemp
             ' Any bar already stored under the new number is replaced, so Add never meets a key

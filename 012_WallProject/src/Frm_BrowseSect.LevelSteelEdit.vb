@@ -173,6 +173,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
             sections.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             sections.iGrade = IIf(iGrade <= 0, 1, iGrade)
             sections.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            sections.iSteelDis = iDis
             sections.iBoundType = 3
             sections.lngBound = lngBound
 

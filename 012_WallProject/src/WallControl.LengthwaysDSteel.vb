@@ -387,6 +387,7 @@ Partial Public Class WallControl
             clsLSteelTmp.iHookNum = IIf(iGs <= 0, 1, iGs)
             clsLSteelTmp.iGrade = IIf(iDj <= 0, 1, iDj)
             clsLSteelTmp.sngDiameter = IIf(sngZjDis <= 0, 18, sngZjDis)
+            clsLSteelTmp.iSteelDis = iZj
             clsLSteelTmp.iBoundType = 2
             clsLSteelTmp.lngBound = lngBound
 

@@ -462,6 +462,7 @@ Partial Public Class WallControl
             CurSteel.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             CurSteel.iGrade = IIf(igrade <= 0, 1, igrade)
             CurSteel.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            CurSteel.iSteelDis = iDis
             CurSteel.iBoundType = 0
             CurSteel.lngBound = lngBound
 

@@ -150,6 +150,7 @@ Partial Public Class WallControl
                 .iHookNum = CInt(IIf(iHook <= 0, 1, iHook))
                 .iGrade = CInt(IIf(iG <= 0, 1, iG))
                 .sngDiameter = CSng(IIf(dDia <= 0, 18, dDia))
+                .iSteelDis = iDj
                 .iBoundType = 1
                 .lngBound = bound
             End With

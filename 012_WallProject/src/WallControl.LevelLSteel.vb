@@ -359,6 +359,7 @@ Partial Public Class WallControl
             mySteel.iHookNum = CType(IIf(iHookNum <= 0, 1, iHookNum), Integer)
             mySteel.iGrade = CType(IIf(iGrade <= 0, 1, iGrade), Integer)
             mySteel.sngDiameter = CType(IIf(sngDia <= 0, 18, sngDia), Single)
+            mySteel.iSteelDis = iSteelDis
             mySteel.iBoundType = 4
             mySteel.lngBound = lngBound
             ' Removing first means a bar already stored under this number is replaced instead of

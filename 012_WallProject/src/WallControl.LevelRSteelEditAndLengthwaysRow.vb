@@ -155,6 +155,7 @@ Partial Public Class WallControl
             clsOb.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
             clsOb.iGrade = IIf(iGrade <= 0, 1, iGrade)
             clsOb.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            clsOb.iSteelDis = iTempsteelDis
             clsOb.iBoundType = 5
             clsOb.lngBound = lngBound
             ' The entry is removed first so Add never meets an existing key.

@@ -188,6 +188,7 @@ Partial Public Class WallControl
                 .iHookNum = IIf(iCurhookNum <= 0, 1, iCurhookNum)
                 .iGrade = IIf(iCurGrade <= 0, 1, iCurGrade)
                 .sngDiameter = IIf(fCurDiameter <= 0, 18, fCurDiameter)
+                .iSteelDis = iCurSteelDis
                 .iBoundType = 3
                 .lngBound = lDistance
 
