@@ -242,7 +242,7 @@ Partial Public Class Frm_BrowseSect
                 Call Me.cfgSectLibClick()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
     '修改钢筋
@@ -319,7 +319,7 @@ Partial Public Class Frm_BrowseSect
                 If sCode.Trim.Length <= 0 Then sCode = "0"
                 ' IsNumeric accepts decimals, and CLng rounds them. For example, 150.6 becomes 151
                 ' and 12.5 becomes 12. A value beyond the Long range throws, and the catch
-                ' swallows it, so nothing is stored and focus stays put.
+                ' shows it, so nothing is stored and focus stays put.
                 If IsNumeric(sCode) = True Then
                     If sCode.Length <= 0 Then
                         lngBound = 0
@@ -357,7 +357,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
     ''' <summary>

@@ -98,7 +98,7 @@ Partial Public Class Frm_BrowseSect
                     Else
                         ' CLng rounds to a whole number, with halves going to the even side:
                         ' "12.5" gives 12 and "13.5" gives 14. A value that is numeric but too
-                        ' large for a Long throws here. The Catch then swallows it, so nothing is
+                        ' large for a Long throws here. The Catch then shows it, so nothing is
                         ' stored and focus does not move.
                         sngSteelVal = CLng(sBound)
                     End If
@@ -137,6 +137,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 
@@ -281,7 +282,7 @@ Partial Public Class Frm_BrowseSect
                     If txtLengthwaysBoundT1.Text.Trim.Length <= 0 Then
                         lngBound = 0
                     Else
-                        ' A bound that is not a number throws here and the Catch swallows it, so
+                        ' A bound that is not a number throws here and the Catch passes it on, so
                         ' nothing is stored.
                         lngBound = CLng(txtLengthwaysBoundT1.Text.Trim)
                     End If
@@ -366,6 +367,7 @@ Partial Public Class Frm_BrowseSect
             End With
             lstype = Nothing
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

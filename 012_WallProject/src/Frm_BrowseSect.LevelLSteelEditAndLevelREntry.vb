@@ -293,7 +293,7 @@ Partial Public Class Frm_BrowseSect
             clsWallInfor.clsWallSpans.Item(iSpanNo).clsLevelSteelR.Add(clsSteel.iNo, clsSteel)
             clsSteel = Nothing
         Catch ex As Exception
-            '--------------------------
+            Throw
         End Try
         Return
     End Sub
@@ -460,6 +460,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 

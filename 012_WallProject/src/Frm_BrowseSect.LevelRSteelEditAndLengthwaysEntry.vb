@@ -12,7 +12,7 @@ Partial Public Class Frm_BrowseSect
 #Region "各个按钮的事件"
     ''' <summary>
     ''' Enter (key code 13) stores the bound length of a horizontal through bar. Any exception, such
-    ''' as a missing span, is ignored without a message.
+    ''' as a missing span, is shown in a message.
     ''' </summary>
     Private Sub txtBoundLevelR_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLevelRBound7.KeyDown, txtLevelRBound8.KeyDown, txtLevelRBound9.KeyDown, txtLevelRBound4.KeyDown, txtLevelRBound5.KeyDown, txtLevelRBound6.KeyDown, txtLevelRBound1.KeyDown, txtLevelRBound2.KeyDown, txtLevelRBound3.KeyDown
         Try
@@ -73,6 +73,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 
@@ -290,6 +291,7 @@ Partial Public Class Frm_BrowseSect
             ' This only drops the local reference; the bar stays in the collection.
             clsSteelType = Nothing
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub txtLengthwaysCode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLengthwaysCode9.KeyDown, txtLengthwaysCode8.KeyDown, txtLengthwaysCode7.KeyDown, txtLengthwaysCode6.KeyDown, txtLengthwaysCode5.KeyDown, txtLengthwaysCode4.KeyDown, txtLengthwaysCode3.KeyDown, txtLengthwaysCode2.KeyDown, txtLengthwaysCode1.KeyDown
@@ -308,8 +310,8 @@ Partial Public Class Frm_BrowseSect
                 ' Every slot's code is validated through ctlLengthways9. An invalid code exits
                 ' before anything is stored or drawn, but beChange is already 1.
                 If ctlLengthways9.blnCheckSteelCode(txtBox.Text.Trim) = False Then Exit Sub
-                ' The bar is stored before the control is updated. SetLengthwaysSteel swallows its
-                ' own errors, so the control still shows the new code even if nothing was stored.
+                ' The bar is stored before the control is updated. SetLengthwaysSteel passes its
+                ' errors on, so the control shows the new code only once the bar is stored.
                 SetLengthwaysSteel(iSpanNo, CType(txtBox, Control).Tag, txtBox.Text.Trim())
                 Select Case CType(txtBox, Control).Tag
                     Case 1
@@ -411,6 +413,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 #End Region

@@ -129,6 +129,7 @@ Partial Public Class Frm_BrowseSect
             clsWallInfor.clsWallSpans(iSpanNo).clsLevelSteelL.Add(clsWallSteelL.iNo, clsWallSteelL)
             clsWallSteelL = Nothing
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -249,6 +250,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 
@@ -332,7 +334,7 @@ Partial Public Class Frm_BrowseSect
                 If IsNumeric(strBound) = True Then
                     ' lngBound is a Single but is given a CLng result, so the anchorage is rounded
                     ' to a whole number, with halves going to even: "1250.5" gives 1250 and
-                    ' "1251.5" gives 1252. Text outside the Long range throws and is swallowed by
+                    ' "1251.5" gives 1252. Text outside the Long range throws and is shown by
                     ' the catch.
                     If strBound.Length <= 0 Then lngBound = 0 Else lngBound = CLng(strBound)
                     If clsWallInfor.clsWallSpans(iSpanNo).clsLevelSteelL.Contains(CInt(txtThis.Tag)) = True Then
@@ -366,6 +368,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 

@@ -92,7 +92,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
         Dim sngDiameter As Single
         Dim ex As Exception
 
-        ' If the bound text cannot be converted, the exception is swallowed before Add runs, so
+        ' If the bound text cannot be converted, the exception is passed on before Add runs, so
         ' nothing is stored for this row.
         Try
             sections = New cls_SteelType
@@ -185,6 +185,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
 
             sections = Nothing
         Catch ex
+            Throw
         End Try
     End Sub
 
@@ -304,7 +305,7 @@ txtLevelCode1.KeyDown, txtLevelCode2.KeyDown, txtLevelCode3.KeyDown, txtLevelCod
                 cfgSectLibClick()
             End If
         Catch ex
-
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 
@@ -426,6 +427,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                 End If
             End If
         Catch ex
+            MsgBox(ex.Message, 16, "错误")
         End Try
     End Sub
 
