@@ -130,6 +130,56 @@ Public Class WallTests
         Assert.NotEmpty(messages)
     End Sub
 
+    'The bars of a code entered on the control and on the browse dialog count at their spec's spacing.
+    <Fact> Public Sub BarsAddedByCodeCountAtTheirSpacing()
+        wall.SetSpanDataToDlg(1)
+        Ctl(Of TextBox)("txtSteelLevel1").Text = "2B12-200"
+        Ctl(Of TextBox)("txtBoundLevel1").Text = "3000"
+        Enter("txtLevelCode1", "2001")
+        answers.Enqueue(Sub(f)
+                            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
+                            For r As Integer = 0 To grid.Rows.Count - 1
+                                If Val(grid.Rows(r).UserData) = 2 Then grid.Row = r
+                            Next
+                            f.Controls.Find("txtLevelLSteel1", True)(0).Text = "2B10-250"
+                            f.Controls.Find("txtLevelLBound1", True)(0).Text = "2000"
+                            Dim code As Control = f.Controls.Find("txtLevelLCode1", True)(0)
+                            code.Text = "2002"
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
+                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
+                        End Sub)
+        Click(Ctl(Of Button)("butBrowse"))
+        Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
+        Dim iNum1, iNum2 As Integer
+        For i As Integer = 0 To cls_ParentWall.clsWallSteel.Count() - 1
+            Dim st As cls_Steel = cls_ParentWall.clsWallSteel.GetclsSteel(i)
+            If st.sSteelCode = "2001" Then iNum1 += st.iNum
+            If st.sSteelCode = "2002" Then iNum2 += st.iNum
+        Next
+        Assert.Equal(2 * Span(1).CountGJNum(3000, 200), iNum1)
+        Assert.Equal(2 * Span(2).CountGJNum(2000, 250), iNum2)
+    End Sub
+
+    <Fact> Public Sub TopBoardDepthEditedInPlaceIsTheBottomBoardOfTheStoreyAbove()
+        Span(1).blnSelWallSpan = True
+        wall.Refresh()
+        Application.DoEvents()
+        Dim r As Rectangle = Span(1).RectTopBoardDeepTxt
+        GetType(WallControl).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+        Dim iTop2 As Long = Span(2).lTopBoardH
+        Enter("txtEditWall", "180")
+        Assert.Equal(180, Span(1).lTopBoardH)
+        Assert.Equal(180, Span(2).lDownBoardH)
+        Assert.Equal(iTop2, Span(2).lTopBoardH)
+    End Sub
+
+    <Fact> Public Sub MalformedAnchorIsRefused()
+        Enter("txtBaseAnchorLen", "15*X")
+        Application.DoEvents()
+        Assert.NotEqual("15*X", Span(1).sDownBaseAnchorLen)
+        Assert.NotEmpty(messages)
+    End Sub
+
     <Fact> Public Sub AddBarByCodeInRowOne()
         wall.SetSpanDataToDlg(1)
         Ctl(Of TextBox)("txtSteelLevel1").Text = "2B12-200"
