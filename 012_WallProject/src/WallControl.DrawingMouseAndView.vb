@@ -206,30 +206,7 @@ Partial Public Class WallControl
     ''' gives 1.
     ''' </summary>
     Private Sub DrawWallPic()
-        Dim dPos As cls_DrawPos = New cls_DrawPos
-        Dim sngX As Long = 100
-        Dim sngY As Long = 10
-        Try
-            Using gPlan As System.Drawing.Graphics = Me.picWallPlan.CreateGraphics
-                clsWallInfor.DrawWallPlan(0, 0, Me.picWallPlan.Width, Me.picWallPlan.Height, gPlan)
-            End Using
-            Using gWall As System.Drawing.Graphics = Me.CreateGraphics
-                dPos = clsWallInfor.DrawWallPic(CLng(Me.sngX - Me.HScrollBar1.Value), CLng(Me.sngY - Me.VScrollBar1.Value), gWall)
-            End Using
-
-            Me.HScrollBar1.Maximum = CInt(IIf(dPos.X > 0, dPos.X + 10, 1))
-            Me.VScrollBar1.Maximum = CInt(IIf(dPos.Y > 0, dPos.Y + 100, 1))
-            ' Span numbers index clsWallSpans from 1. Zero means no single span is selected, so
-            ' the tab is placed only for an ID from 1 to Count.
-            If CurSelSpanID > 0 And clsWallInfor.clsWallSpans.Count >= CurSelSpanID Then
-                ' The tab is offset by the local 100 and 10 from the span rectangle. A span at
-                ' X=50, Y=20 puts the tab at Left=150, Top=30.
-                Me.ctlTabWall.Left = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.X + sngX)
-                Me.ctlTabWall.Top = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.Y + sngY)
-            End If
-        Catch ex As Exception
-            Exit Sub
-        End Try
+        DrawWallPic(True)
     End Sub
 
     ''' <summary>
@@ -252,7 +229,11 @@ Partial Public Class WallControl
                 Me.HScrollBar1.Maximum = CInt(IIf(dPos.X > 0, dPos.X + 10, 1))
                 Me.VScrollBar1.Maximum = CInt(IIf(dPos.Y > 0, dPos.Y + 100, 1))
             End If
+            ' Span numbers index clsWallSpans from 1. Zero means no single span is selected, so
+            ' the tab is placed only for an ID from 1 to Count.
             If CurSelSpanID > 0 And clsWallInfor.clsWallSpans.Count >= CurSelSpanID Then
+                ' The tab is offset by the local 100 and 10 from the span rectangle. A span at
+                ' X=50, Y=20 puts the tab at Left=150, Top=30.
                 Me.ctlTabWall.Left = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.X + sngX)
                 Me.ctlTabWall.Top = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.Y + sngY)
             End If
