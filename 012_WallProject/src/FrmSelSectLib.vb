@@ -131,17 +131,9 @@ Public Class FrmSelSectLib
         Next
     End Sub
     Private Function LoadBmp(ByVal sPath As String) As Image
-        Dim fs As FileStream = File.OpenRead(sPath)
-        Try
-            Dim img As Image = Image.FromStream(fs)
-            Try
-                Return New Bitmap(img)
-            Finally
-                img.Dispose()
-            End Try
-        Finally
-            fs.Close()
-        End Try
+        Using img As Image = Image.FromFile(sPath)
+            Return New Bitmap(img)
+        End Using
     End Function
     Private Function GetSectLibName() As Integer
         Dim fileItem As FileInfo
