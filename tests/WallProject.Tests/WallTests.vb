@@ -136,18 +136,7 @@ Public Class WallTests
         Ctl(Of TextBox)("txtSteelLevel1").Text = "2B12-200"
         Ctl(Of TextBox)("txtBoundLevel1").Text = "3000"
         Enter("txtLevelCode1", "2001")
-        answers.Enqueue(Sub(f)
-                            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
-                            For r As Integer = 0 To grid.Rows.Count - 1
-                                If Val(grid.Rows(r).UserData) = 2 Then grid.Row = r
-                            Next
-                            f.Controls.Find("txtLevelLSteel1", True)(0).Text = "2B10-250"
-                            f.Controls.Find("txtLevelLBound1", True)(0).Text = "2000"
-                            Dim code As Control = f.Controls.Find("txtLevelLCode1", True)(0)
-                            code.Text = "2002"
-                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
-                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
-                        End Sub)
+        answers.Enqueue(Sub(f) AddBarOnDialog(f, 2, "LevelL", "2B10-250", "2000", "2002"))
         Click(Ctl(Of Button)("butBrowse"))
         Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
         Dim iNum1, iNum2 As Integer
@@ -251,22 +240,26 @@ Public Class WallTests
         Assert.Equal(6, rows)
     End Sub
 
+    'On the browse dialog: picks the storey's row, fills row 1 of a bar kind ("Level", "LevelL"),
+    'enters its code and presses OK. Returns the code box.
+    Private Shared Function AddBarOnDialog(ByVal f As Form, ByVal iStorey As Integer, ByVal sKind As String, ByVal sSteel As String, ByVal sBound As String, ByVal sCode As String) As Control
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
+        For r As Integer = 0 To grid.Rows.Count - 1
+            If Val(grid.Rows(r).UserData) = iStorey Then grid.Row = r
+        Next
+        f.Controls.Find("txt" & sKind & "Steel1", True)(0).Text = sSteel
+        f.Controls.Find("txt" & sKind & "Bound1", True)(0).Text = sBound
+        Dim code As Control = f.Controls.Find("txt" & sKind & "Code1", True)(0)
+        code.Text = sCode
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
+        CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
+        Return code
+    End Function
+
     'A bar added to storey 2 on the dialog's first tab is the storey's own once OK is pressed.
     <Fact> Public Sub BrowseDialogEditsAStoreysBars()
         Dim page As String = ""
-        answers.Enqueue(Sub(f)
-                            Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfgSectLib", True)(0)
-                            For r As Integer = 0 To grid.Rows.Count - 1
-                                If Val(grid.Rows(r).UserData) = 2 Then grid.Row = r
-                            Next
-                            f.Controls.Find("txtLevelSteel1", True)(0).Text = "2B10-200"
-                            f.Controls.Find("txtLevelBound1", True)(0).Text = "2000"
-                            Dim code As Control = f.Controls.Find("txtLevelCode1", True)(0)
-                            page = code.Parent.Parent.Text
-                            code.Text = "2001"
-                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(code, {New KeyEventArgs(Keys.Enter)})
-                            CType(f.Controls.Find("butOk", True)(0), Button).PerformClick()
-                        End Sub)
+        answers.Enqueue(Sub(f) page = AddBarOnDialog(f, 2, "Level", "2B10-200", "2000", "2001").Parent.Parent.Text)
         Click(Ctl(Of Button)("butBrowse"))
         Assert.Equal("水平通长筋", page)
         Assert.Equal("2001", Span(2).clsLevelSteel(1).sSteelCode)
