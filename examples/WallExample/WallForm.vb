@@ -24,13 +24,13 @@ Public Class WallForm
         Wall.SetSpanDataToDlg(0)
     End Sub
 
-    ' Storey 1 stands on a foundation (bottom type 5), storey 3 is the roof (top type 4).
+    ' Storey 1 stands on a foundation (Basement), storey 3 is the roof (HeChi).
     Private Function NewStorey(ByVal iNo As Integer) As cls_WallSpan
         Dim span As New cls_WallSpan
         span.InitSpanData()
         span.iSpanNo = iNo
-        span.iDownNodeType = IIf(iNo = 1, 5, 1)
-        span.iTopNodeType = IIf(iNo = 3, 4, 1)
+        span.iDownNodeType = IIf(iNo = 1, e_NodeType.Basement, e_NodeType.Still)
+        span.iTopNodeType = IIf(iNo = 3, e_NodeType.HeChi, e_NodeType.Still)
         span.sLaSteel = "A8"
         span.iLevelDis = 400
         span.iLengthwayDis = 400
