@@ -53,7 +53,7 @@ Partial Public Class BeamControl
 
     Private Sub ctlSteelAppend1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlSteelAppend1.DoubleClick
         '双击删除钢筋
-        If MsgBox("你确定要删除该附加筋", 36 + 32, "提示") = 6 Then
+        If MsgBox("你确定要删除该附加筋", vbYesNo + vbInformation, "提示") = vbYes Then
             ' Nothing is removed when the panel shows no bar, meaning the steel code is empty.
             If txtAppSteel1.Tag >= 0 And Not txtAppSteel1.Tag Is Nothing And ctlSteelAppend1.CSteel.SteelsCode.Length > 0 Then
                 ' The Tag holds this bar's index in clsAppendSteel. Removing it shifts every later
@@ -68,7 +68,7 @@ Partial Public Class BeamControl
 
     Private Sub ctlSteelAppend2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlSteelAppend2.DoubleClick
         '双击删除钢筋
-        If MsgBox("你确定要删除该附加筋", 36 + 32, "提示") = 6 Then
+        If MsgBox("你确定要删除该附加筋", vbYesNo + vbInformation, "提示") = vbYes Then
             If txtAppSteel2.Tag >= 0 And Not txtAppSteel2.Tag Is Nothing And ctlSteelAppend2.CSteel.SteelsCode.Length > 0 Then
                 ' The Tag holds this bar's index in clsAppendSteel. Removing it shifts every later
                 ' index, so the scroll range is reset to the new count before redrawing.

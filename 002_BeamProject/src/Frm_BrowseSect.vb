@@ -270,7 +270,7 @@ Public Class Frm_BrowseSect
     Private Sub HK1NumTxt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles HK1NumTxt1.KeyDown, HK1NumTxt2.KeyDown, HK1NumTxt3.KeyDown, HK1NumTxt4.KeyDown _
             , HK1NumTxt5.KeyDown, HK1NumTxt6.KeyDown, HK1NumTxt7.KeyDown, HK1NumTxt8.KeyDown, HK1NumTxt9.KeyDown, HK1NumTxt10.KeyDown, HK1NumTxt11.KeyDown, HK1NumTxt12.KeyDown, HK1NumTxt13.KeyDown _
             , HK1NumTxt14.KeyDown, HK1NumTxt15.KeyDown, HK1NumTxt16.KeyDown
-        beChange = 1 : If e.KeyCode <> 13 Then Exit Sub
+        beChange = 1 : If e.KeyCode <> Keys.Enter Then Exit Sub
         Dim iCurSel As Integer = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
         Dim HK1NumTxt As TextBox : HK1NumTxt = sender
         Select Case HK1NumTxt.Tag
