@@ -427,20 +427,20 @@ Partial Public Class BeamClass
 
     '判断全梁所有跨的弯勾设置(blnHookAllJM)是否相同
     Public Function blnHookALLJMEqual() As Boolean
-        Dim kjm As Object
+        Dim SpanKey As Object
         ' Every span is compared with key 1, which must exist as an Integer key. Hashtable matches
         ' boxed keys by type, so a Long or String 1 is not found, and the Nothing it returns
         ' throws here. An empty table returns True without reading key 1.
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).blnHookAllJM <> CType(clsBeamSpans(1), BeamSpanClass).blnHookAllJM Then Return False
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).blnHookAllJM <> CType(clsBeamSpans(1), BeamSpanClass).blnHookAllJM Then Return False
         Next
         Return True
     End Function
     '判断全梁所有跨T型梁连接情况是否相同
     Public Function blnTtoRConnectEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).blnTtoRConnect <> CType(clsBeamSpans(1), BeamSpanClass).blnTtoRConnect Then Return False
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).blnTtoRConnect <> CType(clsBeamSpans(1), BeamSpanClass).blnTtoRConnect Then Return False
         Next
         Return True
 
@@ -448,60 +448,60 @@ Partial Public Class BeamClass
 
     '判断下底筋是否全相同
     Public Function blnBotAnchorSteelEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
             ' String <> treats Nothing and "" as equal, so an unset value matches an empty one.
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sBotAnchorSteel <> CType(clsBeamSpans(1), BeamSpanClass).sBotAnchorSteel Then Return False
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sBotAnchorSteel <> CType(clsBeamSpans(1), BeamSpanClass).sBotAnchorSteel Then Return False
         Next
         Return True
     End Function
 
     Public Function blnMTSteelEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sMTFullSteel <> CType(clsBeamSpans(1), BeamSpanClass).sMTFullSteel Then Return False
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sMTFullSteel <> CType(clsBeamSpans(1), BeamSpanClass).sMTFullSteel Then Return False
         Next
         Return True
     End Function
     Public Function blnMBSteelEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sMBFullSteel <> CType(clsBeamSpans(1), BeamSpanClass).sMBFullSteel Then Return False
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sMBFullSteel <> CType(clsBeamSpans(1), BeamSpanClass).sMBFullSteel Then Return False
         Next
         Return True
     End Function
 
     Private Function GetMBSteel() As String
-        Dim kjm As Object
+        Dim SpanKey As Object
         ' Hashtable enumeration is not in span order, so with several different non-empty values
         ' the one returned need not come from the lowest span. A span whose value is Nothing
         ' throws on Length. Returns "" when no span has a value.
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sMBFullSteel.Length > 0 Then
-                Return CType(clsBeamSpans(kjm), BeamSpanClass).sMBFullSteel
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sMBFullSteel.Length > 0 Then
+                Return CType(clsBeamSpans(SpanKey), BeamSpanClass).sMBFullSteel
             End If
         Next
         Return ""
     End Function
     Private Function GetMTSteel() As String
-        Dim kjm As Object
+        Dim SpanKey As Object
         ' Same rule as GetMBSteel: the first non-empty value in Hashtable order, not span order.
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sMTFullSteel.Length > 0 Then
-                Return CType(clsBeamSpans(kjm), BeamSpanClass).sMTFullSteel
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sMTFullSteel.Length > 0 Then
+                Return CType(clsBeamSpans(SpanKey), BeamSpanClass).sMTFullSteel
             End If
         Next
         Return ""
     End Function
     '判断边断点长度设置是否相等
     Public Function blnBLDuanDianLenEqual() As Boolean
-        Dim kjm As Object
+        Dim SpanKey As Object
         Dim iBuf As Long = -1
-        For Each kjm In clsBeamSpans.Keys()
+        For Each SpanKey In clsBeamSpans.Keys()
             ' And binds tighter than Or. Span 1 is skipped when blnAXBSpan is set, and span
             ' BeamSpans when blnZXBSpan is set. Both flags are read from the type, not from the
             ' span, and every key must convert with CInt.
-            If BeamSpanClass.blnAXBSpan And CInt(kjm) = 1 Or BeamSpanClass.blnZXBSpan And CInt(kjm) = BeamSpans Then
+            If BeamSpanClass.blnAXBSpan And CInt(SpanKey) = 1 Or BeamSpanClass.blnZXBSpan And CInt(SpanKey) = BeamSpans Then
 
             Else
 
@@ -510,27 +510,27 @@ Partial Public Class BeamClass
                 ' next span becomes the reference instead. Only the left break-point length is
                 ' compared.
                 If iBuf = -1 Then
-                    iBuf = CType(clsBeamSpans(kjm), BeamSpanClass).lLBDuanDianLenght
+                    iBuf = CType(clsBeamSpans(SpanKey), BeamSpanClass).lLBDuanDianLenght
                 End If
-                If iBuf <> CType(clsBeamSpans(kjm), BeamSpanClass).lLBDuanDianLenght Then Return False
+                If iBuf <> CType(clsBeamSpans(SpanKey), BeamSpanClass).lLBDuanDianLenght Then Return False
             End If
         Next
         Return True
     End Function
     '判断梁各跨的弯勾骨料名称是否相同
     Public Function blnHookLibNameEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).sHookLibName <> CType(clsBeamSpans(1), BeamSpanClass).sHookLibName Then Return False
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).sHookLibName <> CType(clsBeamSpans(1), BeamSpanClass).sHookLibName Then Return False
         Next
         Return True
     End Function
 
     '判断梁各跨的弯勾增加数量是否相同
     Public Function blnHookAddNumEqual() As Boolean
-        Dim kjm As Object
-        For Each kjm In clsBeamSpans.Keys()
-            If CType(clsBeamSpans(kjm), BeamSpanClass).iHookAddNum <> CType(clsBeamSpans(1), BeamSpanClass).iHookAddNum Then Return False
+        Dim SpanKey As Object
+        For Each SpanKey In clsBeamSpans.Keys()
+            If CType(clsBeamSpans(SpanKey), BeamSpanClass).iHookAddNum <> CType(clsBeamSpans(1), BeamSpanClass).iHookAddNum Then Return False
         Next
         Return True
     End Function

@@ -173,20 +173,20 @@ Public Function ArrListGetHookEqual() As System.Collections.ArrayList
     Try
         '所有的钩筋都标记为不为始端的钩筋，用于处理已被选的钩筋配筋，当跨1每一个弯钩筋都找到与配筋来
         '相同的弯钩后，将它标为是始端钩筋，然后把标记为相同的钩筋放进列表中
-        For Each kkk As Object In clsBeamSpans.Keys
+        For Each SpanKey As Object In clsBeamSpans.Keys
             ' Every flag is reset first, so marks from an earlier call cannot hide hooks from this
             ' pass.
-            For Each fff As SteelClass In CType(clsBeamSpans.Item(kkk), BeamSpanClass).clsHook
+            For Each fff As SteelClass In CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).clsHook
                 fff.blnComp = False '默认所有的钩筋
             Next fff
-        Next kkk
+        Next SpanKey
 
         For iCount = 1 To CType(clsBeamSpans.Item(1), BeamSpanClass).clsHook.Count
             clsHook1 = CType(CType(clsBeamSpans.Item(1), BeamSpanClass).clsHook.Item(iCount - 1), SteelClass)
             'call the function to find the equal Hook configuration
-            For Each kkk As Object In clsBeamSpans.Keys
+            For Each SpanKey As Object In clsBeamSpans.Keys
                 blnHasEqual = False
-                For Each clsHook2 As SteelClass In CType(clsBeamSpans.Item(kkk), BeamSpanClass).clsHook
+                For Each clsHook2 As SteelClass In CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).clsHook
                     'find the equal Hook
                     If clsHook1.blnCompSteelEqual(clsHook2) And (clsHook2.blnComp = False) Then
                         blnHasEqual = True
@@ -197,7 +197,7 @@ Public Function ArrListGetHookEqual() As System.Collections.ArrayList
                 ' Once one span has no matching hook, this span-1 hook is dropped and nothing in
                 ' TempList is marked.
                 If Not blnHasEqual Then Exit For '如果有一个跨找不到弯钩筋，则退出
-            Next kkk
+            Next SpanKey
 
             If blnHasEqual Then
                 AList.Add(clsHook1)
@@ -232,9 +232,9 @@ Public Function blnHookTypeEqual() As Boolean
     Dim clsHook2 As New SteelClass
 
     Try
-        For Each kkk As Object In clsBeamSpans.Keys
-            If (CType(clsBeamSpans.Item(kkk), BeamSpanClass).sngHookDiameter <> CType(clsBeamSpans.Item(1), BeamSpanClass).sngHookDiameter) Or (CType(clsBeamSpans.Item(kkk), BeamSpanClass).iHookGrade <> CType(clsBeamSpans.Item(1), BeamSpanClass).iHookGrade) Then Return False
-        Next kkk
+        For Each SpanKey As Object In clsBeamSpans.Keys
+            If (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).sngHookDiameter <> CType(clsBeamSpans.Item(1), BeamSpanClass).sngHookDiameter) Or (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).iHookGrade <> CType(clsBeamSpans.Item(1), BeamSpanClass).iHookGrade) Then Return False
+        Next SpanKey
         Return True
     Catch ex As Exception
         Return False
@@ -246,11 +246,11 @@ End Function
 ''' of returning False.
 ''' </summary>
 Public Function blnHookDisEqual() As Boolean
-    Dim kkk As Object
+    Dim SpanKey As Object
 
-    For Each kkk In clsBeamSpans.Keys
-        If (CType(clsBeamSpans.Item(kkk), BeamSpanClass).lSpanHookDis <> CType(clsBeamSpans.Item(1), BeamSpanClass).lSpanHookDis) Or (CType(clsBeamSpans.Item(kkk), BeamSpanClass).lSpanHookJMDis <> CType(clsBeamSpans.Item(1), BeamSpanClass).lSpanHookJMDis) Then Return False
-    Next kkk
+    For Each SpanKey In clsBeamSpans.Keys
+        If (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).lSpanHookDis <> CType(clsBeamSpans.Item(1), BeamSpanClass).lSpanHookDis) Or (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).lSpanHookJMDis <> CType(clsBeamSpans.Item(1), BeamSpanClass).lSpanHookJMDis) Then Return False
+    Next SpanKey
     Return True
 End Function
 
@@ -325,35 +325,35 @@ End Function
 ''' Every span, end spans included, is compared with span 1.
 ''' </summary>
 Public Function blnSpanSectHEqual() As Boolean
-    Dim kkk As Object
-    For Each kkk In clsBeamSpans.Keys
-        If (CType(clsBeamSpans.Item(kkk), BeamSpanClass).iSectHeight <> _
+    Dim SpanKey As Object
+    For Each SpanKey In clsBeamSpans.Keys
+        If (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).iSectHeight <> _
             CType(clsBeamSpans.Item(1), BeamSpanClass).iSectHeight) Then
             Return False
         End If
-    Next kkk
+    Next SpanKey
     Return True
 End Function
 
 Public Function blnSpanSectWEqual() As Boolean
-    Dim kkk As Object
-    For Each kkk In clsBeamSpans.Keys
-        If (CType(clsBeamSpans.Item(kkk), BeamSpanClass).iSectWidth <> _
+    Dim SpanKey As Object
+    For Each SpanKey In clsBeamSpans.Keys
+        If (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).iSectWidth <> _
             CType(clsBeamSpans.Item(1), BeamSpanClass).iSectWidth) Then
             Return False
         End If
-    Next kkk
+    Next SpanKey
     Return True
 End Function
 
 Public Function blnSpanLengEqual() As Boolean
-    Dim kkk As Object
-    For Each kkk In clsBeamSpans.Keys
-        If (CType(clsBeamSpans.Item(kkk), BeamSpanClass).lSpanLength <> _
+    Dim SpanKey As Object
+    For Each SpanKey In clsBeamSpans.Keys
+        If (CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).lSpanLength <> _
             CType(clsBeamSpans.Item(1), BeamSpanClass).lSpanLength) Then
             Return False
         End If
-    Next kkk
+    Next SpanKey
     Return True
 End Function
 
