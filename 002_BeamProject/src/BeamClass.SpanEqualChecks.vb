@@ -176,9 +176,9 @@ Public Function ArrListGetHookEqual() As System.Collections.ArrayList
         For Each SpanKey As Object In clsBeamSpans.Keys
             ' Every flag is reset first, so marks from an earlier call cannot hide hooks from this
             ' pass.
-            For Each fff As SteelClass In CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).clsHook
-                fff.blnComp = False '默认所有的钩筋
-            Next fff
+            For Each Hook As SteelClass In CType(clsBeamSpans.Item(SpanKey), BeamSpanClass).clsHook
+                Hook.blnComp = False '默认所有的钩筋
+            Next Hook
         Next SpanKey
 
         For iCount = 1 To CType(clsBeamSpans.Item(1), BeamSpanClass).clsHook.Count
@@ -204,9 +204,9 @@ Public Function ArrListGetHookEqual() As System.Collections.ArrayList
 
                 ' The hooks matched in each span are marked so that later span-1 hooks cannot pair
                 ' with them again.
-                For Each gg As SteelClass In TempList
-                    gg.blnComp = True '都比较过了，已比较完的同一跨的钩筋不参与下一个跨的弯钩筋相同判断
-                Next gg
+                For Each MatchedHook As SteelClass In TempList
+                    MatchedHook.blnComp = True '都比较过了，已比较完的同一跨的钩筋不参与下一个跨的弯钩筋相同判断
+                Next MatchedHook
             End If
             TempList.Clear()
         Next iCount
