@@ -258,10 +258,10 @@ Public Class Frm_BrowseSect
         End Select
     End Sub
     Private Sub SetHKSteelControlData(ByRef HkControl As SteelProject.SteelControl, ByVal Hook As SteelClass)
-        Dim value As Object
+        Dim LKey As Object
         HkControl.CSteel.SetSteelInfoData(Hook.sSteelCode, 2, Hook.iHookNum, Hook.iGrade, Hook.sngDiameter)
-        For Each value In Hook.lLs.Keys
-            HkControl.CSteel.lLs(value) = Hook.lLs(value)
+        For Each LKey In Hook.lLs.Keys
+            HkControl.CSteel.lLs(LKey) = Hook.lLs(LKey)
         Next
         HkControl.Refresh()
     End Sub
@@ -346,15 +346,15 @@ Public Class Frm_BrowseSect
                                     , SteelControl16.LDataEditStart, SteelControl2.LDataEditStart, SteelControl3.LDataEditStart, SteelControl4.LDataEditStart, SteelControl5.LDataEditStart, SteelControl6.LDataEditStart _
                                     , SteelControl7.LDataEditStart, SteelControl8.LDataEditStart, SteelControl9.LDataEditStart
         beChange = 1
-        Dim CurForm As Object
+        Dim LKey As Object
         Dim CurSpan As Integer = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData), SteelControl As SteelProject.SteelControl : SteelControl = Sender
         If Len(Trim(SteelControl.CSteel.SteelsCode)) <= 0 Then Exit Sub
         Dim iID As Integer = CInt(SteelControl.Tag)
         If iID >= 1 Then
             If CurSpan > 0 Then
-                For Each CurForm In SteelControl.CSteel.lLs.Keys
-                    If CType(CType(clsBeamInfor.clsBeamSpans(CurSpan), BeamSpanClass).clsHook.Item(iID - 1), SteelClass).lLs.Contains(CType(CurForm, String)) Then _
-                    CType(CType(clsBeamInfor.clsBeamSpans(CurSpan), BeamSpanClass).clsHook.Item(iID - 1), SteelClass).lLs(CType(CurForm, String)) = SteelControl.CSteel.lLs(CType(CurForm, String))
+                For Each LKey In SteelControl.CSteel.lLs.Keys
+                    If CType(CType(clsBeamInfor.clsBeamSpans(CurSpan), BeamSpanClass).clsHook.Item(iID - 1), SteelClass).lLs.Contains(CType(LKey, String)) Then _
+                    CType(CType(clsBeamInfor.clsBeamSpans(CurSpan), BeamSpanClass).clsHook.Item(iID - 1), SteelClass).lLs(CType(LKey, String)) = SteelControl.CSteel.lLs(CType(LKey, String))
                 Next
             End If
             If CurEdItL = -1 Or PreEditL = -1 Then
