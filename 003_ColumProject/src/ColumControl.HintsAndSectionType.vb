@@ -621,9 +621,8 @@ Partial Public Class ColumControl
 
         If Me.CurSelSpanID > 0 Then
             response = MsgBox("你真的要删除该跨截面类型?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示")
-            ' 7 is the MsgBoxResult value for No and 6 is the value for Yes. A No here ends the
-            ' handler before anything is cleared.
-            If response = 7 Then
+            ' A No here ends the handler before anything is cleared.
+            If response = MsgBoxResult.No Then
                 Exit Sub
             Else
                 ' Removing the section type clears the library name and its stored values. The
@@ -635,14 +634,14 @@ Partial Public Class ColumControl
             ' This question is reached only after the section deletion was confirmed, so hooks can
             ' never be removed while the section is kept.
             response = MsgBox("你是否需要删除该跨所有的箍筋数据?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示")
-            If response = 6 Then
+            If response = MsgBoxResult.Yes Then
                 DirectCast(Me.clsColumInfor.clsColumSpans.Item(CurSelSpanID), cls_ColumSpan).clsHook.Clear()
             End If
         Else
             ' Whole-column variant: the same two questions apply, and each answer applies to every
             ' span.
             response = MsgBox("你真的要删除全柱段截面类型?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示")
-            If response = 7 Then
+            If response = MsgBoxResult.No Then
                 Exit Sub
             Else
                 For Each obj In Me.clsColumInfor.clsColumSpans.Keys
@@ -653,7 +652,7 @@ Partial Public Class ColumControl
             End If
 
             response = MsgBox("你是否需要删除全柱段所有的箍筋数据?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示")
-            If response = 6 Then
+            If response = MsgBoxResult.Yes Then
 
                 For Each obj In Me.clsColumInfor.clsColumSpans.Keys
                     DirectCast(Me.clsColumInfor.clsColumSpans.Item(obj), cls_ColumSpan).clsHook.Clear()

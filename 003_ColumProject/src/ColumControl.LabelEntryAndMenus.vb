@@ -48,7 +48,7 @@ Partial Public Class ColumControl
         ' and nothing is stored.
         byeChange = 1
         ' These edit types hold text and also accept an anchor expression, not only a number. A
-        ' value is stored only on Enter (key code 13) and only when the span number is between 1
+        ' value is stored only on Enter and only when the span number is between 1
         ' and cls_ParentColum.iSpanNos.
         If (CurEditType = CurSelEditType.DownAnchorLen Or _
             CurEditType = CurSelEditType.TopAnchorLen Or _

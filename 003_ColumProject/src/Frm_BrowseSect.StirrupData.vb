@@ -31,9 +31,8 @@ Partial Public Class Frm_BrowseSect
         If CurSelSpanID > 0 Then
             '设置某一跨
             If clsColumInfor.clsColumSpans.Item(CurSelSpanID).clsHook.Count >= 1 Then
-                ' 36 is a Yes/No question box, and 7 is the "No" result. Answering No leaves the
-                ' span's existing stirrups untouched.
-                If MsgBox("你确定从新计算，并且覆盖当前跨箍筋数据？", 36, "提示") = 7 Then
+                ' Answering No leaves the span's existing stirrups untouched.
+                If MsgBox("你确定从新计算，并且覆盖当前跨箍筋数据？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "提示") = MsgBoxResult.No Then
                     Exit Sub
                 End If
                 clsColumInfor.clsColumSpans.Item(CurSelSpanID).clsHook.Clear()
@@ -98,7 +97,7 @@ Partial Public Class Frm_BrowseSect
                 ' Only the first span found with stirrups triggers the prompt. Once it is
                 ' accepted, blnExit stops it from being asked again for later spans.
                 If clsColumInfor.clsColumSpans.Item(RetKey).clsHook.Count >= 1 And Not blnExit Then
-                    If MsgBox("你确定从新计算，并且覆盖当前全跨箍筋数据？", 36, "提示") = 7 Then
+                    If MsgBox("你确定从新计算，并且覆盖当前全跨箍筋数据？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "提示") = MsgBoxResult.No Then
                         Exit Sub
                     Else
                         blnExit = True

@@ -533,8 +533,7 @@ Public Class cls_Colum
                 Return False
             End If
             If delnum >= iSpanNos Then
-                ' 48 is the exclamation-icon message box style.
-                MsgBox("不能删除所有柱跨", 48)
+                MsgBox("不能删除所有柱跨", MsgBoxStyle.Exclamation)
                 Return False
             End If
             '删除跨 i
