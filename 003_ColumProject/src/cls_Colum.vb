@@ -561,9 +561,9 @@ Public Class cls_Colum
             ' when span 1 was deleted or the deletion reached the last span.
             If delstart = 1 Or i >= iSpanNos Then
             Else
-                CType(Me.clsColumSpans(CInt(delstart)), cls_ColumSpan).lDownBoardH = CType(Me.clsColumSpans(CInt(delstart - 1)), cls_ColumSpan).lTopBoardH
-                CType(Me.clsColumSpans(CInt(delstart)), cls_ColumSpan).sDownDaJieDis = CType(Me.clsColumSpans(CInt(delstart - 1)), cls_ColumSpan).sTopDaJieDis
-                CType(Me.clsColumSpans(CInt(delstart)), cls_ColumSpan).lDownDaJieLen = CType(Me.clsColumSpans(CInt(delstart - 1)), cls_ColumSpan).lTopDaJieLen
+                CType(Me.clsColumSpans(delstart), cls_ColumSpan).lDownBoardH = CType(Me.clsColumSpans(delstart - 1), cls_ColumSpan).lTopBoardH
+                CType(Me.clsColumSpans(delstart), cls_ColumSpan).sDownDaJieDis = CType(Me.clsColumSpans(delstart - 1), cls_ColumSpan).sTopDaJieDis
+                CType(Me.clsColumSpans(delstart), cls_ColumSpan).lDownDaJieLen = CType(Me.clsColumSpans(delstart - 1), cls_ColumSpan).lTopDaJieLen
             End If
             ' Makes every span's iSpanNo equal its key again after the shift.
             For Each j In clsColumSpans.Keys
