@@ -320,7 +320,6 @@ Partial Public Class FrmSelHookLib
     '1----------返回程序的执行路径 2------返回文件名称
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         GetDirOrFile = ""
-        Dim strDir As String
         Dim Index As Integer
         Index = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If Index <= 0 Then
@@ -328,8 +327,7 @@ Partial Public Class FrmSelHookLib
             Exit Function
         End If
         If iType = DirOrFile.iDir Then
-            strDir = Microsoft.VisualBasic.Mid(sDirFile, 1, Index - 1)
-            GetDirOrFile = strDir
+            GetDirOrFile = Microsoft.VisualBasic.Mid(sDirFile, 1, Index - 1)
         Else
             Dim Index2 As Integer
             Dim strFileName As String

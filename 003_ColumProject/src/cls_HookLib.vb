@@ -68,7 +68,6 @@ Public Class cls_HookLib
         Dim i As Integer
         Dim iCur As Integer
         Dim sTmp As String
-        Dim sRead As String
         sTmp = ""
         i = InStrRev(sDirFile.Replace("/", "\"), "\", -1, CompareMethod.Text)
         If i <= 0 Then Return ""
@@ -78,9 +77,7 @@ Public Class cls_HookLib
         '下面去掉文件名的后缀
         iCur = InStrRev(sDirFile, ".", -1, CompareMethod.Text)
         If iCur <= i Then Return sTmp
-        sRead = Mid(sDirFile, i + 1, iCur - i - 1)
-
-        Return sRead
+        Return Mid(sDirFile, i + 1, iCur - i - 1)
 
     End Function
 End Class
