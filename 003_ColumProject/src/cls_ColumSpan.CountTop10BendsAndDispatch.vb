@@ -464,18 +464,18 @@ Partial Public Class cls_ColumSpan
     ''' per entry. Down types other than 1, 2, 3, 5, 8 and 9 add no record.
     ''' </summary>
     Private Function CountNodeType10Steel()
-        Dim iGs As Integer, iDj As Integer = 0, iZj As Single = 0
+        Dim iGs As Integer, iDj As Integer = 0, sngZj As Single = 0
         Dim arr10 As New ArrayList, str1 As String = "", objSteel As New cls_Steel
 
         'name: sTMaoGuSteel
         If GetSteelTypeNum(sTMaoGuSteel, arr10) = True Then
             For Each str1 In arr10 '1 str1包括每根钢筋的信息
-                If GetSteelGsDjZj(str1, iGs, iDj, iZj) Then
-                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountMaoGuNodeType10And1(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountMaoGuNodeType10And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountMaoGuNodeType10And5(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountMaoGuNodeType10And8(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountMaoGuNodeType10And9(iDj, iGs, iZj)
+                If GetSteelGsDjZj(str1, iGs, iDj, sngZj) Then
+                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountMaoGuNodeType10And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountMaoGuNodeType10And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountMaoGuNodeType10And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountMaoGuNodeType10And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountMaoGuNodeType10And9(iDj, iGs, sngZj)
                 End If
             Next
         End If
@@ -484,12 +484,12 @@ Partial Public Class cls_ColumSpan
         'name: sTMaoGuAppendSteel
         If GetSteelTypeNum(sTMaoGuAppendSteel, arr10) = True Then
             For Each str1 In arr10 '1 str1包括每根钢筋的信息
-                If GetSteelGsDjZj(str1, iGs, iDj, iZj) Then
-                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountMaoGuAppNodeType10And1(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountMaoGuAppNodeType10And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountMaoGuAppNodeType10And5(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountMaoGuAppNodeType10And8(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountMaoGuAppNodeType10And9(iDj, iGs, iZj)
+                If GetSteelGsDjZj(str1, iGs, iDj, sngZj) Then
+                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountMaoGuAppNodeType10And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountMaoGuAppNodeType10And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountMaoGuAppNodeType10And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountMaoGuAppNodeType10And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountMaoGuAppNodeType10And9(iDj, iGs, sngZj)
                 End If
             Next
         End If
@@ -497,12 +497,12 @@ Partial Public Class cls_ColumSpan
         'name: sTWanGouSteel
         If GetSteelTypeNum(sTWanGouSteel, arr10) = True Then
             For Each str1 In arr10
-                If GetSteelGsDjZj(str1, iGs, iDj, iZj) Then
-                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountWanGouNodeType10And1(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountWanGouNodeType10And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountWanGouNodeType10And5(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountWanGouNodeType10And8(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountWanGouNodeType10And9(iDj, iGs, iZj)
+                If GetSteelGsDjZj(str1, iGs, iDj, sngZj) Then
+                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountWanGouNodeType10And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountWanGouNodeType10And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountWanGouNodeType10And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountWanGouNodeType10And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountWanGouNodeType10And9(iDj, iGs, sngZj)
                 End If
             Next
         End If
@@ -511,12 +511,12 @@ Partial Public Class cls_ColumSpan
 
         If GetSteelTypeNum(sTQiTaSteel, arr10) = True Then
             For Each str1 In arr10
-                If GetSteelGsDjZj(str1, iGs, iDj, iZj) Then
-                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountShuiPingNodeType10And1(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountShuiPingNodeType10And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountShuiPingNodeType10And5(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountShuiPingNodeType10And8(iDj, iGs, iZj)
-                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountShuiPingNodeType10And9(iDj, iGs, iZj)
+                If GetSteelGsDjZj(str1, iGs, iDj, sngZj) Then
+                    If iTopNodeType = 10 And iDownNodeType = 1 Then CountShuiPingNodeType10And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountShuiPingNodeType10And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 5 Then CountShuiPingNodeType10And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 8 Then CountShuiPingNodeType10And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 10 And iDownNodeType = 9 Then CountShuiPingNodeType10And9(iDj, iGs, sngZj)
                 End If
             Next
         End If
@@ -527,33 +527,33 @@ Partial Public Class cls_ColumSpan
     ''' 10 and any other pair add nothing here.
     ''' </summary>
     Private Function CountSteel(ByVal strSteel As String) As ArrayList
-        Dim iGs As Integer, iDj As Integer = 0, iZj As Single = 0
+        Dim iGs As Integer, iDj As Integer = 0, sngZj As Single = 0
         Dim arr10 As New ArrayList, str1 As String = "", objSteel As New cls_Steel
 
         'name: strSteel
         If GetSteelTypeNum(strSteel, arr10) = True Then
             For Each str1 In arr10 '1 str1包括每根钢筋的信息
-                If GetSteelGsDjZj(str1, iGs, iDj, iZj) Then
-                    If iTopNodeType = 1 And iDownNodeType = 1 Then CountNodeType1And1(iDj, iGs, iZj)
-                    If iTopNodeType = 1 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType1And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 1 And iDownNodeType = 5 Then CountNodeType1And5(iDj, iGs, iZj)
-                    If iTopNodeType = 1 And iDownNodeType = 8 Then CountNodeType1And8(iDj, iGs, iZj)
-                    If iTopNodeType = 1 And iDownNodeType = 9 Then CountNodeType1And9(iDj, iGs, iZj)
-                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 1 Then CountNodeType2Or3And1(iDj, iGs, iZj)
-                    If (iTopNodeType = 2 Or iTopNodeType = 3) And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType2Or3And2Or3(iDj, iGs, iZj)
-                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 5 Then CountNodeType2Or3And5(iDj, iGs, iZj)
-                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 8 Then CountNodeType2Or3And8(iDj, iGs, iZj)
-                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 9 Then CountNodeType2Or3And9(iDj, iGs, iZj)
-                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 1 Then CountNodeType4Or7And1(iDj, iGs, iZj)
-                    If (iTopNodeType = 4 Or iTopNodeType = 7) And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType4Or7And2Or3(iDj, iGs, iZj)
-                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 5 Then CountNodeType4Or7And5(iDj, iGs, iZj)
-                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 8 Then CountNodeType4Or7And8(iDj, iGs, iZj)
-                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 9 Then CountNodeType4Or7And9(iDj, iGs, iZj)
-                    If iTopNodeType = 6 And iDownNodeType = 1 Then CountNodeType6And1(iDj, iGs, iZj)
-                    If iTopNodeType = 6 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType6And2Or3(iDj, iGs, iZj)
-                    If iTopNodeType = 6 And iDownNodeType = 5 Then CountNodeType6And5(iDj, iGs, iZj)
-                    If iTopNodeType = 6 And iDownNodeType = 8 Then CountNodeType6And8(iDj, iGs, iZj)
-                    If iTopNodeType = 6 And iDownNodeType = 9 Then CountNodeType6And9(iDj, iGs, iZj)
+                If GetSteelGsDjZj(str1, iGs, iDj, sngZj) Then
+                    If iTopNodeType = 1 And iDownNodeType = 1 Then CountNodeType1And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 1 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType1And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 1 And iDownNodeType = 5 Then CountNodeType1And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 1 And iDownNodeType = 8 Then CountNodeType1And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 1 And iDownNodeType = 9 Then CountNodeType1And9(iDj, iGs, sngZj)
+                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 1 Then CountNodeType2Or3And1(iDj, iGs, sngZj)
+                    If (iTopNodeType = 2 Or iTopNodeType = 3) And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType2Or3And2Or3(iDj, iGs, sngZj)
+                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 5 Then CountNodeType2Or3And5(iDj, iGs, sngZj)
+                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 8 Then CountNodeType2Or3And8(iDj, iGs, sngZj)
+                    If (iTopNodeType = 2 Or iTopNodeType = 3) And iDownNodeType = 9 Then CountNodeType2Or3And9(iDj, iGs, sngZj)
+                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 1 Then CountNodeType4Or7And1(iDj, iGs, sngZj)
+                    If (iTopNodeType = 4 Or iTopNodeType = 7) And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType4Or7And2Or3(iDj, iGs, sngZj)
+                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 5 Then CountNodeType4Or7And5(iDj, iGs, sngZj)
+                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 8 Then CountNodeType4Or7And8(iDj, iGs, sngZj)
+                    If (iTopNodeType = 4 Or iTopNodeType = 7) And iDownNodeType = 9 Then CountNodeType4Or7And9(iDj, iGs, sngZj)
+                    If iTopNodeType = 6 And iDownNodeType = 1 Then CountNodeType6And1(iDj, iGs, sngZj)
+                    If iTopNodeType = 6 And (iDownNodeType = 2 Or iDownNodeType = 3) Then CountNodeType6And2Or3(iDj, iGs, sngZj)
+                    If iTopNodeType = 6 And iDownNodeType = 5 Then CountNodeType6And5(iDj, iGs, sngZj)
+                    If iTopNodeType = 6 And iDownNodeType = 8 Then CountNodeType6And8(iDj, iGs, sngZj)
+                    If iTopNodeType = 6 And iDownNodeType = 9 Then CountNodeType6And9(iDj, iGs, sngZj)
                 End If
             Next
         End If
