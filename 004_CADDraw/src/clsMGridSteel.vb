@@ -107,10 +107,9 @@ Public Class clsMGridSteel
         Try
             MGrid.Clear()
             MGrid.Rows = 3 '设置行数
-            ' This must equal MGridRowFixed (2), since control-to-row mapping subtracts that
-            ' constant.
-            MGrid.FixedRows = 2 '设置固定行
-            MGrid.FixedCols = 1 '设置固定列
+            ' Control-to-row mapping subtracts this same constant.
+            MGrid.FixedRows = MGridRowFixed '设置固定行
+            MGrid.FixedCols = MGridColFixed '设置固定列
             ' The 26 columns match constants 0 to 25. A new column needs both this count and a
             ' constant.
             MGrid.Cols = 26 '设置列数
