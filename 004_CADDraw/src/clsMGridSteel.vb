@@ -269,25 +269,25 @@ Public Class clsMGridSteel
                     ' restarting per group.
                     iCurSteelNum += 1 '累加钢筋个数
                     '序号
-                    MGrid.set_TextMatrix(lCurGridRow, 0, iCurSteelNum)
+                    MGrid.set_TextMatrix(lCurGridRow, SeqNumCol, iCurSteelNum)
                     '绑定变量
-                    MGrid.set_TextMatrix(lCurGridRow, 1, CurSteelExpData.sSteelValName)
+                    MGrid.set_TextMatrix(lCurGridRow, SteelValNameCol, CurSteelExpData.sSteelValName)
                     '钢筋类型
-                    MGrid.set_TextMatrix((lCurGridRow), 2, sGetSteelTypeStr(CurSteelData.iSteelType))
+                    MGrid.set_TextMatrix((lCurGridRow), SteelTypeCol, sGetSteelTypeStr(CurSteelData.iSteelType))
                     '形状代码
-                    MGrid.set_TextMatrix(lCurGridRow, 3, CurSteelData.sSteelCode)
+                    MGrid.set_TextMatrix(lCurGridRow, SteelCodeCol, CurSteelData.sSteelCode)
                     '钢筋根数
-                    MGrid.set_TextMatrix(lCurGridRow, 4, CurSteelData.iSteelNum)
+                    MGrid.set_TextMatrix(lCurGridRow, SteelNumCol, CurSteelData.iSteelNum)
                     '钢筋等级
-                    MGrid.set_TextMatrix(lCurGridRow, 5, sGetSteelGradeStr(CurSteelData.iSteelGrade))
+                    MGrid.set_TextMatrix(lCurGridRow, SteelGradeCol, sGetSteelGradeStr(CurSteelData.iSteelGrade))
                     '钢筋直径
-                    MGrid.set_TextMatrix(lCurGridRow, 6, CurSteelData.sngSteelDia)
+                    MGrid.set_TextMatrix(lCurGridRow, SteelDiaCol, CurSteelData.sngSteelDia)
                     '钢筋位置
                     MGrid.set_TextMatrix(lCurGridRow, SteelPosCol, CurSteelData.sSteelName)
                     '各边长值
-                    MGrid.set_TextMatrix(lCurGridRow, 7, CurSteelData.lngL1)
-                    MGrid.set_TextMatrix(lCurGridRow, 8, CurSteelData.lngL2)
-                    MGrid.set_TextMatrix(lCurGridRow, 9, CurSteelData.lngL3)
+                    MGrid.set_TextMatrix(lCurGridRow, L1Col, CurSteelData.lngL1)
+                    MGrid.set_TextMatrix(lCurGridRow, L2Col, CurSteelData.lngL2)
+                    MGrid.set_TextMatrix(lCurGridRow, L3Col, CurSteelData.lngL3)
                     MGrid.set_TextMatrix(lCurGridRow, L4Col, CurSteelData.lngL4)
                     MGrid.set_TextMatrix(lCurGridRow, L5Col, CurSteelData.lngL5)
                     MGrid.set_TextMatrix(lCurGridRow, L6Col, CurSteelData.lngL6)
@@ -315,14 +315,14 @@ Public Class clsMGridSteel
                     '设置行高
                     MGrid.set_RowHeight(lCurGridRow, CurRowH)
 
-                    MGrid.set_TextMatrix(lCurGridRow, 0, iCurSteelNum)
+                    MGrid.set_TextMatrix(lCurGridRow, SeqNumCol, iCurSteelNum)
                     lCurGridRow = lCurGridRow + 1 '行数累加
                     '添加一空行
                     If lCurGridRow >= MGrid.Rows Then
                         ' AddItem puts its text argument into column 0, which the next line
                         ' blanks. This keeps one empty row after the last bar.
                         MGrid.AddItem(MGrid.Rows + 1)
-                        MGrid.set_TextMatrix(lCurGridRow, 0, "")
+                        MGrid.set_TextMatrix(lCurGridRow, SeqNumCol, "")
                     End If
                 Next
             Next
@@ -355,7 +355,7 @@ Public Class clsMGridSteel
                 ' The i <= ShowRowNum + 1 limit lets i run from 2 up to ShowRowNum + 1, so at most
                 ' ShowRowNum controls are placed. If the shape code column is scrolled off to the
                 ' left (LeftCol > 3), every control stays hidden.
-                If i <= imGridSteelTopRow And i <= imGridSteelShowRowNum + 1 And MGridSteel.LeftCol <= 3 Then
+                If i <= imGridSteelTopRow And i <= imGridSteelShowRowNum + 1 And MGridSteel.LeftCol <= SteelCodeCol Then
                     '如果当前行所对应控件行在钢筋表格已显示行行数内，则将其移动到Mgrid上
                     MoveSteelControlToRow(i, MGridSteel, arrSteelControl)
                 End If
