@@ -5,7 +5,6 @@ Imports CompEditControl.clsWallCoutPara
 
 ''' <summary>
 ''' Each constant is a grid row number in the wall grid (rows 1 to 16, with row 0 as the header).
-''' The numbers must stay equal to the Case values in blnCheckParaData, which matches on literals.
 ''' </summary>
 Public Class clsMGridDataPara
     Public Const iWallDeepParaRow = 1
@@ -26,8 +25,7 @@ Public Class clsMGridDataPara
     Public Const iHollowYExp = 16
 
     ''' <summary>
-    ''' These rows belong to the stirrup grid (rows 1 to 5). They must keep the same numbers as the
-    ''' literal rows used in SetSectHookCFGHead, InitSectHookCFG and blnCheckHookParaData.
+    ''' These rows belong to the stirrup grid (rows 1 to 5).
     ''' </summary>
     Public Const iHookJMFanWeiExp = 1
     Public Const iHookFanWeiExp = 2
@@ -59,14 +57,14 @@ Public Class clsMGridDataPara
         cfg_SectPara.SetData(0, 2, "值")
         cfg_SectPara.SetData(0, 3, "说明")
 
-        cfg_SectPara.SetData(1, 1, "箍筋加密范围公式")
-        cfg_SectPara.SetData(2, 1, "箍筋非加密范围公式")
-        cfg_SectPara.SetData(1, 3, "对于多个加密区间可用 ';' 号分开")
-        cfg_SectPara.SetData(2, 3, "对于多个非加密区间可用 ';' 号分开")
-        cfg_SectPara.SetData(3, 1, "保护层厚度变量")
-        cfg_SectPara.SetData(4, 1, "混凝土标号变量")
-        cfg_SectPara.SetData(5, 1, "增加箍筋数变量")
-        cfg_SectPara.SetData(5, 3, "在加密与非加密区间外另需增加的箍筋数变量 对于多个变量可用'+'号连接")
+        cfg_SectPara.SetData(iHookJMFanWeiExp, 1, "箍筋加密范围公式")
+        cfg_SectPara.SetData(iHookFanWeiExp, 1, "箍筋非加密范围公式")
+        cfg_SectPara.SetData(iHookJMFanWeiExp, 3, "对于多个加密区间可用 ';' 号分开")
+        cfg_SectPara.SetData(iHookFanWeiExp, 3, "对于多个非加密区间可用 ';' 号分开")
+        cfg_SectPara.SetData(iBaoHuCengDeep, 1, "保护层厚度变量")
+        cfg_SectPara.SetData(iHunNiTuNo, 1, "混凝土标号变量")
+        cfg_SectPara.SetData(iAppendHookNum, 1, "增加箍筋数变量")
+        cfg_SectPara.SetData(iAppendHookNum, 3, "在加密与非加密区间外另需增加的箍筋数变量 对于多个变量可用'+'号连接")
     End Sub
 
     Public Sub InitSectHookCFG(ByRef clsHookPara As CompEditControl.clsSectCoutPara, ByRef cfg_SectPara As C1.Win.C1FlexGrid.C1FlexGrid)
@@ -74,11 +72,11 @@ Public Class clsMGridDataPara
         ' With no parameter object, the grid keeps only labels and notes, and the value column
         ' stays empty.
         If clsHookPara Is Nothing Then Exit Sub
-        cfg_SectPara.SetData(1, 2, clsHookPara.sSectHookJMFanWeiExp)
-        cfg_SectPara.SetData(2, 2, clsHookPara.sSectHookFanWeiExp)
-        cfg_SectPara.SetData(3, 2, clsHookPara.sSectHookBHC)
-        cfg_SectPara.SetData(4, 2, clsHookPara.sSectHookHNT)
-        cfg_SectPara.SetData(5, 2, clsHookPara.sAppendHookNum)
+        cfg_SectPara.SetData(iHookJMFanWeiExp, 2, clsHookPara.sSectHookJMFanWeiExp)
+        cfg_SectPara.SetData(iHookFanWeiExp, 2, clsHookPara.sSectHookFanWeiExp)
+        cfg_SectPara.SetData(iBaoHuCengDeep, 2, clsHookPara.sSectHookBHC)
+        cfg_SectPara.SetData(iHunNiTuNo, 2, clsHookPara.sSectHookHNT)
+        cfg_SectPara.SetData(iAppendHookNum, 2, clsHookPara.sAppendHookNum)
     End Sub
 
     Public Sub cfg_SectHookPara_AfterEdit(ByRef clsSectHookPara As CompEditControl.clsSectCoutPara, ByVal cfg_SectPara As C1.Win.C1FlexGrid.C1FlexGrid)
@@ -105,15 +103,15 @@ Public Class clsMGridDataPara
         sData = sData.Trim()
         sData = sData.ToUpper()
         Select Case row
-            Case 1
+            Case iHookJMFanWeiExp
                 clsSectHookPara.sSectHookJMFanWeiExp = sData
-            Case 2
+            Case iHookFanWeiExp
                 clsSectHookPara.sSectHookFanWeiExp = sData
-            Case 3
+            Case iBaoHuCengDeep
                 clsSectHookPara.sSectHookBHC = sData
-            Case 4
+            Case iHunNiTuNo
                 clsSectHookPara.sSectHookHNT = sData
-            Case 5
+            Case iAppendHookNum
                 clsSectHookPara.sAppendHookNum = sData
             Case Else
                 Return False
@@ -144,17 +142,17 @@ Public Class clsMGridDataPara
         cfg_SectPara.SetData(0, 2, "值")
         cfg_SectPara.SetData(0, 3, "说明")
 
-        cfg_SectPara.SetData(1, 1, "墙厚度公式")
-        cfg_SectPara.SetData(2, 1, "墙宽度公式")
-        cfg_SectPara.SetData(2, 3, "注意:不包括两边的支座宽度")
+        cfg_SectPara.SetData(iWallDeepParaRow, 1, "墙厚度公式")
+        cfg_SectPara.SetData(iTongLenParaRow, 1, "墙宽度公式")
+        cfg_SectPara.SetData(iTongLenParaRow, 3, "注意:不包括两边的支座宽度")
 
-        cfg_SectPara.SetData(3, 1, "暗柱宽度合公式")
-        cfg_SectPara.SetData(4, 1, "暗梁高度合公式")
-        cfg_SectPara.SetData(5, 1, "暗梁到下边板距离公式")
-        cfg_SectPara.SetData(6, 1, "拉筋变量字符串")
-        cfg_SectPara.SetData(7, 1, "拉筋水平间距公式")
-        cfg_SectPara.SetData(8, 1, "拉筋竖直间距公式")
-        cfg_SectPara.SetData(9, 1, "竖直筋变量字符串")
+        cfg_SectPara.SetData(iHideColumParaRow, 1, "暗柱宽度合公式")
+        cfg_SectPara.SetData(iHideBeamParaRow, 1, "暗梁高度合公式")
+        cfg_SectPara.SetData(iHideBeamYParaRow, 1, "暗梁到下边板距离公式")
+        cfg_SectPara.SetData(iLaJinFanWeiParaRow, 1, "拉筋变量字符串")
+        cfg_SectPara.SetData(iLaJinShuiPParaRow, 1, "拉筋水平间距公式")
+        cfg_SectPara.SetData(iLaJinShuiZParaRow, 1, "拉筋竖直间距公式")
+        cfg_SectPara.SetData(iShuZhiJinExp, 1, "竖直筋变量字符串")
         cfg_SectPara.SetData(iShuZhiJinFanWeiExp, 1, "竖直通长筋布置范围公式")
         cfg_SectPara.SetData(iShuZhiJinFanWeiExp, 3, "对于多个布置范围用;隔开")
         cfg_SectPara.SetData(iShuiPingJinExp, 1, "水平筋变量字符串")
@@ -212,37 +210,37 @@ Public Class clsMGridDataPara
         sData = sData.Trim()
         sData = sData.ToUpper()
         Select Case row
-            Case 1
+            Case iWallDeepParaRow
                 clsWallPara.sWallDeepExp = sData
-            Case 2
+            Case iTongLenParaRow
                 clsWallPara.sTongLenExp = sData
-            Case 5
+            Case iHideBeamYParaRow
                 clsWallPara.sHideBeamYExp = sData
-            Case 3
+            Case iHideColumParaRow
                 clsWallPara.sHideColumExp = sData
-            Case 4
+            Case iHideBeamParaRow
                 clsWallPara.sHideBeamExp = sData
-            Case 6
+            Case iLaJinFanWeiParaRow
                 clsWallPara.sLaJinFanWeiExp = sData
-            Case 7
+            Case iLaJinShuiPParaRow
                 clsWallPara.sLaJinShuiPExp = sData
-            Case 8
+            Case iLaJinShuiZParaRow
                 clsWallPara.sLaJinShuiZExp = sData
-            Case 9
+            Case iShuZhiJinExp
                 clsWallPara.sShuZhiJinExp = sData
-            Case 10
+            Case iShuZhiJinFanWeiExp
                 clsWallPara.sShuZhiFanWeiExp = sData
-            Case 12
+            Case iShuiPingJinFanWeiExp
                 clsWallPara.sShuiPingFanWeiExp = sData
-            Case 11
+            Case iShuiPingJinExp
                 clsWallPara.sShuiPingJinExp = sData
-            Case 13
+            Case iHollowHeightExp
                 clsWallPara.sHollowHeightExp = sData
-            Case 14
+            Case iHollowWidthExp
                 clsWallPara.sHollowWidthExp = sData
-            Case 15
+            Case iHollowXExp
                 clsWallPara.sHollowXExp = sData
-            Case 16
+            Case iHollowYExp
                 clsWallPara.sHollowYExp = sData
             Case Else
                 Return False
