@@ -371,7 +371,7 @@ Partial Public Class frmMain
                         ' Each channel is 255 minus the line color's alpha, blue and green, in
                         ' that order. Opaque black (A 255, B 0, G 0) gives a background of R 0, G
                         ' 255, B 255.
-                        dytxt.BackColor = Color.FromArgb(CByte(Not dytxt.LineColor.A), CByte(Not dytxt.LineColor.B), CByte(Not dytxt.LineColor.G))
+                        dytxt.BackColor = Color.FromArgb(Not dytxt.LineColor.A, Not dytxt.LineColor.B, Not dytxt.LineColor.G)
                         Me.CurSelDynamicTxt = CType(arrDyTxt(intLoop), CDynamicText)
                         Me.clsDynamicTxtEdit.InitMGrid(cfg_DyTxtEdit, Me.CurSelDynamicTxt)
                     Else

@@ -42,7 +42,7 @@ Public Class frmMain
             ' For an arc, lX1/lY1 hold the top-left corner of its bounding square. With a 600x400
             ' board, centre (320,240) and radius 15, this gives lX1 = (305-300)*10 = 50 and lY1 =
             ' (225-200)*10 = 250.
-            clsLine.lX1 = CDbl(clsArc.mPointCenter.X - clsArc.Radius - Cad1.BoardWidth / 2) * 10
+            clsLine.lX1 = (clsArc.mPointCenter.X - clsArc.Radius - Cad1.BoardWidth / 2) * 10
             clsLine.lY1 = (clsArc.mPointCenter.Y - clsArc.Radius - Cad1.BoardHeight / 2) * 10
             ' Stores the diameter times 10, so SetCADdata divides by 20 to get the radius back. A
             ' radius of 15 gives 300.
