@@ -341,17 +341,17 @@ Public Class frmMain
         Angle = Angle Mod 360
 
         If Angle < 90 Then
-            X = Cos(Angle * 3.1415926535897931 / 180) * r
-            Y = Sin(Angle * 3.1415926535897931 / 180) * r
+            X = Cos(Angle * PI / 180) * r
+            Y = Sin(Angle * PI / 180) * r
         ElseIf Angle < 180 And Angle > 90 Then
-            X = -Cos((180 - Angle) * 3.1415926535897931 / 180) * r
-            Y = Sin((180 - Angle) * 3.1415926535897931 / 180) * r
+            X = -Cos((180 - Angle) * PI / 180) * r
+            Y = Sin((180 - Angle) * PI / 180) * r
         ElseIf Angle > 180 And Angle < 270 Then
-            X = -Cos((Angle - 180) * 3.1415926535897931 / 180) * r
-            Y = -Sin((Angle - 180) * 3.1415926535897931 / 180) * r
+            X = -Cos((Angle - 180) * PI / 180) * r
+            Y = -Sin((Angle - 180) * PI / 180) * r
         ElseIf Angle > 270 And Angle < 360 Then
-            X = Cos((360 - Angle) * 3.1415926535897931 / 180) * r
-            Y = -Sin((360 - Angle) * 3.1415926535897931 / 180) * r
+            X = Cos((360 - Angle) * PI / 180) * r
+            Y = -Sin((360 - Angle) * PI / 180) * r
         ElseIf Angle = 0 Or Angle = 360 Then
             X = r
         ElseIf Angle = 180 Then
@@ -369,7 +369,7 @@ Public Class frmMain
         Angle = ClassGraphics.ClassGraphics.CShared.GetAngle(pPoint, pArcOn)
         ' Converts the radian result to degrees, rounded to a whole number by the Long return
         ' type.
-        PointToAngle = Angle * 180 / 3.1415926535897931
+        PointToAngle = Angle * 180 / PI
     End Function
 
     ''' <summary>
