@@ -23,7 +23,7 @@ Partial Public Class frmMain
         ' directory of "C:\A\B", that gives "C:\A\CompLib\".
         Dim sDir As String = IO.Path.GetDirectoryName(CurLibDir)
         iPos = sDir.LastIndexOf(IO.Path.DirectorySeparatorChar)
-        ' With no backslash, or one only at position 0, sLibDir is left unchanged. The steel
+        ' With no separator, or one only at position 0, sLibDir is left unchanged. The steel
         ' library is still loaded by the call above.
         If iPos <= 0 Then Exit Sub
         sDir = sDir.Substring(0, iPos) & "\CompLib\"
