@@ -385,10 +385,10 @@ Public Class frmMain
     End Function
 
     Private Function GetLText(ByVal strL As String, ByRef clsArr() As ClassGraphics.ClassGraphics.CDynamicText) As ClassGraphics.ClassGraphics.CDynamicText
-        Dim i, iLowerBound As Integer
+        Dim i, iTextCount As Integer
         Dim cdynText As ClassGraphics.ClassGraphics.CDynamicText
-        iLowerBound = clsArr.GetLength(0)
-        For i = 0 To iLowerBound - 1
+        iTextCount = clsArr.GetLength(0)
+        For i = 0 To iTextCount - 1
             cdynText = clsArr(i)
             ' Case-insensitive substring match. The first element containing strL not followed by
             ' another digit wins, whatever else its content holds.
