@@ -48,7 +48,7 @@ Public Class CSteelParentClass
             ' An out-of-range grade shows a message and returns, so iGrade and the cached grade
             ' settings keep their previous values.
             If Value > 4 Or Value < 1 Then
-                MsgBox("钢筋等级不正确", 16, "错误")
+                MsgBox("钢筋等级不正确", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
                 Exit Property
             End If
             iGrade = Value
