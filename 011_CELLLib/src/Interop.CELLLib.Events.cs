@@ -1,6 +1,5 @@
-// The two interop declarations that 011's files use and did not hold: the coclass interface Cell
-// and the event interface _DCellEvents_Event (one event per delegate), with the event members of
-// CellClass and of _DCellEvents_EventProvider that join them.
+// The coclass interface Cell and the event interface _DCellEvents_Event (one event per delegate),
+// with the event members of CellClass and of _DCellEvents_EventProvider that join them.
 namespace CELLLib
 {
     using System.Runtime.InteropServices;

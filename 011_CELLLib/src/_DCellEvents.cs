@@ -466,7 +466,7 @@ namespace CELLLib
     }
 
     /// <summary>
-    /// These delegates are hidden from the type library and not COM-visible. They exist only for
+    /// These delegates are not COM-visible. They exist only for
     /// managed subscribers, and COM never calls them directly.
     /// </summary>
     [ComVisible(false)]

@@ -4082,8 +4082,7 @@ namespace CELLLib {
         }
 
         /// <summary>
-        /// Tells the runtime not to finalize this object; the class declares no finalizer of its own,
-        /// and C# does not let Dispose call object.Finalize directly.
+        /// Tells the runtime not to finalize this object; the class declares no finalizer of its own.
         /// </summary>
         public void Dispose() {
             System.GC.SuppressFinalize(this);
