@@ -30,7 +30,7 @@ namespace CELLLib {
             m_ConnectionPointContainer.FindConnectionPoint(ref g, out tmp);
             // Assigned only after the lookup returned, so the field is never set by a lookup that
             // failed.
-            m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(tmp));
+            m_ConnectionPoint = tmp;
             // A cookie only means something to the connection point that issued it. So the list is
             // created together with the connection point and discarded with it.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
