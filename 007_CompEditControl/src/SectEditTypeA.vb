@@ -425,7 +425,7 @@ Public Class SectEditTypeA
             End If
 
             sSelSectFile = sDir & "\" & Frm_SelSectLib1.sSelSectLibName & "_7.CLIB"
-            CType(Me.SectEditType, SectEditType).ShowCompDebug(sSelSectFile)
+            Me.SectEditType.ShowCompDebug(sSelSectFile)
             If sHookLibName <> Frm_SelSectLib1.sSelSectLibName Then
                 sHookLibName = Frm_SelSectLib1.sSelSectLibName
                 arrDyData.Clear()
@@ -464,11 +464,11 @@ Public Class SectEditTypeA
     Private Sub SectEditType_clk_CountSteel(ByVal sender As Object) Handles SectEditType.clk_CountSteel
         Call SetAllDytxtData()
         RaiseEvent SetHookHNTBHC(Me)
-        CType(Me.SectEditType, SectEditType).SetSYSBaoHuCeng(byeComBaoHuCengDeep)
-        CType(Me.SectEditType, SectEditType).SetSYSHuNiTu(byeComHunNiTuNo)
-        CType(Me.SectEditType, SectEditType).SetSYSKDisturb(blnkDisturb)
-        CType(Me.SectEditType, SectEditType).SetSYSKCoat(blnKCoat)
-        CType(Me.SectEditType, SectEditType).CountSteelData()
+        Me.SectEditType.SetSYSBaoHuCeng(byeComBaoHuCengDeep)
+        Me.SectEditType.SetSYSHuNiTu(byeComHunNiTuNo)
+        Me.SectEditType.SetSYSKDisturb(blnkDisturb)
+        Me.SectEditType.SetSYSKCoat(blnKCoat)
+        Me.SectEditType.CountSteelData()
         Call SetHookData()
         HookVBar.Value = HookVBar.Minimum
         Call SetHookInFor(HookVBar.Minimum)
@@ -481,11 +481,11 @@ Public Class SectEditTypeA
     Private Sub ButCountHook_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButCountHook.Click
         Call SetAllDytxtData()
         RaiseEvent SetHookHNTBHC(Me)
-        CType(Me.SectEditType, SectEditType).SetSYSBaoHuCeng(byeComBaoHuCengDeep)
-        CType(Me.SectEditType, SectEditType).SetSYSHuNiTu(byeComHunNiTuNo)
-        CType(Me.SectEditType, SectEditType).SetSYSKDisturb(blnkDisturb)
-        CType(Me.SectEditType, SectEditType).SetSYSKCoat(blnKCoat)
-        CType(Me.SectEditType, SectEditType).CountSteelData()
+        Me.SectEditType.SetSYSBaoHuCeng(byeComBaoHuCengDeep)
+        Me.SectEditType.SetSYSHuNiTu(byeComHunNiTuNo)
+        Me.SectEditType.SetSYSKDisturb(blnkDisturb)
+        Me.SectEditType.SetSYSKCoat(blnKCoat)
+        Me.SectEditType.CountSteelData()
         Call SetHookData()
         HookVBar.Value = HookVBar.Minimum
         Call SetHookInFor(HookVBar.Minimum)
@@ -517,8 +517,8 @@ Public Class SectEditTypeA
         ' result with a positive value wins. The normal spacing comes from the very last result,
         ' where a non-positive iSteelJ1 sets it to 0. The list is empty by now, so the property
         ' setters change no stored stirrup.
-        For i = 0 To CType(Me.SectEditType, SectEditType).arrSteelExpData.Count - 1
-            SteelsExpData = CType(Me.SectEditType, SectEditType).arrSteelExpData(i)
+        For i = 0 To Me.SectEditType.arrSteelExpData.Count - 1
+            SteelsExpData = Me.SectEditType.arrSteelExpData(i)
             For j = 0 To SteelsExpData.arrSteelData.Count - 1
                 SteelData = SteelsExpData.arrSteelData(j)
                 If SteelData.iSteelGrade > 0 Then
@@ -541,11 +541,11 @@ Public Class SectEditTypeA
             Next j
         Next i
         '将计算数组插入筛选数组
-        For i = 0 To CType(Me.SectEditType, SectEditType).arrSteelExpData.Count - 1
+        For i = 0 To Me.SectEditType.arrSteelExpData.Count - 1
             ' This second pass turns every result into a stirrup with the common spec and its own
             ' L1 to L9. Each goes through SetHookSteel, so equal results add their counts into one
             ' entry.
-            SteelsExpData = CType(Me.SectEditType, SectEditType).arrSteelExpData(i)
+            SteelsExpData = Me.SectEditType.arrSteelExpData(i)
             For j = 0 To SteelsExpData.arrSteelData.Count - 1
                 SteelData = SteelsExpData.arrSteelData(j)
 
@@ -592,8 +592,8 @@ Public Class SectEditTypeA
         Dim i As Integer
         ' Nothing is stored while SectEditType.blnChang is False. Names already present are
         ' overwritten, so a repeated name keeps its last value.
-        If CType(Me.SectEditType, SectEditType).blnChang = False Then Exit Sub
-        arrDyTxt = CType(Me.SectEditType, SectEditType).GetDynamicArrayList()
+        If Me.SectEditType.blnChang = False Then Exit Sub
+        arrDyTxt = Me.SectEditType.GetDynamicArrayList()
         For i = 0 To arrDyTxt.Count - 1
             dytx = arrDyTxt(i)
 
