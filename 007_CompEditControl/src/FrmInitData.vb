@@ -9,7 +9,7 @@ Public Class FrmInitData
 
     Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
         If ButDel.Visible = False And LBoxInitData.SelectedIndex < 0 Then
-            MsgBox("请选择数据组!", 64, "提示")
+            MsgBox("请选择数据组!", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
         Me.DialogResult = Windows.Forms.DialogResult.OK

@@ -314,7 +314,7 @@ Partial Public Class ctlCompEdit
                     strVar = arrList(j)
                     If strVar.Split("=")(0) = "Var" Then
                         If strVar.Split("=")(1) <> "1.0" Then
-                            MsgBox("构件库版本不正确,不能打开!", 16, "错误")
+                            MsgBox("构件库版本不正确,不能打开!", MsgBoxStyle.Critical, "错误")
                             Exit Function
                         End If
                     End If
@@ -442,7 +442,7 @@ Partial Public Class ctlCompEdit
             Return True
 
         Catch
-            MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", 16, "错误")
+            MsgBox("读取构件数据库时候发生未知错误,你检查构件库版本是否正确!", MsgBoxStyle.Critical, "错误")
             Return False
         Finally
             If stream IsNot Nothing Then stream.Close()
@@ -732,7 +732,7 @@ Partial Public Class ctlCompEdit
                     If sData = "0" Then Return True
                     Dim lngNum As Long = AxScriptControl1.Eval(sData)
                     If lngNum = 0 Then
-                        MsgBox("数据输入错误。", 16, "错误")
+                        MsgBox("数据输入错误。", MsgBoxStyle.Critical, "错误")
                         Return False
                     End If
                     Return True
@@ -742,7 +742,7 @@ Partial Public Class ctlCompEdit
                     Return True
             End Select
         Catch ex As Exception
-            MsgBox("数据输入错误。", 16, "错误")
+            MsgBox("数据输入错误。", MsgBoxStyle.Critical, "错误")
             Return False
         End Try
     End Function
@@ -758,7 +758,7 @@ Partial Public Class ctlCompEdit
             If GetSteelTypeNum(sSteelData, TempSteels) Then
                 For Each sSteel In TempSteels
                     If sSteel.Length <= 0 Then
-                        MsgBox("输入钢筋数据格式错误", 16, "错误")
+                        MsgBox("输入钢筋数据格式错误", MsgBoxStyle.Critical, "错误")
                         Return False
 
                     Else
@@ -827,7 +827,7 @@ Partial Public Class ctlCompEdit
             iActualEnd = 0 '实际达到的末尾数
             iNowPostion = 0 '定位当前游标
             If sSteelData.Length <= 0 Then
-                MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                 Return True
             End If
 
@@ -852,7 +852,7 @@ Partial Public Class ctlCompEdit
                             End If
                         Next
                         If i = chrSteelGrade.GetLength(0) Then '实现达到的点没有输入是正确的表示钢筋等级的字符
-                            MsgBox("你输入的钢筋等级不正确", 16, "错误")
+                            MsgBox("你输入的钢筋等级不正确", MsgBoxStyle.Critical, "错误")
                             Return False
                         Else
                             If i >= 4 Then ' 4代表是误差
@@ -877,7 +877,7 @@ Partial Public Class ctlCompEdit
                 i = 0
                 For iNowPostion = iNowPostion To chrSteelData.GetLength(0) - 1
                     If (IsNumeric(chrSteelData(iNowPostion)) = False) And (chrSteelData(iNowPostion) <> ".") Then
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         Return False
                     End If
                     sSteelName += chrSteelData(iNowPostion)
@@ -897,7 +897,7 @@ Partial Public Class ctlCompEdit
                     End If
                 Next
                 If i = chrSteelGrade.GetLength(0) Then '实现达到的点没有输入是正确的表示钢筋等级的字符
-                    MsgBox("你输入的钢筋等级不正确", 16, "错误")
+                    MsgBox("你输入的钢筋等级不正确", MsgBoxStyle.Critical, "错误")
                     Return False
                 Else
                     If i >= 4 Then ' 4代表是误差
@@ -925,7 +925,7 @@ Partial Public Class ctlCompEdit
                 iEndNum = iNowPostion
                 iNum = iActualEnd
                 If (iNowPostion >= chrSteelData.GetLength(0)) Or i = 0 Then '表示长度没到画笔的长度结尾不是数字
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     Return False
                 End If
 
@@ -934,7 +934,7 @@ Partial Public Class ctlCompEdit
 
                 '现在第一个点是-
                 If CStr(chrSteelData(iNowPostion)) <> "-" Then
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     Return False
                 Else
                     sSteelName += chrSteelData(iNowPostion)
@@ -956,13 +956,13 @@ Partial Public Class ctlCompEdit
 
                 If (iNowPostion < chrSteelData.GetLength(0)) Then
                     If CStr(chrSteelData(iNowPostion)) <> "/" Then
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         Return False
                     End If
                 End If
 
                 If i = 0 Then   '表示后部分的数字没有出现
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     Return False
                 End If
                 iNum = iActualEnd
@@ -981,18 +981,18 @@ Partial Public Class ctlCompEdit
                         End If
                     Next
                     If iNowPostion < chrSteelData.GetLength(0) Then
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         Return False
                     End If
 
                     iNum = iActualEnd
                     If (strJian Is Nothing = False) And (strGs Is Nothing = False) Then
                         If (CInt(strJian) >= CInt(strGs)) Then
-                            MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", 16, "错误")
+                            MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", MsgBoxStyle.Critical, "错误")
                             Return False
                         End If
                     Else
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         Return False
                     End If
                 End If
@@ -1016,10 +1016,10 @@ Partial Public Class ctlCompEdit
                     Return True
                 End If
             Next
-            MsgBox("你输入的钢筋直径不正确!在库中没有找到该直径", 16, "错误")
+            MsgBox("你输入的钢筋直径不正确!在库中没有找到该直径", MsgBoxStyle.Critical, "错误")
             Return False
         Catch
-            MsgBox("你输入的钢筋直径不正确!在库中没有找到该直径", 16, "错误")
+            MsgBox("你输入的钢筋直径不正确!在库中没有找到该直径", MsgBoxStyle.Critical, "错误")
             Return False
         End Try
     End Function
@@ -1477,7 +1477,7 @@ Partial Public Class ctlCompEdit
                 Return True
             End If
         Catch
-            MsgBox("钢筋数据输入格式错误，请检查!", 16, "错误")
+            MsgBox("钢筋数据输入格式错误，请检查!", MsgBoxStyle.Critical, "错误")
             Return False
         End Try
 
@@ -1574,7 +1574,7 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
 
@@ -1603,11 +1603,11 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
                 If clsDynamic.arrInitData.Keys.Count <= 0 Then
-                    MsgBox("对不起！没有找到设置文本数据组", 16, "错误")
+                    MsgBox("对不起！没有找到设置文本数据组", MsgBoxStyle.Critical, "错误")
                     Exit Sub
                 End If
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
             frmInitData = New FrmInitData
@@ -1698,14 +1698,14 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
 
             sName2 = InputBox("请输入要保存数据组的名称", "输入").Trim
 
             Do While clsDynamic.arrInitData.Contains(sName2)
-                If MsgBox("数据组名称 " & sName2 & "  已经存在,确定覆盖吗?", 68, "提示") = 7 Then
+                If MsgBox("数据组名称 " & sName2 & "  已经存在,确定覆盖吗?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示") = MsgBoxResult.No Then
                     sName2 = InputBox(sName2 & " 名称出现重复,请重新输入要保存数据组的名称", "输入").Trim
                     If sName2.Length <= 0 Then Exit Do
                 Else
@@ -1750,7 +1750,7 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
             Me.Cursor = Cursors.WaitCursor
@@ -1773,7 +1773,7 @@ Partial Public Class ctlCompEdit
             blnChang = False
 
             Me.Cursor = Cursors.Default
-            MsgBox("保存为初始化数据成功", 64)
+            MsgBox("保存为初始化数据成功", MsgBoxStyle.Information)
         Catch ex As Exception
 
         End Try
@@ -1789,7 +1789,7 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
 
@@ -1818,11 +1818,11 @@ Partial Public Class ctlCompEdit
             If arrList.Count > 0 Then
                 clsDynamic = arrList(0)
                 If clsDynamic.arrInitData.Keys.Count <= 0 Then
-                    MsgBox("对不起！没有找到设置文本数据组", 16, "错误")
+                    MsgBox("对不起！没有找到设置文本数据组", MsgBoxStyle.Critical, "错误")
                     Exit Sub
                 End If
             Else
-                MsgBox("对不起！没有找到需要输入的文本数据", 16, "错误")
+                MsgBox("对不起！没有找到需要输入的文本数据", MsgBoxStyle.Critical, "错误")
                 Exit Sub
             End If
             frmInitData = New FrmInitData
