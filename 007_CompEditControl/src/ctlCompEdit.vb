@@ -606,10 +606,10 @@ Partial Public Class ctlCompEdit
     End Sub
 
     Private Sub txtCompEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCompEdit.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             txtCompEdit_Enter(e)
 
-        ElseIf e.KeyCode = 40 Then
+        ElseIf e.KeyCode = Keys.Down Then
             txtCompEdit_Down(e)
         End If
     End Sub
@@ -629,7 +629,7 @@ Partial Public Class ctlCompEdit
         Dim strText As String = txtCompEdit.Text.Trim.ToUpper
 
         Try
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
 
                 If (clsCurDyEdit Is Nothing = False) And blnCheckData(strText) = True Then
 
@@ -1620,7 +1620,7 @@ Partial Public Class ctlCompEdit
                 End If
             Next
 
-            If frmInitData.ShowDialog = 2 Then Exit Sub
+            If frmInitData.ShowDialog = DialogResult.Cancel Then Exit Sub
             strKey = frmInitData.LBoxInitData.SelectedItem
             sCurGetArrName = Mid(strKey, 1, InStrRev(strKey, "     ") - 1)
 
@@ -1837,7 +1837,7 @@ Partial Public Class ctlCompEdit
                 End If
             Next
 
-            If frmInitData.ShowDialog = 2 Then Exit Sub
+            If frmInitData.ShowDialog = DialogResult.Cancel Then Exit Sub
 
             For i = 0 To frmInitData.arrDel.Count - 1
                 For j = 0 To arrList.Count - 1
@@ -1929,7 +1929,7 @@ Partial Public Class ctlCompEdit
     End Sub
 
     Private Sub listBoxCompEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles listBoxCompEdit.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             txtCompEdit.Text = listBoxCompEdit.SelectedItem
             txtCompEdit.Focus()
         End If
