@@ -1387,34 +1387,34 @@ Partial Public Class ctlCompEdit
     Public Function JoinSteel(ByVal steel1 As String, ByVal steel2 As String) As String
         Dim blnJoin As Boolean = True
         Dim blnJoin2 As Boolean = True
-        Dim sLen As Long
-        Dim sLon As Long
-        Dim lngGrade As Integer
-        Dim lngDis As Integer, slngDia As Single
+        Dim lDis2 As Long
+        Dim lDis1 As Long
+        Dim Gs1 As Integer
+        Dim Dj1 As Integer, Zj1 As Single
 
-        Dim lngGrade2 As Integer
-        Dim lngDis2 As Integer, slngDia2 As Single, sStr As String
+        Dim Gs2 As Integer
+        Dim Dj2 As Integer, Zj2 As Single, sStr As String
 
         sStr = ""
-        blnJoin = GetSteelGsDjZjDis(steel1, lngGrade, lngDis, slngDia, sLon)
+        blnJoin = GetSteelGsDjZjDis(steel1, Gs1, Dj1, Zj1, lDis1)
         If blnJoin = False Then
             blnJoin = False
         End If
 
-        blnJoin2 = GetSteelGsDjZjDis(steel2, lngGrade2, lngDis2, slngDia2, sLen)
+        blnJoin2 = GetSteelGsDjZjDis(steel2, Gs2, Dj2, Zj2, lDis2)
         If blnJoin2 = False Then
             blnJoin2 = False
         End If
 
         If (blnJoin = True) And (blnJoin2 = True) Then
-            If (lngDis2 = lngDis) And (slngDia2 = slngDia) Then
-                If (sLen = sLon) Then
-                    lngGrade = lngGrade2 + lngGrade
-                    If sLen = 0 Then
-                        sStr = lngGrade & GetGradeString(lngDis) & CStr(slngDia)
+            If (Dj2 = Dj1) And (Zj2 = Zj1) Then
+                If (lDis2 = lDis1) Then
+                    Gs1 = Gs2 + Gs1
+                    If lDis2 = 0 Then
+                        sStr = Gs1 & GetGradeString(Dj1) & CStr(Zj1)
                     End If
-                    If sLen > 0 Then
-                        sStr = lngGrade & GetGradeString(lngDis) & CStr(slngDia) & "-" & CStr(sLen)
+                    If lDis2 > 0 Then
+                        sStr = Gs1 & GetGradeString(Dj1) & CStr(Zj1) & "-" & CStr(lDis2)
                     End If
 
                     Return sStr.ToUpper.Trim
