@@ -1031,8 +1031,8 @@ Partial Public Class ctlCompEdit
         Dim iCutPostion As Integer
         Dim iNum As Integer = 1
         Dim sSteel As Object
-        Dim sStr As String, sJ As String, sJ1 As String, sL1 As String
-        Dim sL2 As String, sL3 As String
+        Dim sStr As String, sJ As String, sJ1 As String, sInputVal As String
+        Dim sSteelSpec As String, sDia As String
 
         Dim sSteelValName As String
         Dim arrList As New ArrayList
@@ -1046,7 +1046,7 @@ Partial Public Class ctlCompEdit
             For Each sSteel In arrSteelExp.Keys
                 clsSteel = arrSteelExp(sSteel)
 
-                sL1 = ""
+                sInputVal = ""
                 sSteelValName = ""
                 If clsSteel.sSteelGrade Is Nothing = False Then
                     iCutPostion = clsSteel.sSteelGrade.IndexOf(".")
@@ -1063,21 +1063,21 @@ Partial Public Class ctlCompEdit
                 End If
 
                 If sSteelValName.Length > 0 Then
-                    sL1 = clsExp.EqVariable(sSteelValName)
+                    sInputVal = clsExp.EqVariable(sSteelValName)
                 End If
 
-                If sL1 Is Nothing = True Then sL1 = ""
-                If sL1.Length > 0 Then
+                If sInputVal Is Nothing = True Then sInputVal = ""
+                If sInputVal.Length > 0 Then
                     arrList.Clear()
 
-                    GetSteelTypeNum(sL1, arrList)
+                    GetSteelTypeNum(sInputVal, arrList)
 
                     iNum = 0
-                    For Each sL2 In arrList
+                    For Each sSteelSpec In arrList
                         iNum += 1
                         clsData = New clsSteelExpData
                         clsData.sSteelValName = sSteelValName
-                        clsData.sSteelInputVal = sL1
+                        clsData.sSteelInputVal = sInputVal
                         clsData.iSteelTotal = clsExp.CountSteelExpData(clsSteel.sSteelTotalExp, iNum)
                         clsData.iSteelGroup = clsExp.CountSteelExpData(clsSteel.sSteelGroupExp, iNum)
 
@@ -1108,7 +1108,7 @@ Partial Public Class ctlCompEdit
                         clsData.iSteelType = clsSteel.iSteelType
 
                         sStr = clsExp.CountSteelExpData(clsSteel.sSteelGrade, iNum)
-                        sL3 = clsExp.EqVariable(clsSteel.sSteelDia, iNum)
+                        sDia = clsExp.EqVariable(clsSteel.sSteelDia, iNum)
                         sJ = clsExp.CountSteelExpData(clsSteel.sSteelJ, iNum)
                         sJ1 = clsExp.CountSteelExpData(clsSteel.sSteelJ1, iNum)
 
@@ -1119,11 +1119,11 @@ Partial Public Class ctlCompEdit
                             clsData.iSteelGrade = Val(sStr)
                         End If
 
-                        If sL3 Is Nothing Then sL3 = ""
-                        If sL3.Length <= 0 Then
+                        If sDia Is Nothing Then sDia = ""
+                        If sDia.Length <= 0 Then
                             clsData.sngSteelDia = clsExp.sngDia
                         Else
-                            clsData.sngSteelDia = Val(sL3)
+                            clsData.sngSteelDia = Val(sDia)
                         End If
 
                         If sJ Is Nothing Then sJ = ""
