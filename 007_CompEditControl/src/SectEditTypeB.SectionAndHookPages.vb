@@ -275,23 +275,23 @@ Partial Public Class SectEditTypeB
     End Sub
 
     Private Sub ButSelHookLib_Click()
-        Dim Frm_SessSectLib As New Frm_SelSectLib
+        Dim Frm_SelSectLib1 As New Frm_SelSectLib
         Dim sTmpLibDir As String
-        Frm_SessSectLib.sLibDir = Me.sLibDir
-        If Frm_SessSectLib.ShowDialog = DialogResult.OK Then
+        Frm_SelSectLib1.sLibDir = Me.sLibDir
+        If Frm_SelSectLib1.ShowDialog = DialogResult.OK Then
             '选择箍筋库
             If Me.sLibDir.Length <= 0 Then
-                sTmpLibDir = Frm_SessSectLib.GetDirOrFile(Me.sCurExeDir, Frm_SelSectLib.DirOrFile.iDir)
+                sTmpLibDir = Frm_SelSectLib1.GetDirOrFile(Me.sCurExeDir, Frm_SelSectLib.DirOrFile.iDir)
                 sTmpLibDir = sTmpLibDir & "\CompLib\"
             Else
                 sTmpLibDir = Me.sLibDir
             End If
-            sTmpLibDir = sTmpLibDir & Frm_SessSectLib.sSelSectLibName & "_7.CLIB"
+            sTmpLibDir = sTmpLibDir & Frm_SelSectLib1.sSelSectLibName & "_7.CLIB"
             Me.SectEditType.ShowCompDebug(sTmpLibDir)
             ' Dynamic data is cleared only when a different library is chosen, so picking the same
             ' one again keeps the entered values.
-            If Me.sHookLibName <> Frm_SessSectLib.sSelSectLibName Then
-                Me.sHookLibName = Frm_SessSectLib.sSelSectLibName
+            If Me.sHookLibName <> Frm_SelSectLib1.sSelSectLibName Then
+                Me.sHookLibName = Frm_SelSectLib1.sSelSectLibName
                 Me.arrDyData.Clear()
             End If
             RaiseEvent DataChange(Me)
@@ -299,7 +299,7 @@ Partial Public Class SectEditTypeB
             ' Cancelling only redraws page 1.
             Me.SetHookInFor(Me.HookVBar.Minimum)
         End If
-        Frm_SessSectLib.Dispose()
+        Frm_SelSectLib1.Dispose()
     End Sub
 
     Private Sub SectEditType_DouClk_DrawBoard(ByVal sender As Object, ByVal e As System.EventArgs) Handles SectEditType.DouClk_DrawBoard
