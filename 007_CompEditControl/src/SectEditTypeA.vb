@@ -408,7 +408,7 @@ Public Class SectEditTypeA
     End Sub
     ''' <summary>
     ''' With no library directory set, CompLib under the directory GetDirOrFile takes from the
-    ''' executable path is used. The section file name is the chosen library name plus "_7.CLib".
+    ''' executable path is used. The section file name is the chosen library name plus "_7.CLIB".
     ''' Dynamic data is cleared only when a different library is chosen, so reselecting the same one
     ''' keeps entered values. Cancel only redraws page 1.
     ''' </summary>
