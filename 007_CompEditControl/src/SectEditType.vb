@@ -581,8 +581,8 @@ Public Class SectEditType
     Public Function blnSteelDataFormat(ByRef sSteelData As String) As Boolean
         Dim iCount As Integer
         Dim sSteelDia As String
-        Dim sSteelGs As String
-        Dim sUnKnowData As String
+        Dim sSteelJ As String
+        Dim sSteelJ1 As String
         Dim sTmpSteelData As String
         Dim ch As Char()
         Dim j As Integer
@@ -703,7 +703,7 @@ Public Class SectEditType
                 For iIndex = iIndex To ch.GetLength(0) - 1
                     If (IsNumeric(ch(iIndex)) = False) Then Exit For
                     sTmpSteelData &= CStr(ch(iIndex))
-                    sSteelGs &= CStr(ch(iIndex))
+                    sSteelJ &= CStr(ch(iIndex))
                     iCount = iCount + 1
                     j = j + 1
                 Next
@@ -727,7 +727,7 @@ Public Class SectEditType
                     For iIndex = iIndex To ch.GetLength(0) - 1
                         If (IsNumeric(ch(iIndex)) = False) Then Exit For
                         sTmpSteelData &= CStr(ch(iIndex))
-                        sUnKnowData &= CStr(ch(iIndex))
+                        sSteelJ1 &= CStr(ch(iIndex))
                         iCount = iCount + 1
                         j = j + 1
                     Next
@@ -736,8 +736,8 @@ Public Class SectEditType
                         Return False
                     End If
                     iCurCount = iCount
-                    If Not sSteelGs Is Nothing And Not sUnKnowData Is Nothing Then
-                        If CInt(sSteelGs) >= CInt(sUnKnowData) Then
+                    If Not sSteelJ Is Nothing And Not sSteelJ1 Is Nothing Then
+                        If CInt(sSteelJ) >= CInt(sSteelJ1) Then
                             MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
                             Return False
                         End If

@@ -803,7 +803,7 @@ Partial Public Class ctlCompEdit
     Public Function blnSteelDataFormat(ByRef sSteelData As String) As Boolean
         Dim strDia As String
         Dim strJian As String
-        Dim strGs As String
+        Dim strJian1 As String
         Dim iNowPostion As Integer
         Dim sSteelName As String
         Dim i As Integer
@@ -975,7 +975,7 @@ Partial Public Class ctlCompEdit
                             Exit For
                         Else
                             sSteelName += chrSteelData(iNowPostion)
-                            strGs += chrSteelData(iNowPostion)
+                            strJian1 += chrSteelData(iNowPostion)
                             iActualEnd += 1
                             i += 1
                         End If
@@ -986,8 +986,8 @@ Partial Public Class ctlCompEdit
                     End If
 
                     iNum = iActualEnd
-                    If (strJian Is Nothing = False) And (strGs Is Nothing = False) Then
-                        If (CInt(strJian) >= CInt(strGs)) Then
+                    If (strJian Is Nothing = False) And (strJian1 Is Nothing = False) Then
+                        If (CInt(strJian) >= CInt(strJian1)) Then
                             MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", MsgBoxStyle.Critical, "错误")
                             Return False
                         End If
