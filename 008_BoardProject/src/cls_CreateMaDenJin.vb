@@ -494,7 +494,7 @@ End Class
         Dim Pt1, Pt2 As PointF, SelDataArr(2)
         Dim i As Integer
         Dim Pt2F As New PointF, Pt1F As New PointF, colorSel As Color, width As Integer, style As System.Drawing.Drawing2D.DashStyle
-        Dim Aaaaa As Pen
+        Dim Pen1 As Pen
         Dim Bursh As SolidBrush
         SelDataArr = DrawSetting(Me.DrawMode)
         i = 0
@@ -509,10 +509,10 @@ End Class
             colorSel = SelDataArr(0)
             width = SelDataArr(1)
             style = SelDataArr(2)
-            If Aaaaa IsNot Nothing Then Aaaaa.Dispose()
-            Aaaaa = New Pen(colorSel, width)
-            Aaaaa.DashStyle = style
-            Grap.DrawLine(Aaaaa, Pt1F, Pt2F)
+            If Pen1 IsNot Nothing Then Pen1.Dispose()
+            Pen1 = New Pen(colorSel, width)
+            Pen1.DashStyle = style
+            Grap.DrawLine(Pen1, Pt1F, Pt2F)
             i = i + 1
         Loop
 
@@ -525,7 +525,7 @@ End Class
             With Grap
                 Dim PtF As PointF = New PointF, PenT As Pen
                 PenT = New Pen(txtLabelLineColor, 1)
-                Aaaaa.DashStyle = txtLabelLineStyle
+                Pen1.DashStyle = txtLabelLineStyle
                 Font1 = New Font("宋体", txtLabelSize, FontStyle.Regular)
 
                 Bursh = New SolidBrush(txtLabelColor)
@@ -547,7 +547,7 @@ End Class
             End With
             SetGraphicsLabelOrg(Grap, 1, 0, 0, -1, sngOrgX, sngOrgY)
         End If
-        Aaaaa.Dispose()
+        Pen1.Dispose()
 
 
     End Sub
