@@ -268,7 +268,7 @@ Public Class cls_PolygonHollow
         Dim l3 As LINESEG
         Dim l4 As LINESEG
         Dim temPa As ArrayList
-        Dim iii As Integer
+        Dim iResult As Integer
         Dim tempArcEp As ARCSEG
         Dim mPts() As PointF
         Dim tmps As Object
@@ -332,9 +332,9 @@ Public Class cls_PolygonHollow
                 tempArcEp = Nothing
                 ' ClPoint's result sets how many points are checked against the arc: 0 checks
                 ' none, 1 checks only mPs, any other value checks mPs and tPOs.
-                iii = ClPoint(a.pCenter, a.r, l1, mPs, tPOs)
-                If iii = 0 Then
-                ElseIf iii = 1 Then
+                iResult = ClPoint(a.pCenter, a.r, l1, mPs, tPOs)
+                If iResult = 0 Then
+                ElseIf iResult = 1 Then
                     If OnArc(a, mPs) Then
                         tempArcEp = a
                         temPa.Add(Me)
@@ -350,9 +350,9 @@ Public Class cls_PolygonHollow
                 End If
                 ' Later edges are tried only while this arc has no hit.
                 If tempArcEp Is Nothing Then
-                    iii = ClPoint(a.pCenter, a.r, l2, mPs, tPOs)
-                    If iii = 0 Then
-                    ElseIf iii = 1 Then
+                    iResult = ClPoint(a.pCenter, a.r, l2, mPs, tPOs)
+                    If iResult = 0 Then
+                    ElseIf iResult = 1 Then
                         If OnArc(a, mPs) Then
                             tempArcEp = a
                             temPa.Add(Me)
@@ -368,9 +368,9 @@ Public Class cls_PolygonHollow
                     End If
                 End If
                 If tempArcEp Is Nothing Then
-                    iii = ClPoint(a.pCenter, a.r, l3, mPs, tPOs)
-                    If iii = 0 Then
-                    ElseIf iii = 1 Then
+                    iResult = ClPoint(a.pCenter, a.r, l3, mPs, tPOs)
+                    If iResult = 0 Then
+                    ElseIf iResult = 1 Then
                         If OnArc(a, mPs) Then
                             tempArcEp = a
                             temPa.Add(Me)
@@ -386,9 +386,9 @@ Public Class cls_PolygonHollow
                     End If
                 End If
                 If tempArcEp Is Nothing Then
-                    iii = ClPoint(a.pCenter, a.r, l4, mPs, tPOs)
-                    If iii = 0 Then
-                    ElseIf iii = 1 Then
+                    iResult = ClPoint(a.pCenter, a.r, l4, mPs, tPOs)
+                    If iResult = 0 Then
+                    ElseIf iResult = 1 Then
                         If OnArc(a, mPs) Then
                             tempArcEp = a
                             temPa.Add(Me)
