@@ -424,7 +424,7 @@ Partial Public Class BoardControl
             End If
             If fname.Length <= 0 Then Exit Sub
             If clsTuYuans.arrTuYuans.Count >= 1 Then
-                If MsgBox("你确定需要覆盖当前板的模型数据?", 36, "导入模型") = MsgBoxResult.No Then Exit Sub
+                If MsgBox("你确定需要覆盖当前板的模型数据?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "导入模型") = MsgBoxResult.No Then Exit Sub
             End If
 
             fmfstream = System.IO.File.OpenRead(fname)
