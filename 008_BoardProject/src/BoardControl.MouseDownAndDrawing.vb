@@ -358,7 +358,6 @@ Partial Public Class BoardControl
         Dim pos As Point
         Dim pt As PointF
 
-        ' Key code 13 is Enter.
         If e.KeyCode = Keys.Enter Then
             '回车
             pos = Me.picDrawBoard.PointToClient(Cursor.Position)
