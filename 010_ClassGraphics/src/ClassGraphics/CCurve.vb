@@ -33,10 +33,6 @@ Namespace ClassGraphics
         mCurveGrapPath.AddCurve(FormP, 0, FormP.GetUpperBound(0) - 1, 0.5)
     End Sub
     ''' <summary>
-    ''' x and y are scroll offsets. After Draw the path is in screen coordinates, which matches Pick
-    ''' subtracting the same offsets from the mouse point.
-    ''' </summary>
-    ''' <summary>
     ''' Call this after deserialization to restore the path, which is not serialized.
     ''' </summary>
     Public Sub CreateGrapPath()
@@ -44,6 +40,10 @@ Namespace ClassGraphics
         mCurveGrapPath.AddCurve(mFormPoint, 0, mFormPoint.GetUpperBound(0) - 1, 0.5)
     End Sub
 
+    ''' <summary>
+    ''' x and y are scroll offsets. After Draw the path is in screen coordinates, which matches Pick
+    ''' subtracting the same offsets from the mouse point.
+    ''' </summary>
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal gDrawMode As CElement.GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim p As Pen
         Dim newP() As PointF

@@ -95,11 +95,6 @@ Namespace ClassGraphics
 #Region "定义方法"
 
     ''' <summary>
-    ''' 画线
-    ''' </summary>
-    ''' <param name="g">GDI绘画板</param>
-    ''' <remarks></remarks>
-    ''' <summary>
     ''' Call this after deserialization to restore the path, which is not serialized.
     ''' </summary>
     Public Sub CreateGrapPath()
@@ -107,6 +102,11 @@ Namespace ClassGraphics
         mLineGrapPath.AddLine(mStartP, mEndP)
     End Sub
 
+    ''' <summary>
+    ''' 画线
+    ''' </summary>
+    ''' <param name="g">GDI绘画板</param>
+    ''' <remarks></remarks>
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal gDrawMode As GraphicDrawMode, ByVal x As Long, _
                             ByVal y As Long)
         ' The line is drawn offset by (x, y). A start of (50, 40) with x = 10 and y = 5 is drawn

@@ -73,7 +73,6 @@ Namespace ClassGraphics
 
         mSolidCirGrapPath.AddEllipse(rect)
     End Sub
-    ' 绘制空心圆
     ''' <summary>
     ''' Call this after deserialization to restore the path, which is not serialized.
     ''' </summary>
@@ -82,6 +81,7 @@ Namespace ClassGraphics
         mSolidCirGrapPath.AddEllipse(New Rectangle(mPointCenter.X - mRadius, mPointCenter.Y - mRadius, 2 * mRadius, 2 * mRadius))
     End Sub
 
+    ' 绘制空心圆
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim cColor As Color
         Dim sDashStyle As DashStyle
@@ -224,7 +224,6 @@ End Class
         mSolidRectGrapPath.AddRectangle(rect)
     End Sub
 
-    ' 绘制矩形
     ''' <summary>
     ''' Call this after deserialization to restore the path, which is not serialized.
     ''' </summary>
@@ -233,6 +232,7 @@ End Class
         mSolidRectGrapPath.AddRectangle(New Rectangle(mCenter.X - mDistance, mCenter.Y - mDistance, 2 * mDistance, 2 * mDistance))
     End Sub
 
+    ' 绘制矩形
     Public Overrides Sub Draw(ByRef g As Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
         Dim cColor As Color
         Dim sDashStyle As DashStyle
