@@ -398,7 +398,7 @@ End Class
             .mPosition = New PointF(0, 0)
             mStyle = FontStyle.Regular
             ' 将字符串添加到路径中
-            Dim sf As New StringFormat(&H1000)
+            Dim sf As New StringFormat(StringFormatFlags.NoWrap)
             ' Paths and Draw use the same StringFormat flag, so the outline and the rendered text
             ' lay out the same way.
             mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, sf)
@@ -413,7 +413,7 @@ End Class
         mPosition = aPos
 
         ' 将字符串添加到路径中
-        Dim sf As New StringFormat(&H1000)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
         mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, sf)
     End Sub
 
@@ -424,7 +424,7 @@ End Class
         mPosition = aPos
         mStyle = sty
 
-        Dim sf As New StringFormat(&H1000)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
         mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, sf)
     End Sub
 
@@ -438,7 +438,7 @@ End Class
         End With
 
         ' 将字符串添加到路径中
-        Dim sf As New StringFormat(&H1000)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
         mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, sf)
     End Sub
 
@@ -452,7 +452,7 @@ End Class
     Public Sub CreateGrapPath()
         If mFontName Is Nothing Then mFontName = New FontFamily(mFontFamilyName)
         mStaticTextGrapPath = New GraphicsPath
-        mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, New StringFormat(&H1000))
+        mStaticTextGrapPath.AddString(mContent, mFontName, mStyle, mSize, mPosition, New StringFormat(StringFormatFlags.NoWrap))
     End Sub
 
     Public Overrides Sub Draw(ByRef g As System.Drawing.Graphics, ByVal aDrawMode As GraphicDrawMode, ByVal x As Long, ByVal y As Long)
@@ -469,7 +469,7 @@ End Class
         Dim aPen As New Pen(cColor, sSize)
         Dim aSolidBrush As New SolidBrush(cColor)
 
-        Dim sf As New StringFormat(&H1000)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
         ' The size is in pixels to match AddString, whose em size is in path units. With that, the
         ' drawn text and GPath have the same scale.
         Dim aFont As New Font(mFontName, mSize, mStyle, GraphicsUnit.Pixel)
@@ -499,7 +499,7 @@ End Class
         ' there.
         Call Draw(g, GraphicDrawMode.Selected, CShared.HScrollBar1.Value, CShared.VScrollBar1.Value)
 
-        Dim sf As New StringFormat(&H1000)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
         ' Only Move rebuilds the text path. Setting Position, Content, font, Style or Size leaves
         ' GPath and BackRect at the old layout.
         mStaticTextGrapPath = New GraphicsPath
