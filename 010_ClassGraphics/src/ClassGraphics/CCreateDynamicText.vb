@@ -171,17 +171,17 @@ Public Class CCreateDynamicText
                     eText.Dispose()
                     Exit Sub
                 End If
-                Dim tmp As Integer = al(0).Index, eee As CDynamicText
+                Dim nextIndex As Integer = al(0).Index, nextText As CDynamicText
                 For i = 1 To al.Count - 1
-                    If al(i).Index < tmp Then
-                        tmp = al(i).Index
-                        eee = al(i)
+                    If al(i).Index < nextIndex Then
+                        nextIndex = al(i).Index
+                        nextText = al(i)
                     End If
                 Next
 
                 For i = 0 To CShared.NormalElements.Count - 1
                     If CShared.NormalElements(i).GetType Is tmpType Then
-                        If CShared.NormalElements(i).Index = tmp Then
+                        If CShared.NormalElements(i).Index = nextIndex Then
                             CurrentText = CShared.NormalElements(i)
                             ' The label is picked at the top-left of its path bounds before the
                             ' editor reopens over it.
