@@ -409,7 +409,7 @@ Namespace ClassGraphics
             SelectedElements.Clear()
             ReDrawBoard()
         End Sub
-        Private Shared Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar1.ValueChanged
+        Private Shared Sub HScrollBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScrollBar1.ValueChanged
             ' Draw and the mouse handlers take the scroll values off and on, so a scroll only
             ' redraws. The new and previous positions are kept. Before the first scroll both are (0,0).
             desPosBar = prePosBar
@@ -419,7 +419,7 @@ Namespace ClassGraphics
         End Sub
         Public Shared prePosBar As PointF
         Public Shared desPosBar As PointF
-        Private Shared Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
+        Private Shared Sub VScrollBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
             ' Same update as the horizontal handler; both bars are read so either scroll keeps the
             ' stored pair current.
             desPosBar = prePosBar
