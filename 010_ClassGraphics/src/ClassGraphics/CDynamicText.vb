@@ -86,11 +86,9 @@ Namespace ClassGraphics
     End Property
     Public ReadOnly Property BackRect() As Rectangle
         Get
-            Dim rec As Rectangle
             ' Path bounds padded by 10 px left and right and 5 px top and bottom, e.g. bounds
             ' (100,50,80,20) give (90,45,100,30).
-            rec = New Rectangle(CInt(mDynamicTextGrapPath.GetBounds.X - 10), CInt(mDynamicTextGrapPath.GetBounds.Y - 5), CInt(mDynamicTextGrapPath.GetBounds.Width + 20), CInt(mDynamicTextGrapPath.GetBounds.Height + 10))
-            Return rec
+            Return New Rectangle(CInt(mDynamicTextGrapPath.GetBounds.X - 10), CInt(mDynamicTextGrapPath.GetBounds.Y - 5), CInt(mDynamicTextGrapPath.GetBounds.Width + 20), CInt(mDynamicTextGrapPath.GetBounds.Height + 10))
         End Get
     End Property
 

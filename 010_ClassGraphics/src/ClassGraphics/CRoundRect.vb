@@ -38,16 +38,12 @@ Namespace ClassGraphics
     ''' </summary>
     Public ReadOnly Property pointLT() As Point
         Get
-            Dim mPointLT As Point
-            mPointLT = New Point(Math.Min(mStartP.X, mEndP.X), Math.Min(mStartP.Y, mEndP.Y))
-            Return mPointLT
+            Return New Point(Math.Min(mStartP.X, mEndP.X), Math.Min(mStartP.Y, mEndP.Y))
         End Get
     End Property
     Public ReadOnly Property pointRB() As Point
         Get
-            Dim mPointRB As Point
-            mPointRB = New Point(Math.Max(mStartP.X, mEndP.X), Math.Max(mStartP.Y, mEndP.Y))
-            Return mPointRB
+            Return New Point(Math.Max(mStartP.X, mEndP.X), Math.Max(mStartP.Y, mEndP.Y))
         End Get
     End Property
     Public Property RoundRadius() As Integer

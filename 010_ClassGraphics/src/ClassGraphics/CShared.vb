@@ -234,9 +234,7 @@ Namespace ClassGraphics
         ''' lies on. Example: Pi=(0,0), Pj=(1,0), pk=(0,1) gives 0*0 - 1*1 = -1.
         ''' </summary>
         Private Shared Function Direction(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Double
-            Dim d As Double
-            d = (pk.X - Pi.X) * (Pj.Y - Pi.Y) - (Pj.X - Pi.X) * (pk.Y - Pi.Y)
-            Return d
+            Return (pk.X - Pi.X) * (Pj.Y - Pi.Y) - (Pj.X - Pi.X) * (pk.Y - Pi.Y)
         End Function
 
         Private Shared Function OnSegment(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Boolean

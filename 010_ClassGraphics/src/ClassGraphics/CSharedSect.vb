@@ -237,10 +237,8 @@ Public Class CSharedSect
     End Function
 
     Private Shared Function Direction(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Double
-        Dim d1 As Double
         ' For example, with Pi (0,0), Pj (2,0) and pk (1,1), the result is -2.
-        d1 = (pk.X - Pi.X) * (Pj.Y - Pi.Y) - (Pj.X - Pi.X) * (pk.Y - Pi.Y)
-        Return d1
+        Return (pk.X - Pi.X) * (Pj.Y - Pi.Y) - (Pj.X - Pi.X) * (pk.Y - Pi.Y)
     End Function
 
     Private Shared Function OnSegment(ByVal Pi As PointF, ByVal Pj As PointF, ByVal pk As PointF) As Boolean

@@ -45,9 +45,7 @@ Namespace ClassGraphics
     End Property
     Public ReadOnly Property Radius() As Single
         Get
-            Dim aRadius As Single
-            aRadius = CShared.DistPtoP(mPointCenter, mStartP)
-            Return aRadius
+            Return CShared.DistPtoP(mPointCenter, mStartP)
         End Get
     End Property
     ''' <summary>

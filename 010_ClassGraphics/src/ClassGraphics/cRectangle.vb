@@ -40,16 +40,12 @@ Namespace ClassGraphics
     ''' </summary>
     Public ReadOnly Property pointLT() As Point
         Get
-            Dim p As Point
-            p = New Point(CInt(Min(mStartP.X, mEndP.X)), CInt(Min(mStartP.Y, mEndP.Y)))
-            Return p
+            Return New Point(CInt(Min(mStartP.X, mEndP.X)), CInt(Min(mStartP.Y, mEndP.Y)))
         End Get
     End Property
     Public ReadOnly Property pointRB() As Point
         Get
-            Dim p As Point
-            p = New Point(CInt(Max(mStartP.X, mEndP.X)), CInt(Max(mStartP.Y, mEndP.Y)))
-            Return p
+            Return New Point(CInt(Max(mStartP.X, mEndP.X)), CInt(Max(mStartP.Y, mEndP.Y)))
         End Get
     End Property
     Public Sub New()
