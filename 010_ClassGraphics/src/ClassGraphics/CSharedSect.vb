@@ -423,10 +423,10 @@ Public Class CSharedSect
         FontD.Font = pFont
         FontD.ShowEffects = False
         FontD.ShowHelp = False
-        Dim tt As DialogResult
-        tt = FontD.ShowDialog
+        Dim dlgResult As DialogResult
+        dlgResult = FontD.ShowDialog
         ' Any result other than Cancel is accepted.
-        If tt <> DialogResult.Cancel Then
+        If dlgResult <> DialogResult.Cancel Then
             pFontName = FontD.Font.FontFamily
             ' pSize is an Integer, so the implicit conversion rounds half to even. For example,
             ' 10.5 becomes 10.
