@@ -242,7 +242,7 @@ Partial Public Class Frm_BrowseSect
                 Call Me.cfgSectLibClick()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
     '修改钢筋
@@ -357,7 +357,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
     ''' <summary>

@@ -129,7 +129,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
         Exit Sub
     End Sub
@@ -246,11 +246,11 @@ Partial Public Class Frm_BrowseSect
                 Else
                     ' Style 16 shows a critical-error icon. Focus stays in the box so the value
                     ' can be corrected.
-                    MsgBox("数据输入错误，必须为数字", 16, "错误")
+                    MsgBox("数据输入错误，必须为数字", MsgBoxStyle.Critical, "错误")
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
         Exit Sub
     End Sub
@@ -321,7 +321,7 @@ Partial Public Class Frm_BrowseSect
             iSpanNo = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
             ' Style 68 is a Yes/No box with an information icon; answering No leaves the data
             ' unchanged.
-            If MsgBox("你确定需要删除该水平通长筋", 68, "提示") = MsgBoxResult.No Then
+            If MsgBox("你确定需要删除该水平通长筋", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示") = MsgBoxResult.No Then
                 Exit Sub
             End If
             '调整序号

@@ -460,7 +460,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 

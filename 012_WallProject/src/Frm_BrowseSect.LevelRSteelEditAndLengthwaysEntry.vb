@@ -73,7 +73,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 
@@ -413,7 +413,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 #End Region

@@ -250,7 +250,7 @@ Partial Public Class Frm_BrowseSect
                 cfgSectLibClick()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 
@@ -368,7 +368,7 @@ Partial Public Class Frm_BrowseSect
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 

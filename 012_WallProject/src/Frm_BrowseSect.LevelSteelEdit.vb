@@ -305,7 +305,7 @@ txtLevelCode1.KeyDown, txtLevelCode2.KeyDown, txtLevelCode3.KeyDown, txtLevelCod
                 cfgSectLibClick()
             End If
         Catch ex
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 
@@ -427,7 +427,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                 End If
             End If
         Catch ex
-            MsgBox(ex.Message, 16, "错误")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "错误")
         End Try
     End Sub
 

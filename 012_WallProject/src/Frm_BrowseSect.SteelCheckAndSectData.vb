@@ -90,7 +90,7 @@ Partial Public Class Frm_BrowseSect
             '依次检查每个数据是否有效.
             For Each sTemp In aryList
                 If sTemp.Length <= 0 Then
-                    MsgBox("输入钢筋数据格式错误", 16, "错误")
+                    MsgBox("输入钢筋数据格式错误", MsgBoxStyle.Critical, "错误")
                     Exit Function
                 End If
                 iNoData = InStr(sTemp, "-", CompareMethod.Text)
@@ -187,7 +187,7 @@ Partial Public Class Frm_BrowseSect
                 Do
                     If iPtrNext >= aryChar.GetLength(0) Then
                         '钢筋格式错误
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
 
                         blnSteelDataFormat = False
                         Exit Function
@@ -205,7 +205,7 @@ Partial Public Class Frm_BrowseSect
                         Next
                         If i = arySteelLevel.GetLength(0) Then
                             '钢筋等级无效
-                            MsgBox("你输入的钢筋等级不正确", 16, "错误")
+                            MsgBox("你输入的钢筋等级不正确", MsgBoxStyle.Critical, "错误")
 
                             blnSteelDataFormat = False
                             Exit Function
@@ -228,7 +228,7 @@ Partial Public Class Frm_BrowseSect
                 For i = iPtrNext To (aryChar.GetLength(0) - 1)
                     If (IsNumeric(aryChar(i))) = False And aryChar(i) <> "." Then
                         '格式错误
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         blnSteelDataFormat = False
                         Exit Function
                     End If
@@ -253,7 +253,7 @@ Partial Public Class Frm_BrowseSect
                 Next
                 If i = arySteelLevel.GetLength(0) Then
                     '钢筋等级无效
-                    MsgBox("你输入的钢筋等级不正确", 16, "错误")
+                    MsgBox("你输入的钢筋等级不正确", MsgBoxStyle.Critical, "错误")
                     blnSteelDataFormat = False
                     Exit Function
                 End If
@@ -280,7 +280,7 @@ Partial Public Class Frm_BrowseSect
                 ' diameter, because a "-" and a spacing must follow.
                 If (i >= aryChar.GetLength(0)) Or (ii = 0) Then
                     '格式错误
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     blnSteelDataFormat = False
                     Exit Function
                 End If
@@ -291,7 +291,7 @@ Partial Public Class Frm_BrowseSect
                 End If
                 If aryChar(i) <> "-" Then
                     '非法
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     blnSteelDataFormat = False
                     Exit Function
                 End If
@@ -318,14 +318,14 @@ Partial Public Class Frm_BrowseSect
                     '就必须是  /
                     If CStr(aryChar(i)) <> "/" Then
                         '格式错误
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         blnSteelDataFormat = False
                         Exit Function
                     End If
                 End If
                 If ii = 0 Then
                     '格式错误
-                    MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                    MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                     blnSteelDataFormat = False
                     Exit Function
                 End If
@@ -350,7 +350,7 @@ Partial Public Class Frm_BrowseSect
                     Next
                     If i < aryChar.GetLength(0) Then
                         '所有的字符于应该全部检测完毕。
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         blnSteelDataFormat = False
                         Exit Function
                     End If
@@ -359,12 +359,12 @@ Partial Public Class Frm_BrowseSect
                         ' The dense spacing must be strictly smaller than the non-dense one, so
                         ' "A8-200/100" and "A8-100/100" are rejected.
                         If CInt(sStepTwoIn) >= CInt(sStepThree) Then
-                            MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", 16, "错误")
+                            MsgBox("你输入的钢筋数据格式不正确，加密间距不能大于等于非加密间距", MsgBoxStyle.Critical, "错误")
                             blnSteelDataFormat = False
                             Exit Function
                         End If
                     Else
-                        MsgBox("你输入的钢筋数据格式不正确", 16, "错误")
+                        MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
                         blnSteelDataFormat = False
                         Exit Function
                     End If
@@ -393,10 +393,10 @@ Partial Public Class Frm_BrowseSect
                     Exit Function
                 End If
             Next i
-            MsgBox("你输入的钢筋直径不正确!", 16, "错误")
+            MsgBox("你输入的钢筋直径不正确!", MsgBoxStyle.Critical, "错误")
             blnCheckSteelDia = False
         Catch ex As Exception
-            MsgBox("你输入的钢筋直径不正确!", 16, "错误")
+            MsgBox("你输入的钢筋直径不正确!", MsgBoxStyle.Critical, "错误")
             blnCheckSteelDia = False
         End Try
     End Function
@@ -498,7 +498,7 @@ Partial Public Class Frm_BrowseSect
             CType(clsWallInfor.clsWallSpans(iCurRow), cls_WallSpan).clsLengwaysSteel.Count >= 1 Or _
             CType(clsWallInfor.clsWallSpans(iCurRow), cls_WallSpan).clsLengwaysSteelD.Count >= 1 Or _
             CType(clsWallInfor.clsWallSpans(iCurRow), cls_WallSpan).clsLengwaysSteelT.Count >= 1) Then
-                If MsgBox("你确定从新计算，并且覆盖当前数据？", 36, "提示") = MsgBoxResult.No Then
+                If MsgBox("你确定从新计算，并且覆盖当前数据？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "提示") = MsgBoxResult.No Then
                     Exit Sub
                 End If
             End If

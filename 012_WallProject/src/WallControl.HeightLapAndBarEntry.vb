@@ -56,12 +56,12 @@ Partial Public Class WallControl
                 Else
                     ' 48 shows the exclamation icon. The bad text stays in the box and nothing is
                     ' stored.
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
         Catch ex As Exception
-            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -103,12 +103,12 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
         Catch ex As Exception
-            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
@@ -147,11 +147,11 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
         Catch ex As Exception
-            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
 
@@ -197,7 +197,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
@@ -243,7 +243,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
@@ -288,7 +288,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
@@ -333,7 +333,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
         Catch ex As Exception
@@ -377,7 +377,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
@@ -418,7 +418,7 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
@@ -460,12 +460,12 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
 
         Catch ex As Exception
-            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -501,11 +501,11 @@ Partial Public Class WallControl
 
                     DrawWallPic()
                 Else
-                    MsgBox("数据输入错误", 48)
+                    MsgBox("数据输入错误", MsgBoxStyle.Exclamation)
                 End If
             End If
         Catch ex As Exception
-            MsgBox("数据输入错误" & vbCrLf & ex.Message, 48)
+            MsgBox("数据输入错误" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub

@@ -279,7 +279,7 @@ Partial Public Class WallControl
                 clsWallInfor.CopyWallSpan(CInt(fEditSpan.TextBox1.Text.Trim()), CInt(fEditSpan.TextBox2.Text.Trim()))
             Else
                 ' Style 16 shows the critical-error icon.
-                MsgBox("输入格式输入有误", 16, "错误")
+                MsgBox("输入格式输入有误", MsgBoxStyle.Critical, "错误")
             End If
             ' The picture is redrawn after OK even when the input was rejected.
             Call DrawWallPic()
@@ -297,7 +297,7 @@ Partial Public Class WallControl
                 byeChange = 1
                 clsWallInfor.DeleWallSpans(CInt(fEditSpan.TextBox1.Text.Trim()), CInt(fEditSpan.TextBox2.Text.Trim()))
             Else
-                MsgBox("输入格式输入有误", 16, "错误")
+                MsgBox("输入格式输入有误", MsgBoxStyle.Critical, "错误")
             End If
             Call DrawWallPic()
         End If

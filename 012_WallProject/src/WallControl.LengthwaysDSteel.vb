@@ -232,7 +232,7 @@ Partial Public Class WallControl
                     End Select
                 Else
                     ' 16 shows the message with the critical icon.
-                    MsgBox("数据输入错误，必须为数字", 16, "错误")
+                    MsgBox("数据输入错误，必须为数字", MsgBoxStyle.Critical, "错误")
                 End If
             End If
         Catch ex As Exception
@@ -324,7 +324,7 @@ Partial Public Class WallControl
         ctlTemp = sender
         Try
             ' 68 is YesNo (4) plus Information (64); only No cancels the deletion.
-            If MsgBox("你确定需要删除该洞口下端竖直筋", 68, "提示") = MsgBoxResult.No Then Exit Sub
+            If MsgBox("你确定需要删除该洞口下端竖直筋", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "提示") = MsgBoxResult.No Then Exit Sub
             If CurSelSpanID <= 0 Then
                 Dim kTmp As Object
                 ' DelLengthwaysSteelD looks spans up by iSpanNo, so this relies on each span being

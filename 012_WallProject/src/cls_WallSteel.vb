@@ -33,7 +33,7 @@ Public Class cls_WallSteel
     Public Function GetclsSteel(ByVal i As Int32) As cls_Steel
         ' Valid indexes run 0 to Count-1; anything else shows an error box and returns Nothing.
         If i + 1 > Me.Count Or i < 0 Then
-            MsgBox("超出数据索引范围", 16, "错误")
+            MsgBox("超出数据索引范围", MsgBoxStyle.Critical, "错误")
             GetclsSteel = Nothing
         Else
             GetclsSteel = ArrColumSteel(i)
