@@ -366,7 +366,7 @@ Public Class cls_CountPara
         For i = 0 To clsArrFa.Count - 1 Step 1
             fa = clsArrFa.Item(i)
             If fa.iGrade = CInt(iGrade) Then
-                Return CSng(fa.Fa)
+                Return fa.Fa
             End If
         Next i
         Return 0.16
@@ -381,7 +381,7 @@ Public Class cls_CountPara
         For i = 0 To clsArrFy.Count - 1 Step 1
             fy = clsArrFy.Item(i)
             If fy.iGrade = CInt(iGrade) Then
-                Return CSng(fy.Fy)
+                Return fy.Fy
             End If
         Next i
         Return 300
