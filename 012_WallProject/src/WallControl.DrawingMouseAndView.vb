@@ -215,8 +215,8 @@ Partial Public Class WallControl
     ''' </summary>
     Private Sub DrawWallPic(ByVal blnSetBar As Boolean)
         Dim dPos As cls_DrawPos = New cls_DrawPos
-        Dim sngX As Long = 100
-        Dim sngY As Long = 10
+        Dim lngTabX As Long = 100
+        Dim lngTabY As Long = 10
 
         Try
             Using gPlan As System.Drawing.Graphics = Me.picWallPlan.CreateGraphics
@@ -234,8 +234,8 @@ Partial Public Class WallControl
             If CurSelSpanID > 0 And clsWallInfor.clsWallSpans.Count >= CurSelSpanID Then
                 ' The tab is offset by the local 100 and 10 from the span rectangle. A span at
                 ' X=50, Y=20 puts the tab at Left=150, Top=30.
-                Me.ctlTabWall.Left = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.X + sngX)
-                Me.ctlTabWall.Top = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.Y + sngY)
+                Me.ctlTabWall.Left = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.X + lngTabX)
+                Me.ctlTabWall.Top = CInt(CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).RectSpan.Y + lngTabY)
             End If
         Catch ex As Exception
             Exit Sub
