@@ -10,15 +10,15 @@ Partial Public Class Frm_BrowseSect
     ''' 6.
     ''' </summary>
     Private Function GetSteelNewNo(ByRef arrList As Hashtable) As Integer '未直接用hashtable中的Count是因为担心是否有删除事件会产生Count的误区
-        Dim sections As cls_SteelType
+        Dim clsSteelType As cls_SteelType
         Dim sKey As Object
 
         Dim max As Integer = 0
 
         For Each sKey In arrList.Keys
-            sections = arrList(sKey)
-            If max = -10 Or max < sections.iNo Then
-                max = sections.iNo
+            clsSteelType = arrList(sKey)
+            If max = -10 Or max < clsSteelType.iNo Then
+                max = clsSteelType.iNo
             End If
         Next
         Return max + 1
@@ -85,7 +85,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
 
     '各排腰筋
     Private Sub SetLevelSteel(ByVal iSpanNo As Integer, ByVal iNo As Integer, ByVal sCode As String)
-        Dim sections As cls_SteelType
+        Dim clsSteelType As cls_SteelType
         Dim i As Integer
         Dim lngBound As Long = 0
         Dim iHookNum, iGrade, iDis As Integer
@@ -95,7 +95,7 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
         ' If the bound text cannot be converted, the exception is passed on before Add runs, so
         ' nothing is stored for this row.
         Try
-            sections = New cls_SteelType
+            clsSteelType = New cls_SteelType
             Select Case iNo
                 Case 1
                     GetSteelGsDjZjDis(txtLevelSteel1.Text.Trim, iHookNum, iGrade, sngDiameter, iDis)
@@ -165,25 +165,25 @@ ByRef Zj As Single, ByRef Dis As Integer) As Boolean
             ' The entry is stored under a fresh number from GetSteelNewNo, not under iNo. The
             ' handlers for the bar, length and bound fields look entries up by the row's Tag, so
             ' they only find this entry when the two numbers are equal.
-            sections.iNo = GetSteelNewNo(CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel)
-            sections.sSteelCode = sCode
+            clsSteelType.iNo = GetSteelNewNo(CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel)
+            clsSteelType.sSteelCode = sCode
             ' The parse result is not checked. Any value left at zero or less falls back to 1 bar,
             ' grade 1 and diameter 18, the same defaults the code-field handler passes to the
             ' drawing control.
-            sections.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
-            sections.iGrade = IIf(iGrade <= 0, 1, iGrade)
-            sections.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
-            sections.iSteelDis = iDis
-            sections.iBoundType = 3
-            sections.lngBound = lngBound
+            clsSteelType.iHookNum = IIf(iHookNum <= 0, 1, iHookNum)
+            clsSteelType.iGrade = IIf(iGrade <= 0, 1, iGrade)
+            clsSteelType.sngDiameter = IIf(sngDiameter <= 0, 18, sngDiameter)
+            clsSteelType.iSteelDis = iDis
+            clsSteelType.iBoundType = 3
+            clsSteelType.lngBound = lngBound
 
-            If CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Contains(sections.iNo) = True Then
-                CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Remove(sections.iNo)
+            If CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Contains(clsSteelType.iNo) = True Then
+                CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Remove(clsSteelType.iNo)
             End If
 
-            CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Add(sections.iNo, sections)
+            CType(clsWallInfor.clsWallSpans(iSpanNo), cls_WallSpan).clsLevelSteel.Add(clsSteelType.iNo, clsSteelType)
 
-            sections = Nothing
+            clsSteelType = Nothing
         Catch ex
             Throw
         End Try
@@ -315,7 +315,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
         Dim txtCom As TextBox
         Dim ex As Exception
         Dim iOldIndex As Integer
-        Dim sections, sec As cls_SteelType
+        Dim clsSteelType, sec As cls_SteelType
         Dim wallspans As cls_WallSpan
         Dim iNextTag, iNo, iHookNum, iGrade, iDis As Integer
         Dim sngDiameter As Single
@@ -335,11 +335,11 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                     ' Only an existing entry keyed by the row's Tag is updated. This handler never
                     ' creates one.
                     If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                        sections = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
-                        sections.iHookNum = iHookNum
-                        sections.iGrade = iGrade
-                        sections.iSteelDis = iDis
-                        sections.sngDiameter = sngDiameter
+                        clsSteelType = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+                        clsSteelType.iHookNum = iHookNum
+                        clsSteelType.iGrade = iGrade
+                        clsSteelType.iSteelDis = iDis
+                        clsSteelType.sngDiameter = sngDiameter
                     End If
                 End If
                 Select Case txtCom.Tag
@@ -371,7 +371,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
         Dim txtCom As TextBox
         Dim ex As Exception
         Dim iOldIndex As Integer
-        Dim sections, sec As cls_SteelType
+        Dim clsSteelType, sec As cls_SteelType
         Dim wallspans As cls_WallSpan
         Dim iNextTag, iNo As Integer
         Dim lngBound As Single
@@ -397,8 +397,8 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
                         lngBound = CLng(sTmp)
                     End If
                     If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                        sections = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
-                        sections.lngBound = lngBound
+                        clsSteelType = CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+                        clsSteelType.lngBound = lngBound
                     End If
                     Select Case txtCom.Tag
                         Case 1
@@ -440,7 +440,7 @@ ctlLevel3.LDataEditEnd, ctlLevel2.LDataEditEnd, ctlLevel1.LDataEditEnd
         Dim txtCom As SteelProject.SteelControl
         Dim ex As Exception
         Dim iOldIndex As Integer
-        Dim sections, sect As cls_SteelType
+        Dim clsSteelType, sect As cls_SteelType
         Dim wallspans As cls_WallSpan
         Dim iNextTag, iNo As Integer
         Dim lngBound As Single
