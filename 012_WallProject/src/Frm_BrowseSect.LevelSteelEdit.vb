@@ -437,7 +437,7 @@ txtLevelSteel4.KeyDown, txtLevelSteel5.KeyDown, txtLevelSteel6.KeyDown, txtLevel
     ''' </summary>
     Private Sub ctlSteelLevel_LDataEditEnd(ByVal Sender As Object) Handles ctlLevel9.LDataEditEnd, ctlLevel8.LDataEditEnd, ctlLevel7.LDataEditEnd, ctlLevel6.LDataEditEnd, ctlLevel5.LDataEditEnd, ctlLevel4.LDataEditEnd, _
 ctlLevel3.LDataEditEnd, ctlLevel2.LDataEditEnd, ctlLevel1.LDataEditEnd
-        Dim txtCom As SteelProject.SteelControl
+        Dim ctlSteel As SteelProject.SteelControl
         Dim ex As Exception
         Dim iOldIndex As Integer
         Dim clsSteelType, sect As cls_SteelType
@@ -450,27 +450,27 @@ ctlLevel3.LDataEditEnd, ctlLevel2.LDataEditEnd, ctlLevel1.LDataEditEnd
         Try
             iOldIndex = Val(cfgSectLib.Rows(cfgSectLib.Row).UserData)
             beChange = 1
-            txtCom = CType(Sender, SteelProject.SteelControl)
+            ctlSteel = CType(Sender, SteelProject.SteelControl)
             ' With no entry stored under the control's Tag, the lengths are not kept, and only the
             ' focus move happens.
-            If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(txtCom.Tag)) = True Then
-                With CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(txtCom.Tag))
+            If CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel.Contains(CInt(ctlSteel.Tag)) = True Then
+                With CType(clsWallInfor.clsWallSpans(iOldIndex), cls_WallSpan).clsLevelSteel(CInt(ctlSteel.Tag))
 
-                    .lLs("L1") = txtCom.CSteel.lLs("L1")
-                    .lLs("L2") = txtCom.CSteel.lLs("L2")
-                    .lLs("L3") = txtCom.CSteel.lLs("L3")
-                    .lLs("L4") = txtCom.CSteel.lLs("L4")
-                    .lLs("L5") = txtCom.CSteel.lLs("L5")
-                    .lLs("L6") = txtCom.CSteel.lLs("L6")
-                    .lLs("L7") = txtCom.CSteel.lLs("L7")
-                    .lLs("L8") = txtCom.CSteel.lLs("L8")
-                    .lLs("L9") = txtCom.CSteel.lLs("L9")
+                    .lLs("L1") = ctlSteel.CSteel.lLs("L1")
+                    .lLs("L2") = ctlSteel.CSteel.lLs("L2")
+                    .lLs("L3") = ctlSteel.CSteel.lLs("L3")
+                    .lLs("L4") = ctlSteel.CSteel.lLs("L4")
+                    .lLs("L5") = ctlSteel.CSteel.lLs("L5")
+                    .lLs("L6") = ctlSteel.CSteel.lLs("L6")
+                    .lLs("L7") = ctlSteel.CSteel.lLs("L7")
+                    .lLs("L8") = ctlSteel.CSteel.lLs("L8")
+                    .lLs("L9") = ctlSteel.CSteel.lLs("L9")
 
                 End With
 
             End If
 
-            Select Case txtCom.Tag
+            Select Case ctlSteel.Tag
                 Case 1
                     txtLevelSteel1.Focus()
                 Case 2
