@@ -14,85 +14,86 @@ Partial Public Class Frm_BrowseSect
 
 #Region "水平通长筋设置"
     ''' <summary>
-    ''' Builds a new bar for slot iNo of span iSpanNo from that slot's specification and spacing
-    ''' boxes, and stores it in the span's horizontal through-bar collection. Any exception, such as
-    ''' a spacing box holding non-integer text, is passed on to the caller and nothing is stored.
+    ''' Builds a new bar for slot iNo of span iSpanNo from that slot's specification and bound
+    ''' boxes, and stores it in the span's clsLengwaysSteelD (vertical bars below the opening). Any
+    ''' exception, such as a bound box holding text that is not a number, is passed on to the
+    ''' caller and nothing is stored.
     ''' </summary>
     Private Sub SetLengthwaysDSteel(ByVal iSpanNo As Integer, ByVal iNo As Integer, ByVal sCode As String)
         Try
             Dim L1 As cls_SteelType = New cls_SteelType()
 
-            Dim iNumber As Integer, iGrade As Integer, iHookNum As Integer
-            Dim iDis As Long = 0, sngDia As Single
+            Dim iSteelDis As Integer, iGrade As Integer, iHookNum As Integer
+            Dim lngBound As Long = 0, sngDia As Single
 
             ' iNo only chooses which pair of boxes is read. Values outside 1 to 9 match no case,
-            ' and the bar is stored with default hook, grade and diameter and a spacing of 0.
+            ' and the bar is stored with default hook, grade and diameter and a spacing and bound of 0.
             Select Case iNo
                 Case 1
                     ' The Boolean result is ignored. If parsing fails, any hook, grade or diameter
                     ' left at zero or below falls back to the defaults further down.
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD1.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
-                    ' A blank spacing box means spacing 0, not an error.
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD1.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
+                    ' A blank bound box means bound 0, not an error.
                     If Me.txtLengthwaysBoundD1.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD1.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD1.Text.Trim)
                     End If
                 Case 2
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD2.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD2.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD2.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD2.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD2.Text.Trim)
                     End If
                 Case 3
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD3.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD3.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD3.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD3.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD3.Text.Trim)
                     End If
                 Case 4
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD4.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD4.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD4.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD4.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD4.Text.Trim)
                     End If
                 Case 5
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD5.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD5.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD5.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD5.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD5.Text.Trim)
                     End If
                 Case 6
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD6.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD6.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD6.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD6.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD6.Text.Trim)
                     End If
                 Case 7
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD7.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD7.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD7.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD7.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD7.Text.Trim)
                     End If
                 Case 8
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD8.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD8.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD8.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD8.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD8.Text.Trim)
                     End If
                 Case 9
-                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD9.Text.Trim, iHookNum, iGrade, sngDia, iNumber)
+                    Call GetSteelGsDjZjDis(Me.txtLengthwaysSteelD9.Text.Trim, iHookNum, iGrade, sngDia, iSteelDis)
                     If Me.txtLengthwaysBoundD9.Text.Trim.Length <= 0 Then
-                        iDis = 0
+                        lngBound = 0
                     Else
-                        iDis = CLng(txtLengthwaysBoundD9.Text.Trim)
+                        lngBound = CLng(txtLengthwaysBoundD9.Text.Trim)
                     End If
             End Select
             ' The collection key comes from GetSteelNewNo on the span's existing bars, not from
@@ -108,10 +109,10 @@ Partial Public Class Frm_BrowseSect
             L1.sngDiameter = IIf(sngDia <= 0, 18, sngDia)
 
 
-            ' Every horizontal through-bar stored here uses bound type 2.
-            L1.iSteelDis = iNumber
+            ' Every bar stored here uses bound type 2.
+            L1.iSteelDis = iSteelDis
             L1.iBoundType = 2
-            L1.lngBound = iDis
+            L1.lngBound = lngBound
             ' Removing before adding keeps one entry per key, so Add does not fail on a duplicate
             ' key.
             If (clsWallInfor.clsWallSpans.Item(iSpanNo).clsLengwaysSteelD.Contains(L1.iNo) = True) Then
