@@ -387,8 +387,8 @@ Public Class cls_CountPara
         Return 300
     End Function
     ''' <summary>
-    ''' For iDir, returns the text before the last backslash, e.g. "C:\App\Wall.exe" gives "C:\App".
-    ''' For iFile, returns the name after it without the extension, "Wall". A path with no backslash
+    ''' For iDir, returns the text before the last "\" or "/", e.g. "C:\App\Wall.exe" gives "C:\App".
+    ''' For iFile, returns the name after it without the extension, "Wall". A path with neither
     ''' gives "".
     ''' </summary>
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String

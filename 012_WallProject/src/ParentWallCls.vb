@@ -512,7 +512,7 @@ Public Class cls_SectLib
     End Sub
     ''' <summary>
     ''' For "C:\App\Wall.exe", iDir gives "C:\App" and iFile gives "Wall". A path without a
-    ''' backslash gives "".
+    ''' "\" or "/" gives "".
     ''' </summary>
     Public Function GetDirOrFile(ByVal sDirFile As String, ByVal iType As DirOrFile) As String
         Dim i, iStart, iEnd As Integer

@@ -40,8 +40,8 @@ Partial Public Class WallControl
                             If CType(clsWallInfor.clsWallSpans(i), cls_WallSpan).clsHollow.Contains(2) Then
                                 CType(CType(clsWallInfor.clsWallSpans(i), cls_WallSpan).clsHollow(2), cls_Hollow).lngHeigth = sNewData
                             Else
-                                ' Where a span has no opening 2 yet, one is created from the
-                                ' opening-1 boxes instead of taking the typed value.
+                                ' Where a span has no opening 2 yet, AddWallHollow creates one from the
+                                ' opening-2 boxes, this one included.
                                 AddWallHollow(i, 2)
                             End If
                         Next
