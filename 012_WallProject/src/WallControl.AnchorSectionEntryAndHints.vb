@@ -125,7 +125,7 @@ Partial Public Class WallControl
                         ' For the whole wall the base value goes to span 1 only, and only when its
                         ' iDownNodeType is 5. Otherwise nothing is stored, though byeChange is
                         ' still set and the wall redrawn.
-                        If clsWallInfor.clsWallSpans(1).iDownNodeType = 5 Then
+                        If clsWallInfor.clsWallSpans(1).iDownNodeType = e_NodeType.Basement Then
                             clsWallInfor.clsWallSpans(1).sDownBaseAnchorLen = BaseAnchorLen
                         End If
                     Else
@@ -164,7 +164,7 @@ Partial Public Class WallControl
                     If CurSelSpanID <= 0 Then
                         ' This mirrors the base case: the top value goes to the last span, index
                         ' cls_ParentWall.iSpanNos, and only when its iTopNodeType is 4.
-                        If clsWallInfor.clsWallSpans(cls_ParentWall.iSpanNos).iTopNodeType = 4 Then
+                        If clsWallInfor.clsWallSpans(cls_ParentWall.iSpanNos).iTopNodeType = e_NodeType.HeChi Then
                             clsWallInfor.clsWallSpans(cls_ParentWall.iSpanNos).sTopNodeAnchorLen = TopAnchorLen
                         End If
                     Else

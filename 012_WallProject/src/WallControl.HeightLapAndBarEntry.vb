@@ -85,7 +85,7 @@ Partial Public Class WallControl
                             ' In all-spans mode each span's bottom thickness follows the top
                             ' thickness. The exception is span 1 with iDownNodeType 5, which keeps
                             ' the value set through txtDownBoardDeep.
-                            If i = 1 And clsWallInfor.clsWallSpans(i).iDownNodeType = 5 Then
+                            If i = 1 And clsWallInfor.clsWallSpans(i).iDownNodeType = e_NodeType.Basement Then
                             Else
                                 clsWallInfor.clsWallSpans(i).lDownBoardH = strNewValue
                             End If
@@ -131,7 +131,7 @@ Partial Public Class WallControl
                         ' In all-spans mode the bottom thickness is stored only on span 1, and
                         ' only when its iDownNodeType is 5. Otherwise the entry is still accepted,
                         ' marked changed and redrawn, but nothing is stored.
-                        If clsWallInfor.clsWallSpans(1).iDownNodeType = 5 Then
+                        If clsWallInfor.clsWallSpans(1).iDownNodeType = e_NodeType.Basement Then
                             clsWallInfor.clsWallSpans(1).lDownBoardH = strNewValue
                         End If
                     Else

@@ -175,11 +175,11 @@ Partial Public Class WallControl
                 CurEditType = CurSelEditType.DownDaJieDis
             Case CurSelEditType.DownDaJieDis
                 '下大角度脚节点
-                If CurEditSpanID = 1 And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iDownNodeType = 5 Then
+                If CurEditSpanID = 1 And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iDownNodeType = e_NodeType.Basement Then
                     '由下大角脚间距跳转到下边界高度
                     CurEditType = CurSelEditType.DownBoardDeep
                     '上大角度脚节点()
-                ElseIf CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(CurEditSpanID), cls_WallSpan).iTopNodeType = 4 Then
+                ElseIf CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(CurEditSpanID), cls_WallSpan).iTopNodeType = e_NodeType.HeChi Then
                     '由下大角脚间距跳转到上边界高度
                     CurEditType = CurSelEditType.TopAnchorLen
                 Else
@@ -187,10 +187,10 @@ Partial Public Class WallControl
                 End If
                 '下大角度脚支座编辑
             Case CurSelEditType.DownBoardDeep
-                If CurEditSpanID = 1 And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iDownNodeType = 5 Then
+                If CurEditSpanID = 1 And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iDownNodeType = e_NodeType.Basement Then
                     '由下大角脚间距跳转到下大脚长度
                     CurEditType = CurSelEditType.DownAnchorLen
-                ElseIf CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iTopNodeType = 4 Then
+                ElseIf CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iTopNodeType = e_NodeType.HeChi Then
                     '由下边界高度跳转到上边界高度
                     CurEditType = CurSelEditType.TopAnchorLen
                 Else
@@ -199,7 +199,7 @@ Partial Public Class WallControl
                 '下大角度脚节点支座
             Case CurSelEditType.DownAnchorLen
                 '上大角度脚节点()
-                If CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iTopNodeType = 4 Then
+                If CurEditSpanID = iSpanNos And CType(clsWallInfor.clsWallSpans(1), cls_WallSpan).iTopNodeType = e_NodeType.HeChi Then
                     '由上大脚锚固长度跳转到下大角脚延伸长度度
                     CurEditType = CurSelEditType.TopAnchorLen
                 Else
