@@ -116,7 +116,7 @@ Partial Public Class ColumControl
     '校核CSteel中所有的线是否与控制的单元一致
     Private Sub HkSteelControl1_LDataEditEnd(ByVal sender As Object) Handles HkSteelControl1.LDataEditEnd
 
-        Dim KeyCTexts As Object, KeySpan As Object, Key As Integer
+        Dim LKey As Object, KeySpan As Object, Key As Integer
         If Me.CurShowHookID1 >= 0 Then
 
             byeChange = 1
@@ -124,10 +124,10 @@ Partial Public Class ColumControl
 
                 ' Only line values whose key already exists in the stored stirrup are copied. Keys
                 ' new to the control are ignored.
-                For Each KeyCTexts In HkSteelControl1.CSteel.lLs.Keys
+                For Each LKey In HkSteelControl1.CSteel.lLs.Keys
 
-                    If DirectCast(CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook(CurShowHookID1), cls_Steel).lLs.Contains(CStr(KeyCTexts)) Then
-                        DirectCast(CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook(CurShowHookID1), cls_Steel).lLs.Item(CStr(KeyCTexts)) = HkSteelControl1.CSteel.lLs.Item(CStr(KeyCTexts))
+                    If DirectCast(CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook(CurShowHookID1), cls_Steel).lLs.Contains(CStr(LKey)) Then
+                        DirectCast(CType(clsColumInfor.clsColumSpans(CurSelSpanID), cls_ColumSpan).clsHook(CurShowHookID1), cls_Steel).lLs.Item(CStr(LKey)) = HkSteelControl1.CSteel.lLs.Item(CStr(LKey))
                     End If
 
                 Next
@@ -141,9 +141,9 @@ Partial Public Class ColumControl
 
                             '更新ArrLs中的值
 
-                            For Each KeyCTexts In HkSteelControl1.CSteel.lLs.Keys
-                                If DirectCast(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key), cls_Steel).lLs.Contains(CStr(KeyCTexts)) Then
-                                    DirectCast(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key), cls_Steel).lLs.Item(CStr(KeyCTexts)) = HkSteelControl1.CSteel.lLs.Item(CStr(KeyCTexts))
+                            For Each LKey In HkSteelControl1.CSteel.lLs.Keys
+                                If DirectCast(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key), cls_Steel).lLs.Contains(CStr(LKey)) Then
+                                    DirectCast(CType(clsColumInfor.clsColumSpans(KeySpan), cls_ColumSpan).clsHook(Key), cls_Steel).lLs.Item(CStr(LKey)) = HkSteelControl1.CSteel.lLs.Item(CStr(LKey))
                                 End If
                             Next
 

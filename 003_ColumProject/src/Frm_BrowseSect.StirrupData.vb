@@ -256,14 +256,14 @@ Partial Public Class Frm_BrowseSect
     ''' without them fails only at run time.
     ''' </summary>
     Private Sub SetHKSteelControlData(ByRef txtBox As TextBox, ByRef HkControl As Object, ByVal Hook As cls_SteelHookType, ByVal iSpanNo As Integer)
-        Dim RetID As Object
+        Dim LKey As Object
 
         HkControl.CSteel.SetSteelInfoData(Hook.sSteelCode, 2, Hook.iHookNum, Hook.iGrade, Hook.sngDiameter)
 
         ' Lengths are copied key by key, so keys the control has but the hook lacks keep their
         ' earlier values. InitHKSteelContorl does not clear lLs.
-        For Each RetID In Hook.lLs.Keys
-            HkControl.CSteel.lLs(RetID) = Hook.lLs.Item(RetID)
+        For Each LKey In Hook.lLs.Keys
+            HkControl.CSteel.lLs(LKey) = Hook.lLs.Item(LKey)
         Next
 
         ' Whether only the first spacing is shown comes from the span's blnHookAllJM flag, not
