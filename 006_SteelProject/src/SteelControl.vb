@@ -111,7 +111,7 @@ Public Class SteelControl
         Dim iLine As Integer
         If Not CSteel.bytDrawPicType = 2 Then Exit Sub
 
-        If e.KeyChar = Chr(13) Then '回车键
+        If e.KeyChar = ControlChars.Cr Then '回车键
             ' On Enter, a non-zero result moves editing to segment iLine, and the event reports
             ' iLine - 1 as the previous segment. Zero means editing ends.
             iLine = CSteel.FindClickL(SetLTxt)

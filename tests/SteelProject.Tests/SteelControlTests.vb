@@ -101,14 +101,14 @@ Public Class SteelControlTests
         Dim box As TextBox = ctl.Controls.OfType(Of TextBox).Single
         ctl.GetLEditFocus(1)
         box.Text = "7000"
-        CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
         Assert.Equal("7000", CStr(ctl.CSteel.lLs("L1")))
         Assert.Equal("2000", box.Text)
         box.Text = "2x0"
-        Assert.True(ShowsMessage(Sub() CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))))
+        Assert.True(ShowsMessage(Sub() CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))))
         Assert.Equal("2000", CStr(ctl.CSteel.lLs("L2")))
         box.Text = "250"
-        CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        CallProtected(box, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
         Assert.Equal({"start 1>2", "start 1>2", "end"}, events.ToArray)
         Assert.Equal(7250, ctl.lActLength)
         f.Dispose()
