@@ -163,8 +163,8 @@ Partial Public Class BeamClass
                     If BeamSpanClass.blnAXBSpan And BeamSpanClass.blnZXBSpan Then
                         '满通长筋 梁顶筋 1 跨内段+1跨 悬臂长度 + n跨悬臂段长度
                         L1 = GetSpanLength(1, False, BeamSpans, False)
-                        L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lLBDuanDianLenght
-                        L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lRBDuanDianLenght
+                        L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lRBDuanDianLenght
+                        L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lLBDuanDianLenght
                         objSteel.lLs("L1") = L1
                         objSteel.sSteelCode = "0001"
                     End If
@@ -244,7 +244,7 @@ Partial Public Class BeamClass
                             ' compared with L4.
                             If L4 >= L6 Then
                                 L1 = GetSpanLength(1, False, BeamSpans, True) - byeComBaoHuCengDeep
-                                L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lLBDuanDianLenght
+                                L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lRBDuanDianLenght
                                 L2 = GetDaJieLen(sComWanGouLeng, iSteelDj, iSngDiameter)
                                 If L2 < L4 - (L6 - byeComBaoHuCengDeep) Then L2 = L4 - (L6 - byeComBaoHuCengDeep)
                                 objSteel.lLs("L1") = L1
@@ -252,7 +252,7 @@ Partial Public Class BeamClass
                                 objSteel.sSteelCode = "1003.3"
                             Else
                                 L1 = GetSpanLength(1, False, BeamSpans, True)
-                                L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lLBDuanDianLenght
+                                L1 = L1 + CType(clsBeamSpans(1), BeamSpanClass).lRBDuanDianLenght
                                 If L4 >= 0.5 * L6 + 5 * iSngDiameter Then
                                     L1 = L1 - (L6 - L4)
                                 Else
@@ -268,7 +268,7 @@ Partial Public Class BeamClass
                             ' compared with L4.
                             If L4 >= L5 Then
                                 L1 = GetSpanLength(1, True, BeamSpans, False) - byeComBaoHuCengDeep
-                                L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lRBDuanDianLenght
+                                L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lLBDuanDianLenght
                                 L2 = GetDaJieLen(sComWanGouLeng, iSteelDj, iSngDiameter)
                                 If L2 < L4 - (L5 - byeComBaoHuCengDeep) Then L2 = L4 - (L5 - byeComBaoHuCengDeep)
                                 objSteel.lLs("L1") = L1
@@ -276,7 +276,7 @@ Partial Public Class BeamClass
                                 objSteel.sSteelCode = "1003.2"
                             Else
                                 L1 = GetSpanLength(1, True, BeamSpans, False)
-                                L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lRBDuanDianLenght
+                                L1 = L1 + CType(clsBeamSpans(BeamSpans), BeamSpanClass).lLBDuanDianLenght
                                 If L4 >= 0.5 * L5 + 5 * iSngDiameter Then
                                     L1 = L1 - (L5 - L4)
                                 Else

@@ -294,4 +294,16 @@ Public Class BeamControlTests
         Span(1).sMBFullSteel = "" : Span(3).sMBFullSteel = "2B16"
         Assert.Equal(13220, CInt(Counted("梁腰筋", "0001", 16).lLs("L1")))
     End Sub
+
+    <Fact>
+    Public Sub TopSecondRowBarRunsIntoACantileverAsFarAsItsDrawnCutOff()
+        ' A left cantilever whose drawn second-row cut-off is set to 2000: 19600 from its support
+        ' to the outer face of the last support, less a cover, plus that 2000.
+        Beam.clsBeamInfor.AddLeftXBSpan()
+        Span(1).lRBDuanDianLenght = 2000
+        Assert.Equal(21575, CInt(Counted("梁顶筋", "1003.3", 20).lLs("L1")))
+        ' A right cantilever as well: its own cut-off, 3/4 of 6000, is added at that end.
+        Beam.clsBeamInfor.AddRightXBSpan()
+        Assert.Equal(26100, CInt(Counted("梁顶筋", "0001", 20).lLs("L1")))
+    End Sub
 End Class
