@@ -249,8 +249,8 @@ Public Class BeamSpanClass
                     blnAXBSpan = True
                     LLWidth = 0
                     LRWidth = 0
-                    sLTopSteel = ""
-                    sLBotSteel = ""
+                    LTopSteel = ""
+                    LBotSteel = ""
                     lLTDuanDianLenght = 0
                     lLBDuanDianLenght = 0
                     iHookAddNum = 0
@@ -259,8 +259,8 @@ Public Class BeamSpanClass
                     blnZXBSpan = True
                     RLWidth = 0
                     RRWidth = 0
-                    sRTopSteel = ""
-                    sRBotSteel = ""
+                    RTopSteel = ""
+                    RBotSteel = ""
                     lRTDuanDianLenght = 0
                     lRBDuanDianLenght = 0
                     iHookAddNum = 0
@@ -268,7 +268,7 @@ Public Class BeamSpanClass
                 If iSpanID = iSpanIDs And iSpanIDs = 1 Then
                     blnZXBSpan = False
                 End If
-                sJiaLiSteel = ""
+                JiaLiSteel = ""
                 sMYaoLaSteel = ""
                 sBTFullSteel = ""
                 sBBFullSteel = ""

@@ -306,4 +306,18 @@ Public Class BeamControlTests
         Beam.clsBeamInfor.AddRightXBSpan()
         Assert.Equal(26100, CInt(Counted("梁顶筋", "0001", 20).lLs("L1")))
     End Sub
+
+    <Fact>
+    Public Sub ANewCantileverKeepsNoBarsOfTheSupportItLacks()
+        ' The span label panel of each new cantilever: no support bars at its free end and no
+        ' erection bars.
+        Beam.clsBeamInfor.AddLeftXBSpan()
+        Beam.clsBeamInfor.AddRightXBSpan()
+        Beam.blnShowSpanLab = True
+        Dim shown = Function() {CType(Member("txtTFuJin"), TextBox).Text, CType(Member("txtBFuJin"), TextBox).Text, CType(Member("txtJiaLi"), TextBox).Text}
+        Run("SetSpanDataToGBox", 1)
+        Assert.Equal({"/2B18", "/2B18", ""}, shown())
+        Run("SetSpanDataToGBox", 5)
+        Assert.Equal({"2B18", "2B18", ""}, shown())
+    End Sub
 End Class
