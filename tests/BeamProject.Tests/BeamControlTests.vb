@@ -296,6 +296,19 @@ Public Class BeamControlTests
     End Sub
 
     <Fact>
+    Public Sub TransferBeamSideBarsReachIntoTheSupportAtTheirOnlySupportedEnd()
+        ' 框支梁 with a left cantilever: 25200 from the cantilever's free end to the inner face of
+        ' the last support, plus that support's 400 less a cover, less two covers.
+        Beam.clsBeamInfor.AddLeftXBSpan()
+        For i As Integer = 1 To 4 : Span(i).sMTFullSteel = "2B16" : Next
+        Dim sOld As String = ParentBeamClass.sClass
+        ParentBeamClass.sClass = "框支梁"
+        Dim bar As SteelClass = Counted("梁腰筋", "2001", 16)
+        ParentBeamClass.sClass = sOld
+        Assert.Equal(25525, CInt(bar.lLs("L1")))
+    End Sub
+
+    <Fact>
     Public Sub TopSecondRowBarRunsIntoACantileverAsFarAsItsDrawnCutOff()
         ' A left cantilever whose drawn second-row cut-off is set to 2000: 19600 from its support
         ' to the outer face of the last support, less a cover, plus that 2000.
