@@ -42,6 +42,15 @@ Public Class ColumControlTests
             ctl.Reduce()
         Next
         Assert.Equal(lLen, Span(ctl, 1).lDrawSpanLen)
+        ' from 0.3 on, in move mode, the wheel shrinks the picture down to a tenth of its size, not to nothing
+        For i As Integer = 1 To 7
+            ctl.Reduce()
+        Next
+        Field(ctl, "ConMenMovePic").PerformClick()
+        For i As Integer = 1 To 5
+            GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Field(ctl, "PromptLabel"), New Object() {New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)})
+        Next
+        Assert.InRange(Span(ctl, 1).lDrawSpanLen, lLen \ 10 - 1, lLen \ 10 + 1)
     End Sub
 
     <Fact>
