@@ -182,6 +182,19 @@ Public Class WallTests
         Assert.Equal(0, Span(2).clsLevelSteel.Count)
     End Sub
 
+    'For all storeys, a spec typed in an empty row changes none of the bars shown in the other rows.
+    <Fact> Public Sub SpecInAnEmptyRowForAllStoreysChangesNoBar()
+        For i As Integer = 1 To 3
+            Span(i).clsLevelSteel.Add(1, New cls_SteelType With {.iNo = 1, .sSteelCode = "2001", .iHookNum = 2, .iGrade = 2, .sngDiameter = 12, .iSteelDis = 200})
+        Next
+        wall.SetSpanDataToDlg(0)
+        Enter("txtSteelLevel2", "2B10-150")
+        For i As Integer = 1 To 3
+            Assert.Equal(12, Span(i).clsLevelSteel(1).sngDiameter)
+            Assert.Equal(200, Span(i).clsLevelSteel(1).iSteelDis)
+        Next
+    End Sub
+
     'Scrolled one bar down, row 1 shows bar 2: its L values and its deletion go to bar 2.
     <Fact> Public Sub BarRowsFollowTheScrollBar()
         For i As Integer = 1 To 3
