@@ -607,7 +607,7 @@ Public Class SectEditType
             iCount = 0
             If sSteelData.Length <= 0 Then
                 MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "错误")
-                Return True
+                Return False
             End If
             ch = sSteelData.ToCharArray()
             If IsNumeric(ch(iIndex)) = True Then

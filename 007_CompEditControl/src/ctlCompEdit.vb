@@ -828,7 +828,7 @@ Partial Public Class ctlCompEdit
             iNowPostion = 0 '定位当前游标
             If sSteelData.Length <= 0 Then
                 MsgBox("你输入的钢筋数据格式不正确", MsgBoxStyle.Critical, "错误")
-                Return True
+                Return False
             End If
 
             Dim chrSteelData() As Char = sSteelData.ToCharArray '将传入的字符串变成字符数组

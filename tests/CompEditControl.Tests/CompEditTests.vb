@@ -117,6 +117,20 @@ Public Class CompEditTests
         Assert.Equal("8C12-150/200+4A6.5", Dy("ZJ").sDebugText)
     End Sub
 
+    'An empty bar spec, alone or after a "+", gets its message and is refused; a blank one is refused and kept as typed.
+    <Fact> Public Sub SteelSpecChecks_RefuseEmptySpecs()
+        For i As Integer = 1 To 3
+            Answer(Sub(f) f.DialogResult = DialogResult.OK)
+        Next
+        Assert.False(ctl.blnSteelDataFormat(""))
+        Assert.False(New SectEditType().blnSteelDataFormat(" "))
+        Assert.False(ctl.SectEditTypeB.blnCheckSteelData("A10-100/200+"))
+        Assert.Equal(0, answers.Count)
+        Dim sBlank As String = " "
+        Assert.False(ctl.SectEditTypeB.blnCheckSteelData(sBlank))
+        Assert.Equal(" ", sBlank)
+    End Sub
+
     <Fact> Public Sub DataGroups_SaveGetAndDeleteAreKeptInTheFile()
         Dim sFile As String = Load()
         Dim menu As Menu.MenuItemCollection = ctl.ContextMenu.MenuItems
