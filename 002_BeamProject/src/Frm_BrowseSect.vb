@@ -111,6 +111,7 @@ Public Class Frm_BrowseSect
             Using fs As IO.FileStream = IO.File.OpenRead(sCompPath)
                 fs.Seek(0, IO.SeekOrigin.Begin)
                 Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                bf.Binder = New SteelProject.CLibBinder
                 FileLib = CType(bf.Deserialize(fs), ArrayList)
             End Using
             ClassGraphics.ClassGraphics.CShared.NormalElements.Clear()

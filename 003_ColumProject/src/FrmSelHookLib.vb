@@ -218,6 +218,7 @@ Partial Public Class FrmSelHookLib
                 fs.Seek(0, SeekOrigin.Begin)
 
                 Dim bf As BinaryFormatter = New BinaryFormatter
+                bf.Binder = New SteelProject.CLibBinder
                 arr = bf.Deserialize(fs)
             Finally
                 fs.Close()

@@ -171,6 +171,7 @@ Partial Public Class Frm_BrowseSect
             s = File.OpenRead(sCompPath)
             s.Seek(0, SeekOrigin.Begin)
             Dim bifm As New BinaryFormatter
+            bifm.Binder = New SteelProject.CLibBinder
             arrGraph = bifm.Deserialize(s)
             s.Close()
             i = 0

@@ -344,6 +344,7 @@ Public Class Frm_SelColumSectLib
             Dim i As Integer, j As Integer
             fs.Seek(0, SeekOrigin.Begin)
             Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+            bf.Binder = New SteelProject.CLibBinder
             ' The file must hold an ArrayList serialized with the same ClassGraphics types. A
             ' mismatch throws and lands in the Catch.
             Try

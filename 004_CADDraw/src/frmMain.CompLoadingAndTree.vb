@@ -39,6 +39,7 @@ Partial Public Class frmMain
             myFile = System.IO.File.OpenRead(sCompPath)
             myFile.Seek(0, System.IO.SeekOrigin.Begin)
             ObjectFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+            ObjectFormatter.Binder = New SteelProject.CLibBinder
             clsTmpNormalElements = ObjectFormatter.Deserialize(myFile)
             myFile.Close()
             arrSteelCodeExp.Clear()

@@ -209,6 +209,7 @@ Public Class CSteelLib
                 fs = System.IO.File.OpenRead(fiInfo.FullName)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                formatter.Binder = New CLibBinder
                 ltis = formatter.Deserialize(fs)
                 For i = 0 To ltis.Count - 1
                     If ltis.Item(i).GetType Is GetType(String) Then
@@ -257,6 +258,7 @@ Public Class CSteelLib
                 fs = System.IO.File.OpenRead(fiInfo.FullName)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                formatter.Binder = New CLibBinder
                 ltis = formatter.Deserialize(fs)
                 For i = 0 To ltis.Count - 1
                     If ltis.Item(i).GetType Is GetType(String) Then

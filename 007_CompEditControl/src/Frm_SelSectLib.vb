@@ -214,6 +214,7 @@ Public Class Frm_SelSectLib
                 fs.Seek(0, SeekOrigin.Begin)
 
                 Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                bf.Binder = New SteelProject.CLibBinder
                 arrT1 = CType(bf.Deserialize(fs), ArrayList)
                 fs.Close()
             End Using

@@ -188,6 +188,7 @@ Public Class SectEditType
             ffs = System.IO.File.OpenRead(sCompPath)
             ffs.Seek(0, SeekOrigin.Begin)
             Dim bf As BinaryFormatter = New BinaryFormatter()
+            bf.Binder = New SteelProject.CLibBinder
             aryTemp = CType(bf.Deserialize(ffs), ArrayList)
             ffs.Close()
             Dim keysteel As Integer = 0

@@ -295,6 +295,7 @@ Partial Public Class ctlCompEdit
             stream.Seek(0, IO.SeekOrigin.Begin)
             bf = New Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
+            bf.Binder = New SteelProject.CLibBinder
             arrList = bf.Deserialize(stream)
 
             stream.Close()

@@ -430,6 +430,7 @@ Partial Public Class BoardControl
             fmfstream = System.IO.File.OpenRead(fname)
             fmfstream.Seek(0, 0)
             fmt = New BinaryFormatter
+            fmt.Binder = New CLibBinder
             m_list = fmt.Deserialize(fmfstream)
             fmfstream.Close()
             ClearTuYuans()

@@ -229,6 +229,7 @@ Public Class FrmSelSectLib
             Try
                 fs.Seek(0, SeekOrigin.Begin)
                 Dim bf As System.Runtime.Serialization.Formatters.Binary.BinaryFormatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                bf.Binder = New SteelProject.CLibBinder
                 arrCompList = CType(bf.Deserialize(fs), ArrayList)
             Finally
                 fs.Close()

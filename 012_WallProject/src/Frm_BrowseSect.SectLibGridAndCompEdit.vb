@@ -176,6 +176,7 @@ Partial Public Class Frm_BrowseSect
             fs = System.IO.File.OpenRead(sCompPath)
             fs.Seek(0, System.IO.SeekOrigin.Begin)
             Dim binFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            binFormatter.Binder = New SteelProject.CLibBinder
             arrData = binFormatter.Deserialize(fs)
             fs.Close()
 

@@ -314,6 +314,7 @@ Partial Public Class Frm_SelWallSectLib
                 myStream.Seek(0, IO.SeekOrigin.Begin)
 
                 Dim mybinaryformatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                mybinaryformatter.Binder = New SteelProject.CLibBinder
 
                 arrsaveData = CType(mybinaryformatter.Deserialize(myStream), ArrayList)
             Finally
