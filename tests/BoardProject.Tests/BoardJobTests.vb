@@ -193,6 +193,35 @@ Public Class BoardJobTests
     End Sub
 
     <Fact>
+    Public Sub Import_ReadsNoFileHoldingAnotherType()
+        Dim b As BoardControl = WithBars()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "BoardJobTests.Other.BLib")
+        If IO.File.Exists(path) Then IO.File.Delete(path)
+        WithDialog(Sub() ToolButton(b, "tbarout"), FileAnswer(path))
+        Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        Dim arr As ArrayList
+        Using fs As IO.FileStream = IO.File.OpenRead(path)
+            arr = bf.Deserialize(fs)
+        End Using
+        arr.Add(New Text.StringBuilder("x"))
+        Using fs As IO.FileStream = IO.File.Create(path)
+            bf.Serialize(fs, arr)
+        End Using
+        b.ClearTuYuans()
+        Dim closeMessage As New Timer With {.Interval = 300}
+        AddHandler closeMessage.Tick, Sub()
+                                          Dim m As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                          If m.Modal Then closeMessage.Stop() : m.Close()
+                                      End Sub
+        WithDialog(Sub() ToolButton(b, "tbarinput"), Sub(f)
+                                                         FileAnswer(path)(f)
+                                                         closeMessage.Start()
+                                                     End Sub)
+        Assert.Empty(b.arrTuYuans)
+        Assert.False(closeMessage.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Axes_TypedLengthAngleAndTwoPointArc()
         Dim b As BoardControl = NewBoard()
         Command(b, "直线")

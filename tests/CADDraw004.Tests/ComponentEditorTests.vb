@@ -103,6 +103,19 @@ Public Class ComponentEditorTests
     End Sub
 
     <Fact>
+    Public Sub Select_ReadsNoFileHoldingAnotherType()
+        Dim sOther As String = UI.NewFolder()
+        Using fs As FileStream = File.Create(Path.Combine(sOther, "X_7.CLIB"))
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, New ArrayList From {"Var=1.0", New Text.StringBuilder("x")})
+        End Using
+        Using d As New Dialogs(sOther, "OK")
+            UI.Call(frm, "MenOpen_Click", frm, EventArgs.Empty)
+            SelectComp(7, "X")
+            Assert.Contains("StringBuilder", String.Join(" ", d.Seen))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Select_LoadsTheComponentAndAsksToSaveAChange()
         SelectComp(7, "GB_RECT_A")
         Assert.False(CShared.blnDrawState)

@@ -177,6 +177,19 @@ Public Class ShapeEditorTests
     End Sub
 
     <Fact>
+    Public Sub Open_ReadsNoShapeFileHoldingAnotherType()
+        Dim sLib As String = UI.NewFolder()
+        Using fs As FileStream = File.Create(Path.Combine(sLib, "9001.SLIB"))
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, New ArrayList From {"Var=1.0", New CLineTxtInfo With {.sCode = "9001"}, New Text.StringBuilder("x")})
+        End Using
+        Using d As New Dialogs(sLib, "OK")
+            UI.Call(frm, "MenOpen_Click", frm, EventArgs.Empty)
+            Assert.Contains("StringBuilder", String.Join(" ", d.Seen))
+        End Using
+        Assert.False(CForebearClass.CSteelLib.CLTInfos.Contains("9001"))
+    End Sub
+
+    <Fact>
     Public Sub GridLines_OpenTheBoardGridDialog()
         Using d As New Dialogs("Cancel")
             UI.Call(frm, "MenSetGirdLine_Click", frm, EventArgs.Empty)

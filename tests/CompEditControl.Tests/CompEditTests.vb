@@ -96,6 +96,13 @@ Public Class CompEditTests
         Assert.NotEqual(Color.Black.ToArgb, bmp.GetPixel(20, 100).ToArgb)
     End Sub
 
+    <Fact> Public Sub ShowCompDebug_ReadsNoFileHoldingAnotherType()
+        Dim sFile As String = MakeComp(IO.Path.Combine(dir, "comp_0.CLIB"), New Text.StringBuilder("x"))
+        Answer(Sub(f) f.DialogResult = DialogResult.OK)
+        ctl.ShowCompDebug(sFile)
+        Assert.Empty(CShared.NormalElements)
+    End Sub
+
     <Fact> Public Sub EnterOnDynamicText_StoresTheCheckedValueAndOpensTheNext()
         Load()
         Dim entered As New List(Of String)

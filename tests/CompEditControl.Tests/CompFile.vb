@@ -10,7 +10,7 @@ Public Module CompFile
         Return t
     End Function
 
-    Public Function MakeComp(ByVal sPath As String, Optional ByVal sect As CElement = Nothing, Optional ByVal sZJ As String = "8C12-150/200+4A6.5", Optional ByVal sCode As String = "1001") As String
+    Public Function MakeComp(ByVal sPath As String, Optional ByVal sect As Object = Nothing, Optional ByVal sZJ As String = "8C12-150/200+4A6.5", Optional ByVal sCode As String = "1001") As String
         Dim arr As New ArrayList, exp As New clsSteelExp, sectPara As New clsSectCoutPara
         arr.Add("Var=1.0")
         arr.Add(New CRectangle(New PointF(20, 20), New PointF(400, 200)))
