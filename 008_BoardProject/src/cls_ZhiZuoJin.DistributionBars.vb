@@ -178,15 +178,15 @@ Partial Public Class cls_ZhiZuoJin
             End If
             For i = 1 To vzzj
                 Dim ARCTemp As ARCSEG = PingXingArc(Arc, i * sngVZZJ)
-                ' The offset radius is clamped to within sngLen of the original radius, with 1
-                ' unit of tolerance. The outermost bar therefore never lies beyond the span from
-                ' sp to ep.
-                If ARCTemp.r > (sngLen + Arc.r - 1) Then
-                    ARCTemp.r = sngLen + Arc.r
-                ElseIf ARCTemp.r < (Arc.r - sngLen + 1) Then
-                    ARCTemp.r = Arc.r - sngLen
-                End If
                 If Not ARCTemp Is Nothing Then
+                    ' The offset radius is clamped to within sngLen of the original radius, with 1
+                    ' unit of tolerance. The outermost bar therefore never lies beyond the span from
+                    ' sp to ep.
+                    If ARCTemp.r > (sngLen + Arc.r - 1) Then
+                        ARCTemp.r = sngLen + Arc.r
+                    ElseIf ARCTemp.r < (Arc.r - sngLen + 1) Then
+                        ARCTemp.r = Arc.r - sngLen
+                    End If
 
                     Dim pStart1, pStart2, p1, p2 As PointF
                     LOnObj.s = Arc.s

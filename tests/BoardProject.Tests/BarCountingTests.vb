@@ -43,6 +43,24 @@ Public Class BarCountingTests
     End Sub
 
     <Fact>
+    Public Sub SupportBar_OnAnArcSmallerThanItsLength_LaysTheDistributionBarsInside()
+        ' A quarter arc of radius 900, less than the 1200 the support bar reaches inward: 7 bars
+        ' along it, then distribution bars every 250 on each side, inward only the 2 short of the
+        ' centre.
+        Dim b As BoardControl = NewBoard()
+        Command(b, "弧线")
+        Press(b, 500, 300) : Press(b, 530, 300) : Press(b, 500, 270)
+        Command(b, "板支座")
+        Press(b, 519, 281) : Press(b, 523, 277)
+        Command(b, "支座筋")
+        Press(b, 521, 279)
+        Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+        zzj.CountGangJin() : zzj.CountFenBuJin()
+        Assert.Equal(7, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 0))
+        Assert.Equal(2, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2 AndAlso s.ArcGJ.r < 30))
+    End Sub
+
+    <Fact>
     Public Sub SlabBars_ParallelToAnEdgeOfTwoSlabs_SpanBoth()
         Dim b As BoardControl = NewBoard()
         Command(b, "矩形")
