@@ -343,7 +343,14 @@ Public Class BoardJobTests
         gj.Text = "A10"
         Press(b, 400, 300)
         gj.Text = spec
+        Command(b, "马凳筋")
+        gj = Application.OpenForms.OfType(Of Frm_MaDengJin)().Single().Controls.Find("cmbGJ", True)(0)
+        spec = gj.Text
+        gj.Text = "A10"
+        Press(b, 500, 300)
+        gj.Text = spec
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_BuBanJin)().Single().iJMDis)
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single().iJMDis)
+        Assert.Equal(1000, b.arrGangJins.OfType(Of cls_MaDengJin)().Single().iJMDis)
     End Sub
 End Class
