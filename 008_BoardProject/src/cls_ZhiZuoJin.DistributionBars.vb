@@ -135,10 +135,10 @@ Partial Public Class cls_ZhiZuoJin
 
         Dim v As Integer
         If vdistance > 0 Then
-            ' sFenBuJin must contain a "-". The text after the first "-" is the spacing, and
-            ' without a "-" this index throws. Val's result is stored in an Integer, so a
-            ' fractional spacing is rounded, and a spacing that rounds to 0 lays no bars.
-            v = Val(clsZhiZhuoJinPara.sFenBuJin.Split("-")(1))
+            ' The text after the first "-" is the spacing; without a "-" v stays 0. Val's result
+            ' is stored in an Integer, so a fractional spacing is rounded, and a spacing that
+            ' rounds to 0 lays no bars.
+            If clsZhiZhuoJinPara.sFenBuJin.Contains("-") Then v = Val(clsZhiZhuoJinPara.sFenBuJin.Split("-")(1))
             If v > 0 Then
                 ' For example, a 1050 gap with spacing 200 gives Floor(5.25) = 5 bars under "向上取整"
                 ' and 6 under "向上取整加一". Any other setting leaves vzzj at 0, so no bars are laid.
@@ -442,7 +442,7 @@ Partial Public Class cls_ZhiZuoJin
         Const zzjjuli As Integer = 1
         ' Straight spans need more than 1 unit after scaling, while arcs only need a gap above 0.
         If vdistance > zzjjuli Then
-            v = Val(clsZhiZhuoJinPara.sFenBuJin.Split("-")(1))
+            If clsZhiZhuoJinPara.sFenBuJin.Contains("-") Then v = Val(clsZhiZhuoJinPara.sFenBuJin.Split("-")(1))
             If v > 0 Then
                 If clsZhiZhuoJinPara.sFenBuJinJSgs = "向上取整" Then
                     vzzj = Floor(vdistance / v)

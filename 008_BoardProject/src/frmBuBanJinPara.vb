@@ -105,9 +105,9 @@ Public Class cls_ZhiZhuoJinPara '支座钢筋的对话框的实体
         Dim i As Integer, l As Integer, InStrI As Integer
         Dim sChar As String
         Dim sFenBuJin1 As String
-        ' sFenBuJin must contain "-". Otherwise InStrI is 0, Mid gets a length of -1 and throws.
+        ' The part before the "-", or the whole text when it has none.
         InStrI = InStr(Me.sFenBuJin, "-", CompareMethod.Text)
-        sFenBuJin1 = Mid(Me.sFenBuJin, 1, InStrI - 1)
+        sFenBuJin1 = If(InStrI > 0, Mid(Me.sFenBuJin, 1, InStrI - 1), Me.sFenBuJin)
         l = sFenBuJin1.Length
         For i = 1 To l
             sChar = Mid(sFenBuJin1, i, 1)

@@ -352,5 +352,12 @@ Public Class BoardJobTests
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_BuBanJin)().Single().iJMDis)
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single().iJMDis)
         Assert.Equal(1000, b.arrGangJins.OfType(Of cls_MaDengJin)().Single().iJMDis)
+        ' A distribution bar spec without a spacing lays the support bars and no distribution bars.
+        Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+        zzj.clsZhiZhuoJinPara.sFenBuJin = "A8"
+        zzj.CountGangJin() : zzj.CountFenBuJin()
+        Assert.NotEmpty(zzj.arrSteels)
+        Assert.Equal(0, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2))
+        Assert.Equal(8.0F, zzj.clsZhiZhuoJinPara.sngFenBuJinDia())
     End Sub
 End Class
