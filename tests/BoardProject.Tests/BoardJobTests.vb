@@ -178,7 +178,7 @@ Public Class BoardJobTests
     End Sub
 
     <Fact>
-    Public Sub ExportImport_GivesTheSameDrawingAndBars()
+    Public Sub ExportImport_GivesTheSameDrawingAndBarsAndReadsNoOtherType()
         Dim b As BoardControl = WithBars()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "BoardJobTests.BLib")
         If IO.File.Exists(path) Then IO.File.Delete(path)
@@ -190,14 +190,7 @@ Public Class BoardJobTests
         Assert.Equal(2, b.arrHomes.Count)
         Assert.Equal(3, b.arrGangJins.Count)
         Assert.Equal("A10-200", b.arrGangJins.OfType(Of cls_BuBanJin)().Single().GetGangJinStr())
-    End Sub
-
-    <Fact>
-    Public Sub Import_ReadsNoFileHoldingAnotherType()
-        Dim b As BoardControl = WithBars()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "BoardJobTests.Other.BLib")
-        If IO.File.Exists(path) Then IO.File.Delete(path)
-        WithDialog(Sub() ToolButton(b, "tbarout"), FileAnswer(path))
+        ' The same file holding a type the program never writes is refused with a message.
         Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
         Dim arr As ArrayList
         Using fs As IO.FileStream = IO.File.OpenRead(path)
