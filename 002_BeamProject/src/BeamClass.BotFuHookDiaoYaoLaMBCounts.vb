@@ -157,8 +157,8 @@ Partial Public Class BeamClass
         Dim sTemp As String = ""
 
         steel = New SteelClass
-        ' An exception stops the remaining spans, and entries added before it stay in
-        ' clsBeamSteel.
+        ' An exception is shown to the user and stops the remaining spans. Entries added before
+        ' it stay in clsBeamSteel.
         Try
 
             For i = 1 To iBeamSpans
@@ -260,6 +260,7 @@ Partial Public Class BeamClass
                 End If
             Next
         Catch ex As Exception
+            MsgBox(Err.Description)
         End Try
 
 
