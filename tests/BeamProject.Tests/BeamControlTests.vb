@@ -204,6 +204,11 @@ Public Class BeamControlTests
         Assert.Equal(7174, CInt(middle.lLs("L1")))
         Assert.Equal(2, middle.iGrade)
         Assert.Equal(20.0F, middle.sngDiameter)
+        ' Stirrups typed with a dense spacing of 0 can't be counted: the take-off says so.
+        Key("TBoxHookSteel", "TBoxHookSteel_KeyDown", "A10-0/200")
+        Dim iShown As Integer = Answered
+        Beam.CountBeamSteel()
+        Assert.True(Answered > iShown)
     End Sub
 
     <Fact>
