@@ -287,6 +287,10 @@ Public Class BeamControlTests
         Span(1).blnTtoRConnect = True
         Span(1).sLTopSteel = "2B20+2B22"
         Assert.Equal(Counted("梁负筋", "1003.2", 20).lLs("L1"), Counted("梁负筋", "1003.2", 22).lLs("L1"))
+        ' A left cantilever's top bars, from its right support on into the spans beyond.
+        Beam.clsBeamInfor.AddLeftXBSpan()
+        Span(1).sRTopSteel = "2B20+2B22"
+        Assert.Equal(Counted("梁负筋", "1003.2", 20).lLs("L1"), Counted("梁负筋", "1003.2", 22).lLs("L1"))
     End Sub
 
     <Fact>
