@@ -553,7 +553,7 @@ Partial Public Class frmMain
            
             ' The write happens only after the whole list is built, so a failure while collecting
             ' data leaves the file on disk as it was.
-            fs = IO.File.OpenWrite(sCompPath)
+            fs = IO.File.Create(sCompPath)
             fs.Seek(0, IO.SeekOrigin.Begin)
             Dim bf As New BinaryFormatter
             bf.Serialize(fs, arrCompLib)
