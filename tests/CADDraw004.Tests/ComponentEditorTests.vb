@@ -188,6 +188,13 @@ Public Class ComponentEditorTests
         SelectComp(7, "GB_RECT_A")
         Assert.Single(cad.GetAllLine())
         Assert.Equal(3, cad.GetAllDynamicText().Length)
+        ' Saved again without the line, the shorter file keeps no bytes of the longer one.
+        cad.GetAllElements().Remove(cad.GetAllElements().OfType(Of CLine).Single())
+        UI.Tool(frm, "Save")
+        Using fs As FileStream = File.OpenRead(Path.Combine(sDir, "GB_RECT_A_7.CLIB"))
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Deserialize(fs)
+            Assert.Equal(fs.Length, fs.Position)
+        End Using
     End Sub
 
     <Fact>
