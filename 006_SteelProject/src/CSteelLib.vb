@@ -299,7 +299,7 @@ Public Class CSteelLib
                 lti.sCode = ltikey
                 sSTCode = sSTCode.Replace(".", "_")
                 strFile = System.IO.Path.Combine(sLibFile, sSTCode & ".SLIB")
-                fs = System.IO.File.OpenWrite(strFile)
+                fs = System.IO.File.Create(strFile)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 '把lti对象序列化到文件中
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
@@ -334,7 +334,7 @@ Public Class CSteelLib
                 lti.sCode = ltikey
                 sSTCode = sSTCode.Replace(".", "_")
                 strFile = System.IO.Path.Combine(CurLibDir, sSTCode & ".SLIB")
-                fs = System.IO.File.OpenWrite(strFile)
+                fs = System.IO.File.Create(strFile)
                 fs.Seek(0, System.IO.SeekOrigin.Begin)
                 '把lti对象序列化到文件中
                 formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
