@@ -51,11 +51,11 @@ Public Class SteelControl
             CSteel.DrawSteelPic(G)
             pe.Graphics.DrawImage(B, 0, 0) '绘制到控件上
             ' The bitmap is written only when a path is set, the drawing type is 2 and a save is
-            ' pending. Clearing the flag afterwards stops repeated paints from rewriting the file
-            ' until a resize or key press sets it again.
+            ' pending. Clearing the flag first stops repeated paints from rewriting the file, or
+            ' from showing a failed save's message again, until a resize or key press sets it again.
             If Len(Trim(sPicFilePath)) > 0 And CSteel.bytDrawPicType = 2 And blnSavePic Then
-                B.Save(sPicFilePath, System.Drawing.Imaging.ImageFormat.Bmp)
                 blnSavePic = False
+                B.Save(sPicFilePath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
             B.Dispose()
         Catch ex As Exception
