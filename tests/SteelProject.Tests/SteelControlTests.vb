@@ -76,6 +76,13 @@ Public Class SteelControlTests
             Assert.Equal(CType(a.CTexts(a.CTexts.Count - 1), CText).sText, CType(b.CTexts(b.CTexts.Count - 1), CText).sText)
         Next
         Assert.Equal(8000 / 6000, again.SteelScaleXY, 3)
+        ' Written again without its label, a shape's shorter file keeps no bytes of the longer one.
+        CType(shipped("0001"), CLineTxtInfo).CTexts.Clear()
+        CForebearClass.CSteelLib.WriteSteelLib(dir)
+        Using fs As FileStream = File.OpenRead(Path.Combine(dir, "0001.SLIB"))
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Deserialize(fs)
+            Assert.Equal(fs.Length, fs.Position)
+        End Using
         Directory.Delete(dir, True)
     End Sub
 
@@ -87,6 +94,13 @@ Public Class SteelControlTests
         Assert.True(CountPixels(withValues, ctl.CSteel.clrText) > 20)
         ctl.CSteel.lLs("L1") = 7000
         Assert.NotEqual(CountPixels(withValues, ctl.CSteel.clrText), CountPixels(Paint(ctl), ctl.CSteel.clrText))
+        ' A picture path that cannot be written shows its message at one paint, not at each after it.
+        ctl.sPicFilePath = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"), "steel.bmp")
+        Using g As Graphics = Graphics.FromImage(withValues)
+            Dim pe As New PaintEventArgs(g, ctl.ClientRectangle)
+            Assert.True(ShowsMessage(Sub() CallProtected(ctl, "OnPaint", pe)))
+            Assert.False(ShowsMessage(Sub() CallProtected(ctl, "OnPaint", pe)))
+        End Using
     End Sub
 
     <Fact>
