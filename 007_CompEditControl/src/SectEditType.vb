@@ -554,7 +554,8 @@ Public Class SectEditType
                     Dim sFirst As String = Mid(sSingerSteel, 1, 1)
                     Dim iNum As Integer = 0
                     If iPos >= 1 And IsNumeric(sFirst) = True Then
-                        iNum = Val(sSingerSteel)
+                        ' The count is the leading digits: Val alone reads a grade D as an exponent (8D12 as 8E12).
+                        iNum = Val(System.Text.RegularExpressions.Regex.Match(sSingerSteel, "^[0-9]+").Value)
                         sSingerSteel = Mid(sSingerSteel, CStr(iNum).Length + 1, sSingerSteel.Length)
                     End If
                     If iPos <= 0 And IsNumeric(sFirst) = False Then

@@ -767,7 +767,8 @@ Partial Public Class ctlCompEdit
                         Dim sGs As Integer = 0
                         Dim sf As String = Mid(sSteel, 1, 1)
                         If (iCutPostion >= 1) And IsNumeric(sf) Then
-                            sGs = Val(sSteel)
+                            ' The count is the leading digits: Val alone reads a grade D as an exponent (8D12 as 8E12).
+                            sGs = Val(System.Text.RegularExpressions.Regex.Match(sSteel, "^[0-9]+").Value)
                             sSteel = Mid(sSteel, sGs.ToString.Length + 1, sSteel.Length)
                         End If
 
