@@ -110,7 +110,12 @@ Public Class CompEditTests
         EnterValue("H", "2*1500+600")
         Assert.Equal("8C12-150/200+4A6.5", CType(ctl.Controls("txtCompEdit"), TextBox).Text)
         EnterValue("ZJ", "8c12-150/200+4a6.5")
-        Assert.Equal({"H=2*1500+600", "ZJ=8C12-150/200+4A6.5"}, entered.ToArray)
+        ' A count before grade D is read as digits, not as an exponent.
+        EnterValue("ZJ", "8d12-150/200")
+        Assert.Equal({"H=2*1500+600", "ZJ=8C12-150/200+4A6.5", "ZJ=8D12-150/200"}, entered.ToArray)
+        Dim sSpec As String = "8d12-200"
+        Assert.True(New SectEditType().blnCheckSteelData(sSpec))
+        Assert.Equal("8D12-200", sSpec)
     End Sub
 
     <Fact> Public Sub EnterOnDynamicText_RefusesBadValuesWithAMessage()
