@@ -37,11 +37,11 @@ Partial Public Class cls_ZhiZuoJin
                     CountFenBuGangJinLineZZ(L, PL, LPos)
                 End If
                 If DistPtoP(PR, RPos) > 1 Then
-                    CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, RPos)
+                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, RPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, RPos)
                 End If
             Else
                 If DistPtoP(PR, LPos) > 1 Then
-                    CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, LPos)
+                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, LPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, LPos)
                 End If
                 If DistPtoP(PL, RPos) > 1 Then
                     CountFenBuGangJinLineZZ(L, PL, RPos)
@@ -71,11 +71,11 @@ Partial Public Class cls_ZhiZuoJin
                     CountFenBuGangJinArcZZ(Arc, PL, LPos)
                 End If
                 If DistPtoP(PR, RPos) > 1 Then
-                    CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, RPos)
+                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, RPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, RPos)
                 End If
             Else
                 If DistPtoP(PR, LPos) > 1 Then
-                    CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, LPos)
+                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, LPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, LPos)
                 End If
                 If DistPtoP(PL, RPos) > 1 Then
                     CountFenBuGangJinArcZZ(Arc, PL, RPos)
