@@ -1223,6 +1223,7 @@ Imports System.Drawing.Drawing2D
                 cXX = nXX
                 cYY = nYY
                 sA = sA + s
+                Continue For
             End If
             cc = s / sA
             cXX = (cXX + cc * nXX) / (1 + cc)

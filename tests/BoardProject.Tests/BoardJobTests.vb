@@ -35,6 +35,12 @@ Public Class BoardJobTests
         Assert.Equal(1, Count(Of cls_Rectangle)(b.arrTuYuans))
         Assert.Equal(1, Count(Of cls_Line)(b.arrTuYuans))
         Assert.Equal(2, b.arrHomes.Count)
+        ' Each slab's centre, where its thickness label and its chair go, is the middle of its half.
+        For Each h As POLYEHOME In b.arrHomes
+            Dim c As PointF = b.GraphicsToClient(h.GetHomesCenter())
+            Assert.Equal(If(c.X < 400, 300, 500), c.X, 0)
+            Assert.Equal(295, c.Y, 0)
+        Next
     End Sub
 
     <Fact>
