@@ -369,7 +369,7 @@ Partial Public Class cls_ZhiZuoJin
                 If Not ARCTemp1 Is Nothing Then
 
                     Dim p1, p2 As PointF
-                    LZZJ.s = Arc.s
+                    LZZJ.s = Arc1.s
                     If arrObjRight.Count <= 0 Then
                         LZZJ.e = Arc1.pCenter
                     Else

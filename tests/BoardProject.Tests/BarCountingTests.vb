@@ -26,7 +26,19 @@ Public Class BarCountingTests
         Dim b As BoardControl = NewBoard()
         WithDialog(Sub() Command(b, "极坐标轴网"), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
         Press(b, 500, 300)
-        Assert.Equal(32, CountedSupportBar(b, 710, 90, 714, 86).arrSteels.Count)
+        Dim zzj As cls_ZhiZuoJin = CountedSupportBar(b, 710, 90, 714, 86)
+        Assert.Equal(32, zzj.arrSteels.Count)
+        ' Distribution bars as long as the support bars' run: trimmed alike at both ends, so each
+        ' is centred on 45 degrees.
+        zzj.clsZhiZhuoJinPara.sFenBuJinJSLen = "按负筋布置长度计算"
+        zzj.CountGangJin() : zzj.CountFenBuJin()
+        Dim fenBu As List(Of DrawSteelClass) = zzj.arrSteels.Cast(Of DrawSteelClass)().Where(Function(x) x.iTDtype = 2).ToList()
+        Assert.Equal(8, fenBu.Count)
+        For Each st As DrawSteelClass In fenBu
+            Dim a As ARCSEG = st.ArcGJ
+            Dim mid As Double = (Math.Atan2(a.s.Y - a.pCenter.Y, a.s.X - a.pCenter.X) + Math.Atan2(a.e.Y - a.pCenter.Y, a.e.X - a.pCenter.X)) * 90 / Math.PI
+            Assert.Equal(45, Math.Abs(mid), 1)
+        Next
     End Sub
 
     <Fact>
