@@ -711,9 +711,9 @@ Public Class Frm_ArcZhouWang
                     End If
                 ElseIf iCol = 2 Then
 
-                    ' The bound check uses the same count × 3000 that a new span created from
-                    ' column 2 would hold.
-                    If bCheckJiaoDuBound(0, iDataVal * 3000) = False Then
+                    ' The bound check uses the same count × 30 that a new angle span created
+                    ' from column 2 would hold.
+                    If bCheckJiaoDuBound(0, iDataVal * 30) = False Then
                         SetArcKaiJianData()
                         Exit Sub
                     End If
@@ -727,7 +727,7 @@ Public Class Frm_ArcZhouWang
                     arcSpan.iData = iDataVal
                 Case 2
                     arcSpan.iNum = iDataVal
-                    arcSpan.iData = 3000
+                    If iType = 0 Then arcSpan.iData = 30 Else arcSpan.iData = 3000
             End Select
             arcSpan.sStartNo = "" : arcSpan.sEndNo = ""
             ' Spans from this row number upward move up by one before the new span is added under

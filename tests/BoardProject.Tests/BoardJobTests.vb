@@ -302,13 +302,20 @@ Public Class BoardJobTests
                                                    Dim menu As Menu = f.Controls.Find("TabCtlKaiJian", True)(0).ContextMenu
                                                    ' A bay group of 1 x 30 inserted before the 2 x 30 one, and a quarter turn.
                                                    cfg.Row = 1 : menu.MenuItems(0).PerformClick()
+                                                   ' A count typed into the empty row adds one more 30-degree bay (a refusal shows a message).
+                                                   WithDialog(Sub()
+                                                                  cfg.Row = 3 : cfg.Col = 2 : cfg.Focus()
+                                                                  TypeKey(f, "1"c)
+                                                                  Raise(cfg.Controls.OfType(Of ComboBox)().First(), "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                              End Sub, Sub(m) If m IsNot f Then m.Close())
                                                    jd.Text = "90"
                                                    CType(Find(f, "确定"), Button).PerformClick()
                                                    lines.AddRange(CType(f, Frm_ArcZhouWang).arrArcZhouWangTY.OfType(Of cls_Line)())
-                                                   jd.Text = "0" : cfg.Row = 1 : menu.MenuItems(2).PerformClick()
+                                                   jd.Text = "0" : cfg.Row = 3 : menu.MenuItems(2).PerformClick()
+                                                   cfg.Row = 1 : menu.MenuItems(2).PerformClick()
                                                End Sub)
         ' One start radius and one radius per bay; turned counter-clockwise as in the preview.
-        Assert.Equal(4, lines.Count)
+        Assert.Equal(5, lines.Count)
         Assert.Equal(0, lines(0).mEndP.X, 3)
         Assert.True(lines(0).mEndP.Y > 0)
     End Sub
