@@ -173,11 +173,10 @@ ByVal x As Single, ByVal y As Single)
     End Sub
 
     ''' <summary>
-    ''' Places the next arc point at sngPosLen drawing units from the start of the hovered segment,
-    ''' and acts only if a LINESEG was last hovered. sngPosLen is Integer, so a typed 2.5 arrives as
-    ''' 2 and 3.5 as 4.
+    ''' Places the next arc point at the typed length sngPosLen, scaled by sngBiLiChi, from the start
+    ''' of the hovered segment, and acts only if a LINESEG was last hovered.
     ''' </summary>
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single) As Object
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single) As Object
         Dim tmpLineaPos, tmpMeaPos As PointF
         Dim tmpArc As cls_Arc
 

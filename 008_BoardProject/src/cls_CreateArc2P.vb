@@ -80,7 +80,7 @@ TryAgain:
         Ppos.Hide()
     End Sub
 
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single) As Object
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single) As Object
         Dim tuyuan As cls_Arc2P
         Dim iDu As Integer
         Dim sTemp As String

@@ -78,7 +78,7 @@ Public Class cls_CreateArc3P
 
     End Sub
 
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         ' A typed length is only taken when the cursor is over a LINESEG. The length is multiplied
         ' by sngBiLiChi, the reverse of the division in DrawLenDis.
         If Not selObj Is Nothing Then

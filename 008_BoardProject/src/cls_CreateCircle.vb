@@ -218,10 +218,10 @@ Imports BoardProject.cls_Base
     End Sub
 
     ''' <summary>
-    ''' Acts only when the last MouseMove left a LINESEG in selObj. The whole-unit position is
+    ''' Acts only when the last MouseMove left a LINESEG in selObj. The typed position is
     ''' converted with sngBiLiChi and located along that segment, then counts as a click.
     ''' </summary>
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         Dim objTempObj As Object
         Dim Circle As cls_Circle
         Dim g As Graphics

@@ -143,7 +143,7 @@
     ''' when the last hover snapped to a segment. Example: 3 with sngBiLiChi 100 gives 300 drawing
     ''' units.
     ''' </summary>
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         If selObj IsNot Nothing Then
             If selObj.GetType Is GetType(LINESEG) Then
                 aPos = GetLinePointF(selObj, sngPosLen * sngBiLiChi)

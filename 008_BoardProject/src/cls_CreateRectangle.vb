@@ -173,7 +173,7 @@ Public Class cls_CreateRectangle
     ''' Places a point sngPosLen display units along the selected line and advances the same
     ''' two-step sequence as a click. Selections that are not LINESEG are ignored.
     ''' </summary>
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         Dim mTuYuan As cls_Rectangle
         Dim psgd As PointF
         Dim t2 As cls_Rectangle

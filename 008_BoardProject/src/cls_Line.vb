@@ -136,7 +136,7 @@ Imports System.Math
     End Sub
 
     '选定线工具时 输入坐标距起点的长度 确定线的起点
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         If selObj IsNot Nothing Then
             If selObj.GetType Is GetType(LINESEG) Then
                 ' The typed distance along selObj is multiplied by sngBiLiChi, the inverse of the

@@ -473,7 +473,7 @@ End Class
     ''' commits it as a click would. Nothing is placed unless the selection is a LINESEG. The board
     ''' is refreshed in every case.
     ''' </summary>
-    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Integer, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
+    Public Function InputLinePos(ByRef picDrawBoard As PictureBox, ByVal sngPosLen As Single, ByVal aPos As PointF, ByVal X As Integer, ByVal Y As Integer, ByVal sngScale As Single)
         If Not (selObj Is Nothing) Then
             If selObj.GetType Is GetType(LINESEG) Then
                 Dim lsTmp As LINESEG

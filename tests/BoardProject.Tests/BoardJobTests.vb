@@ -235,6 +235,15 @@ Public Class BoardJobTests
         Dim e As PointF = b.GraphicsToClient(l.e)
         Assert.Equal(300 + 200 * Math.Cos(Math.PI / 6), e.X, 0)
         Assert.Equal(200, e.Y, 0)
+        ' A closed line group's first vertex typed at 2500.4 along that line keeps the fraction.
+        Command(b, "封闭线组")
+        Raise(b.Controls("picDrawBoard"), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 387, 250, 0))
+        Dim pos As Control = b.Controls.Find("txtPos", True)(0)
+        pos.Text = "2500.4"
+        Raise(pos, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Press(b, 420, 300) : Press(b, 330, 330) : Press(b, 372, 258)
+        Dim v As PointF = CType(b.arrTuYuans.OfType(Of cls_Polygon)().Single().arrLines(0), LINESEG).s
+        Assert.Equal(2500.4, cls_Base.DistPtoP(l.s, v) / b.sgBiLiChi, 1)
         Command(b, "两点夹角弧")
         WithDialog(Sub()
                        Press(b, 500, 400)
