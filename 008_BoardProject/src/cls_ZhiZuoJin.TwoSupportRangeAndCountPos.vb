@@ -645,11 +645,11 @@ Partial Public Class cls_ZhiZuoJin
         If arrObjLeft.Item(0).GetType Is GetType(LINESEG) And arrObjRight.Item(0).GetType Is GetType(LINESEG) Then
             Return (Me.CountShuangZhiZhuoPosLineLine(pL, pR))
         ElseIf arrObjLeft.Item(0).GetType Is GetType(LINESEG) And arrObjRight.Item(0).GetType Is GetType(ARCSEG) Then '左边直线右边弧线
-
+            Return (Me.CountShuangZhiZhuoPosLineArc(pL, pR))
         ElseIf arrObjLeft.Item(0).GetType Is GetType(ARCSEG) And arrObjRight.Item(0).GetType Is GetType(LINESEG) Then '左边弧线右边直线
-
+            Return (Me.CountShuangZhiZhuoPosLineArc(pL, pR))
         ElseIf arrObjLeft.Item(0).GetType Is GetType(ARCSEG) Or arrObjRight.Item(0).GetType Is GetType(ARCSEG) Then  '左右全部为圆弧
-
+            Return (Me.CountShuangZhiZhuoPosArcArc(pL, pR))
         End If
         Return (False)
     End Function
