@@ -442,6 +442,7 @@ Partial Public Class cls_ZhiZuoJin
         End While
     End Sub
     Private Sub CountGangJinArcArc1()
+        arrSteels.Clear()
         Dim arc As New ARCSEG
         arc.s = GetArcsStartP(arrObjLeft)
         arc.e = GetArcsEndP(arrObjLeft)

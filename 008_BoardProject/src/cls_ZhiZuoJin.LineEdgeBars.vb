@@ -26,6 +26,7 @@ Partial Public Class cls_ZhiZuoJin
     '计算钢筋
     '左侧弧右侧直线计算钢筋
     Private Sub CountGangJinArcLine1()
+        arrSteels.Clear()
         ' Places bars between a curved left edge (arcs in arrObjLeft) and a straight right edge
         ' (LINESEG items in arrObjRight), one bar every dis2 along a sweep across their bounding
         ' box.
@@ -315,6 +316,7 @@ Partial Public Class cls_ZhiZuoJin
     ''' length starts from the straight edge and the right one from the arc.
     ''' </summary>
     Private Sub CountGangJinLineArc1()
+        arrSteels.Clear()
         Dim ArcRight As ARCSEG
         Dim A_Right_Arrline1, A_Right_Arrline2 As New ArrayList
         Dim arrLine As LINESEG
