@@ -73,6 +73,29 @@ Public Class BarCountingTests
     End Sub
 
     <Fact>
+    Public Sub SupportBar_RunFromALineToAnArc_IsPlacedAndCountsTheSameAgain()
+        ' 支座拉通 from a straight support to a half circle: 44 bars across, then 12 distribution
+        ' bars beyond the two supports, and no more at a second count.
+        Dim b As BoardControl = NewBoard()
+        Command(b, "直线")
+        Press(b, 300, 150) : Press(b, 300, 450) : Press(b, 300, 450, MouseButtons.Right)
+        Command(b, "弧线")
+        Press(b, 700, 300) : Press(b, 700, 450) : Press(b, 700, 150)
+        Command(b, "板支座")
+        Press(b, 298, 300) : Press(b, 302, 300) : Press(b, 847, 300) : Press(b, 851, 300)
+        Command(b, "支座筋")
+        Dim f As Form = Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single()
+        CType(f.Controls.Find("rbLT", True)(0), RadioButton).Checked = True
+        Press(b, 300, 300) : Press(b, 849, 300)
+        CType(f.Controls.Find("rbZZ", True)(0), RadioButton).Checked = True
+        Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+        zzj.CountGangJin() : zzj.CountFenBuJin()
+        zzj.CountGangJin() : zzj.CountFenBuJin()
+        Assert.Equal(44, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 0))
+        Assert.Equal(12, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2))
+    End Sub
+
+    <Fact>
     Public Sub SlabBars_ParallelToAnEdgeOfTwoSlabs_SpanBoth()
         Dim b As BoardControl = NewBoard()
         Command(b, "矩形")
