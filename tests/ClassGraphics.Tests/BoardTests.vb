@@ -202,7 +202,7 @@ Public Class BoardTests
     End Sub
 
     <Fact>
-    Public Sub Dynamic_text_gets_a_unique_name_keeps_it_through_an_edit_and_raises_cadDyTxt()
+    Public Sub Dynamic_text_gets_a_unique_name_keeps_it_and_its_font_through_an_edit_and_raises_cadDyTxt()
         Press("动态文本")
         Click(200, 300)
         Assert.Null(Focused(0))
@@ -214,6 +214,7 @@ Public Class BoardTests
         Assert.Equal("L11", texts(1).sName)
         Assert.Equal("L11", texts(1).sDebugText)
         texts(0).iType = 1 : texts(0).ContentHelp = "span" : texts(0).sDebugText = "3"
+        texts(0).Size = 20 : texts(0).Style = FontStyle.Bold
         Focused.Clear()
         Click(205, 308)
         Assert.Same(texts(0), Focused(0))
@@ -224,6 +225,9 @@ Public Class BoardTests
         Assert.Equal(1, edited.iType)
         Assert.Equal("span", edited.ContentHelp)
         Assert.Equal("3", edited.sDebugText)
+        Assert.Equal(20.0F, edited.Size)
+        Assert.Equal(FontStyle.Bold, edited.Style)
+        Assert.Same(texts(0).FontName, edited.FontName)
         ' Enter walks on to the next text.
         Assert.Same(texts(1), Focused(Focused.Count - 1))
     End Sub

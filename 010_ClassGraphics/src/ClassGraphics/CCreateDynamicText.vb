@@ -134,10 +134,10 @@ Public Class CCreateDynamicText
             Case Keys.Enter
                 If eText.Text <> "" Then
                     ' The replacement keeps the old Index so the walk order stays the same, and
-                    ' the name, kind, colour, help, debug text and data groups of the old text.
+                    ' the font, name, kind, colour, help, debug text and data groups of the old text.
                     Dim oldText As CDynamicText = CurrentText
                     CShared.NormalElements.Remove(CurrentText)
-                    CurrentText = New CDynamicText(eText.Text.ToUpper().Trim, CurrentText.Position)
+                    CurrentText = New CDynamicText(eText.Text.ToUpper().Trim, oldText.FontName, oldText.Size, oldText.Position, oldText.Style)
                     CurrentText.Index = oldText.Index
                     CurrentText.sName = oldText.sName
                     CurrentText.iType = oldText.iType
