@@ -263,7 +263,9 @@ Partial Public Class WallControl
                 End If
 
                 ' Lengths are copied to every bar in every span that blnCompSteelTypeEqual
-                ' accepts. Unlike the grade and cover edits, iNo is not compared here.
+                ' accepts; it compares iNo too, so bars of other rows keep their lengths. A row
+                ' with no bar common to all spans changes nothing.
+                If clsSteelTemp1 IsNot Nothing Then
                 With clsSteelTemp1
                     For Each kTmp In clsWallInfor.clsWallSpans.Keys
                         clsSpanTmp = CType(clsWallInfor.clsWallSpans(kTmp), cls_WallSpan)
@@ -285,6 +287,7 @@ Partial Public Class WallControl
                         Next Key
                     Next kTmp
                 End With
+                End If
             Else
                 If CType(clsWallInfor.clsWallSpans(CurSelSpanID), cls_WallSpan).clsLengwaysSteelD.Contains(CInt(ctlTemp.Tag) + vsbarLengthwaysD.Value - 1) Then
                     Dim kTmp As Object

@@ -327,6 +327,8 @@ Partial Public Class WallControl
                     cSteel = FindSteelLevel(arr, CurShowLengthwaysID3)
                 End If
 
+                ' A row with no bar common to all spans changes nothing.
+                If cSteel IsNot Nothing Then
                 With cSteel
                     For Each SpanNo In clsWallInfor.clsWallSpans.Keys
                         cSpan = clsWallInfor.clsWallSpans(SpanNo)
@@ -348,6 +350,7 @@ Partial Public Class WallControl
                         Next
                     Next
                 End With
+                End If
             Else
                 If clsWallInfor.clsWallSpans(CurSelSpanID).clsLengwaysSteel.Contains(CInt(CurSteelcontrol.Tag) + vsbarLengthways.Value - 1) Then
 
