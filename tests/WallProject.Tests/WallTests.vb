@@ -215,6 +215,32 @@ Public Class WallTests
         Assert.Equal("2003", Span(2).clsLevelSteel(2).sSteelCode)
     End Sub
 
+    'For all storeys, lengths edited in a vertical-bar row whose bar differs between storeys change
+    'no bar, and the entry goes on to the row's spec box.
+    <Fact> Public Sub LengthsInARowNotCommonToAllStoreysChangeNoBar()
+        For i As Integer = 1 To 2
+            For Each bars As Hashtable In {Span(i).clsLengwaysSteel, Span(i).clsLengwaysSteelD}
+                Dim st As New cls_SteelType With {.iNo = 1, .sSteelCode = "1003"}
+                st.lLs("L1") = 400 + 100 * i
+                bars.Add(1, st)
+            Next
+        Next
+        wall.SetSpanDataToDlg(0)
+        Ctl(Of TabControl)("ctlTabWall").SelectedTab = Ctl(Of TabPage)("TabPageSteel")
+        Ctl(Of TabControl)("TabControl1").SelectedTab = Ctl(Of TabPage)("TabPage1")
+        For Each sKind As String In {"", "D"}
+            Dim row As SteelControl = Ctl(Of SteelControl)("ctlSteelLengthways" & sKind & "1")
+            row.Focus()
+            row.CSteel.lLs("L1") = 700
+            GetType(WallControl).GetMethod("ctlSteelLengthways" & sKind & "_LDataEditEnd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {row})
+            Assert.True(Ctl(Of TextBox)("txtSteellengthways" & sKind & "1").Focused)
+        Next
+        For i As Integer = 1 To 2
+            Assert.Equal(400 + 100 * i, CInt(Span(i).clsLengwaysSteel(1).lLs("L1")))
+            Assert.Equal(400 + 100 * i, CInt(Span(i).clsLengwaysSteelD(1).lLs("L1")))
+        Next
+    End Sub
+
     <Fact> Public Sub OpeningTakesItsHeightFromTheHeightBox()
         Ctl(Of TextBox)("txtHollow1W").Text = "900"
         Ctl(Of TextBox)("txtHollow1H").Text = "2100"
