@@ -124,7 +124,7 @@ Partial Public Class WallControl
             Dim iTempsteelDis As Int32
             Select Case iNo
                 Case 1
-                    ' The parsed spacing is read but not stored on the bar.
+                    ' The parsed spacing is stored on the bar as iSteelDis.
                     GetSteelGsDjZjDis(txtSteelLevelR1.Text.Trim, iHookNum, iGrade, sngDiameter, iTempsteelDis)
                     ' An empty bound means 0. Non-numeric text makes CLng throw, so nothing is
                     ' added.
