@@ -248,6 +248,29 @@ Public Class WallTests
         Dim h As cls_Hollow = Span(2).clsHollow(1)
         Assert.Equal(900, h.lngWidth)
         Assert.Equal(2100, h.lngHeigth)
+        'A height typed for opening 2, which the storey lacks, makes opening 2 from its own boxes.
+        wall.SetSpanDataToDlg(2)
+        Ctl(Of TextBox)("txtHollow2W").Text = "600"
+        Enter("txtHollow2H", "1500")
+        h = Span(2).clsHollow(2)
+        Assert.Equal(600, h.lngWidth)
+        Assert.Equal(1500, h.lngHeigth)
+    End Sub
+
+    'A vertical spec of two bar types gives both types below an opening and in the footing.
+    <Fact> Public Sub TwoVerticalBarTypesCountBelowTheOpeningAndInTheFooting()
+        Span(1).sLengthwaysSteel = "2B20-200+2B18-200"
+        Span(1).clsHollow.Add(1, New cls_Hollow With {.iNo = 1, .lngWidth = 1000, .lngHeigth = 1200, .lngX = 500, .lngY = 900})
+        Span(1).blnCountHollowDSteel = True
+        Span(1).blnCountBaseSteel = True
+        wall.clsWallInfor.CountWallSteelType()
+        Assert.Equal({20.0!, 18.0!}, {Span(1).clsLengwaysSteelD(1).sngDiameter, Span(1).clsLengwaysSteelD(2).sngDiameter})
+        Ctl(Of MenuItem)("conMenCountSteel").PerformClick()
+        Dim iBase As Integer
+        For i As Integer = 0 To cls_ParentWall.clsWallSteel.Count() - 1
+            If cls_ParentWall.clsWallSteel.GetclsSteel(i).sSteelName = "基础竖直筋" Then iBase += 1
+        Next
+        Assert.Equal(2, iBase)
     End Sub
 
     <Fact> Public Sub CopyAndDeleteStoreys()
