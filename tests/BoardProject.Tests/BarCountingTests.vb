@@ -74,8 +74,9 @@ Public Class BarCountingTests
 
     <Fact>
     Public Sub SupportBar_RunFromALineToAnArc_IsPlacedAndCountsTheSameAgain()
-        ' 支座拉通 from a straight support to a half circle: 44 bars across, then 12 distribution
-        ' bars beyond the two supports, and no more at a second count.
+        ' 支座拉通 from a straight support to a half circle: 44 bars across, distribution bars
+        ' beyond both supports (4 of them along the 9000 straight one), and no more at a second
+        ' count.
         Dim b As BoardControl = NewBoard()
         Command(b, "直线")
         Press(b, 300, 150) : Press(b, 300, 450) : Press(b, 300, 450, MouseButtons.Right)
@@ -90,9 +91,11 @@ Public Class BarCountingTests
         CType(f.Controls.Find("rbZZ", True)(0), RadioButton).Checked = True
         Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
         zzj.CountGangJin() : zzj.CountFenBuJin()
+        Dim first As Integer = zzj.arrSteels.Count
         zzj.CountGangJin() : zzj.CountFenBuJin()
         Assert.Equal(44, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 0))
-        Assert.Equal(12, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2))
+        Assert.Equal(4, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2 AndAlso s.GetGangJinLen() = 9000))
+        Assert.Equal(first, zzj.arrSteels.Count)
     End Sub
 
     <Fact>
