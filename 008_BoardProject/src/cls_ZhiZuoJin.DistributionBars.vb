@@ -37,11 +37,11 @@ Partial Public Class cls_ZhiZuoJin
                     CountFenBuGangJinLineZZ(L, PL, LPos)
                 End If
                 If DistPtoP(PR, RPos) > 1 Then
-                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, RPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, RPos)
+                    CountFenBuGangJinZZ(ZhiZhuoObjR, PR, RPos)
                 End If
             Else
                 If DistPtoP(PR, LPos) > 1 Then
-                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, LPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, LPos)
+                    CountFenBuGangJinZZ(ZhiZhuoObjR, PR, LPos)
                 End If
                 If DistPtoP(PL, RPos) > 1 Then
                     CountFenBuGangJinLineZZ(L, PL, RPos)
@@ -71,16 +71,24 @@ Partial Public Class cls_ZhiZuoJin
                     CountFenBuGangJinArcZZ(Arc, PL, LPos)
                 End If
                 If DistPtoP(PR, RPos) > 1 Then
-                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, RPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, RPos)
+                    CountFenBuGangJinZZ(ZhiZhuoObjR, PR, RPos)
                 End If
             Else
                 If DistPtoP(PR, LPos) > 1 Then
-                    If ZhiZhuoObjR.GetType Is GetType(LINESEG) Then CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObjR, LINESEG), PR, LPos) Else CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObjR, ARCSEG), PR, LPos)
+                    CountFenBuGangJinZZ(ZhiZhuoObjR, PR, LPos)
                 End If
                 If DistPtoP(PL, RPos) > 1 Then
                     CountFenBuGangJinArcZZ(Arc, PL, RPos)
                 End If
             End If
+        End If
+    End Sub
+    ' The distribution bars along one support, a line or an arc, from sp toward ep.
+    Private Sub CountFenBuGangJinZZ(ByVal ZhiZhuoObj As Object, ByVal sp As PointF, ByVal ep As PointF)
+        If ZhiZhuoObj.GetType Is GetType(LINESEG) Then
+            CountFenBuGangJinLineZZ(DirectCast(ZhiZhuoObj, LINESEG), sp, ep)
+        Else
+            CountFenBuGangJinArcZZ(DirectCast(ZhiZhuoObj, ARCSEG), sp, ep)
         End If
     End Sub
     Private Sub CountFenBuGangJin(ByRef ZhiZhuoObj As Object)
