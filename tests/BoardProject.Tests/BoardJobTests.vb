@@ -344,26 +344,22 @@ Public Class BoardJobTests
     <Fact>
     Public Sub Bars_SpecWithoutSpacing_KeepsTheSpacing()
         Dim b As BoardControl = TwoSlabs()
+        ' Each bar is placed with the spec "A10" typed in its form, then the form's spec is put back.
+        Dim placeA10 As Action(Of Form, Integer) = Sub(f, x)
+                                                       Dim gj As Control = f.Controls.Find("cmbGJ", True)(0)
+                                                       Dim spec As String = gj.Text
+                                                       gj.Text = "A10"
+                                                       Press(b, x, 300)
+                                                       gj.Text = spec
+                                                   End Sub
         Command(b, "布板筋")
-        Dim gj As Control = Application.OpenForms.OfType(Of Frm_BuBanJin)().Single().Controls.Find("cmbGJ", True)(0)
-        Dim spec As String = gj.Text
-        gj.Text = "A10"
-        Press(b, 300, 300)
-        gj.Text = spec
+        placeA10(Application.OpenForms.OfType(Of Frm_BuBanJin)().Single(), 300)
         Command(b, "板支座")
         Press(b, 398, 300) : Press(b, 402, 300)
         Command(b, "支座筋")
-        gj = Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single().Controls.Find("cmbGJ", True)(0)
-        spec = gj.Text
-        gj.Text = "A10"
-        Press(b, 400, 300)
-        gj.Text = spec
+        placeA10(Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single(), 400)
         Command(b, "马凳筋")
-        gj = Application.OpenForms.OfType(Of Frm_MaDengJin)().Single().Controls.Find("cmbGJ", True)(0)
-        spec = gj.Text
-        gj.Text = "A10"
-        Press(b, 500, 300)
-        gj.Text = spec
+        placeA10(Application.OpenForms.OfType(Of Frm_MaDengJin)().Single(), 500)
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_BuBanJin)().Single().iJMDis)
         Assert.Equal(100, b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single().iJMDis)
         Assert.Equal(1000, b.arrGangJins.OfType(Of cls_MaDengJin)().Single().iJMDis)
