@@ -65,7 +65,7 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
                 ' exception that the Catch turns into a Nothing return.
                 Dim WJNum As Int32 = CInt(lDrawTopBoardH / (lDrawSteelDis * 2)) '弯勾个数
                 For i As Int32 = 1 To WJNum
-                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
+                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + Deep - lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
                 Next i
 
             End If
@@ -134,7 +134,7 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
                 Dim WJNum As Int32 = CInt(lDrawTopBoardH / (lDrawSteelDis * 2)) '弯勾个数
                 For i As Int32 = 1 To WJNum
 
-                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
+                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + Deep - lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
                 Next i
 
             End If
@@ -265,7 +265,7 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             If clsHook.Count > 0 And blnShowHookSteel = True Then
                 Dim WJNum As Int32 = CInt(lDrawTopBoardH / (lDrawSteelDis * 2)) '弯勾个数
                 For i As Int32 = 1 To WJNum
-                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
+                    Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + Deep - lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
 
                 Next i
 
@@ -402,7 +402,7 @@ Partial Public Class cls_ColumSpan '墙柱的一跨,由:1、根部节点类 2、
             Dim WJNum As Int32 = CInt(lDrawTopBoardH / (lDrawSteelDis * 2)) '弯勾个数
             For i As Int32 = 1 To WJNum
 
-                Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
+                Graphic.DrawLine(pp, X + lDrawSteelDis, Y + lDrawSteelDis * 2 * i, X + Deep - lDrawSteelDis, Y + lDrawSteelDis * 2 * i)
             Next i
         End If
         ' The node below widens on the left only. With X 100, Deep 400 and lDrawSteelDis 10 this

@@ -20,6 +20,16 @@ Public Class ColumControlTests
             Assert.True(Span(ctl, i).RectSpanLenTxt.Width > 0)
         Next
         Assert.True(Span(ctl, 1).RectSpan.Top > Span(ctl, 2).RectSpan.Top)
+        ' an inner-anchored roof (type 7) with a stirrup shown: the stirrup crosses the slab
+        Dim s As cls_ColumSpan = Span(ctl, 3)
+        s.iTopNodeType = 7
+        ctl.SetSpanDataToDlg(3)
+        KeyIn(ctl, "HK1NumTxt", "3,3009")
+        s.blnShowHookSteel = True
+        s.sngDrawScale = 0.5
+        Dim bmp As New Bitmap(400, 200)
+        GetType(cls_ColumSpan).GetMethod("DrawNodeType", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s, New Object() {True, 50L, 50L, s.lDrawSpanW, Graphics.FromImage(bmp)})
+        Assert.Equal(s.corSteelColor.ToArgb(), bmp.GetPixel(50 + s.lDrawSpanW \ 2, 50 + 2 * s.lDrawSteelDis).ToArgb())
     End Sub
 
     <Fact>
