@@ -25,4 +25,11 @@ Public Class cls_Hollow
         Return True
     End Function
 
+    ''' <summary>
+    ''' A new opening with the same values, so a copied span gets its own.
+    ''' </summary>
+    Public Function Clone() As cls_Hollow
+        Return CType(MemberwiseClone(), cls_Hollow)
+    End Function
+
 End Class

@@ -42,4 +42,12 @@ Public Class cls_SteelType
         Return True
     End Function
 
+    ''' <summary>
+    ''' A new bar type with the same values and its own lLs table, so a copied span gets its own.
+    ''' </summary>
+    Public Function Clone() As cls_SteelType
+        Clone = CType(MemberwiseClone(), cls_SteelType)
+        Clone.lLs = CType(lLs.Clone(), Hashtable)
+    End Function
+
 End Class

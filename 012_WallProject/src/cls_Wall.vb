@@ -992,8 +992,9 @@ Public Class cls_Wall
     End Function
 
     ''' <summary>
-    ''' Builds a new span from span CpSpanID. Hollows and steel types are re-keyed by their iNo, and
-    ''' a later entry with the same iNo replaces an earlier one. Returns Nothing on any exception.
+    ''' Builds a new span from span CpSpanID. Hollows and steel types are copied into new objects,
+    ''' so edits to the copy leave the source alone. They are re-keyed by their iNo, and a later
+    ''' entry with the same iNo replaces an earlier one. Returns Nothing on any exception.
     ''' </summary>
     Private Function CopySpan(ByVal CpSpanID As Integer) As cls_WallSpan
         Dim str
@@ -1004,7 +1005,7 @@ Public Class cls_Wall
             Dim clsSteelType As cls_SteelType
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsHollow.Keys
                 Hollow = New cls_Hollow
-                Hollow = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsHollow(str), cls_Hollow)
+                Hollow = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsHollow(str), cls_Hollow).Clone()
                 If NewSpan.clsHollow.Contains(Hollow.iNo) Then
                     NewSpan.clsHollow.Remove(Hollow.iNo)
                 End If
@@ -1013,7 +1014,7 @@ Public Class cls_Wall
             Next
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteel.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteel(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteel(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLengwaysSteel.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLengwaysSteel.Remove(clsSteelType.iNo)
@@ -1025,7 +1026,7 @@ Public Class cls_Wall
 
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelT.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelT(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelT(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLengwaysSteelT.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLengwaysSteelT.Remove(clsSteelType.iNo)
@@ -1036,7 +1037,7 @@ Public Class cls_Wall
 
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelD.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelD(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLengwaysSteelD(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLengwaysSteelD.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLengwaysSteelD.Remove(clsSteelType.iNo)
@@ -1046,7 +1047,7 @@ Public Class cls_Wall
             Next
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteel.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteel(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteel(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLevelSteel.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLevelSteel.Remove(clsSteelType.iNo)
@@ -1056,7 +1057,7 @@ Public Class cls_Wall
             Next
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelL.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelL(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelL(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLevelSteelL.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLevelSteelL.Remove(clsSteelType.iNo)
@@ -1066,7 +1067,7 @@ Public Class cls_Wall
             Next
             For Each str In CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelR.Keys
                 clsSteelType = New cls_SteelType
-                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelR(str), cls_SteelType)
+                clsSteelType = CType(CType(clsWallSpans(CpSpanID), cls_WallSpan).clsLevelSteelR(str), cls_SteelType).Clone()
 
                 If NewSpan.clsLevelSteelR.Contains(clsSteelType.iNo) Then
                     NewSpan.clsLevelSteelR.Remove(clsSteelType.iNo)

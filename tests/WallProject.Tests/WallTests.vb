@@ -273,11 +273,25 @@ Public Class WallTests
         Assert.Equal(2, iBase)
     End Sub
 
+    'A copied storey has its own openings and bars: editing them in the copy leaves the source and
+    'the other copy as they were.
     <Fact> Public Sub CopyAndDeleteStoreys()
+        Span(2).clsHollow.Add(2, New cls_Hollow With {.iNo = 2, .lngWidth = 600, .lngHeigth = 1200})
+        Span(2).clsLevelSteel.Add(1, New cls_SteelType With {.iNo = 1, .sSteelCode = "2001", .iHookNum = 2, .iGrade = 2, .sngDiameter = 12, .iSteelDis = 200})
         answers.Enqueue(Sub(f) EditSpan(f, "2", "2"))
         Ctl(Of MenuItem)("conMenCopy").PerformClick()
         Assert.Equal(5, cls_ParentWall.iSpanNos)
         Assert.Equal(5, wall.clsWallInfor.clsWallSpans.Count)
+        wall.SetSpanDataToDlg(3)
+        Enter("txtHollow2H", "1500")
+        Enter("txtSteelLevel1", "2B10-150")
+        Dim row As SteelControl = Ctl(Of SteelControl)("ctlSteelLevel1")
+        row.CSteel.lLs("L1") = 2400
+        GetType(WallControl).GetMethod("ctlSteelLevel_LDataEditEnd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(wall, {row})
+        Assert.Equal({1500, 10, 2400}, {CInt(Span(3).clsHollow(2).lngHeigth), CInt(Span(3).clsLevelSteel(1).sngDiameter), CInt(Span(3).clsLevelSteel(1).lLs("L1"))})
+        For Each i As Integer In {2, 4}
+            Assert.Equal({1200, 12, 0}, {CInt(Span(i).clsHollow(2).lngHeigth), CInt(Span(i).clsLevelSteel(1).sngDiameter), CInt(Span(i).clsLevelSteel(1).lLs("L1"))})
+        Next
         answers.Enqueue(Sub(f) EditSpan(f, "4", "3"))
         Ctl(Of MenuItem)("conMenDel").PerformClick()
         Assert.Equal(3, wall.clsWallInfor.clsWallSpans.Count)
