@@ -1108,6 +1108,14 @@ Public Class cls_Wall
 
 
             NewSpan.sLaSteel = CType(clsWallSpans(CpSpanID), cls_WallSpan).sLaSteel
+            NewSpan.iHideBeamH = CType(clsWallSpans(CpSpanID), cls_WallSpan).iHideBeamH
+            NewSpan.iHideColumW = CType(clsWallSpans(CpSpanID), cls_WallSpan).iHideColumW
+            NewSpan.lHideBeamY = CType(clsWallSpans(CpSpanID), cls_WallSpan).lHideBeamY
+            NewSpan.sShuiPingFanWei = CType(clsWallSpans(CpSpanID), cls_WallSpan).sShuiPingFanWei
+            NewSpan.sShuZhiFanWei = CType(clsWallSpans(CpSpanID), cls_WallSpan).sShuZhiFanWei
+            NewSpan.iDaJieNum = CType(clsWallSpans(CpSpanID), cls_WallSpan).iDaJieNum
+            NewSpan.blnCountHollowDSteel = CType(clsWallSpans(CpSpanID), cls_WallSpan).blnCountHollowDSteel
+            NewSpan.blnCountBoardLevelSteel = CType(clsWallSpans(CpSpanID), cls_WallSpan).blnCountBoardLevelSteel
 
             NewSpan.iLevelDis = CType(clsWallSpans(CpSpanID), cls_WallSpan).iLevelDis
             NewSpan.iLengthwayDis = CType(clsWallSpans(CpSpanID), cls_WallSpan).iLengthwayDis

@@ -273,15 +273,19 @@ Public Class WallTests
         Assert.Equal(2, iBase)
     End Sub
 
-    'A copied storey has its own openings and bars: editing them in the copy leaves the source and
-    'the other copy as they were.
+    'A copied storey keeps its source's hidden beam and bar ranges, and its own openings and bars:
+    'editing them in the copy leaves the source and the other copy as they were.
     <Fact> Public Sub CopyAndDeleteStoreys()
         Span(2).clsHollow.Add(2, New cls_Hollow With {.iNo = 2, .lngWidth = 600, .lngHeigth = 1200})
         Span(2).clsLevelSteel.Add(1, New cls_SteelType With {.iNo = 1, .sSteelCode = "2001", .iHookNum = 2, .iGrade = 2, .sngDiameter = 12, .iSteelDis = 200})
+        Span(2).iHideBeamH = 400
+        Span(2).sShuZhiFanWei = "4000"
         answers.Enqueue(Sub(f) EditSpan(f, "2", "2"))
         Ctl(Of MenuItem)("conMenCopy").PerformClick()
         Assert.Equal(5, cls_ParentWall.iSpanNos)
         Assert.Equal(5, wall.clsWallInfor.clsWallSpans.Count)
+        Assert.Equal(400, Span(3).iHideBeamH)
+        Assert.Equal("4000", Span(4).sShuZhiFanWei)
         wall.SetSpanDataToDlg(3)
         Enter("txtHollow2H", "1500")
         Enter("txtSteelLevel1", "2B10-150")
