@@ -227,6 +227,8 @@ Public Class BoardTests
         Assert.Equal("3", edited.sDebugText)
         Assert.Equal(20.0F, edited.Size)
         Assert.Equal(FontStyle.Bold, edited.Style)
+        ' Drawn, its path (picks and BackRect) keeps the bold glyphs that the constructor laid out.
+        Assert.Equal(New CDynamicText(edited).GPath.GetBounds, edited.GPath.GetBounds)
         Assert.Same(texts(0).FontName, edited.FontName)
         ' Enter walks on to the next text.
         Assert.Same(texts(1), Focused(Focused.Count - 1))
