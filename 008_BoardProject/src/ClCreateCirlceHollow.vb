@@ -142,11 +142,10 @@ Public Class cls_CirlceHollow
     End Sub
 
     ''' <summary>
-    ''' R, idx and idy are whole numbers, so the Single values from the dialog are rounded on the
-    ''' way in, halves to even: a radius of 2.5 becomes 2. The centre cp already carries the
-    ''' unrounded offset.
+    ''' idx and idy are whole numbers, so the Single offsets from the dialog are rounded on the way
+    ''' in, halves to even: 2.5 becomes 2. The radius R and the centre cp keep their decimals.
     ''' </summary>
-    Public Sub New(ByVal op As System.Drawing.PointF, ByVal cp As System.Drawing.PointF, ByVal R As Long, ByVal Rotate As Single, ByVal idx As Integer, ByVal idy As Integer)
+    Public Sub New(ByVal op As System.Drawing.PointF, ByVal cp As System.Drawing.PointF, ByVal R As Single, ByVal Rotate As Single, ByVal idx As Integer, ByVal idy As Integer)
         OpHollow = op
         pCenter = cp
         HolloWr = R
