@@ -68,10 +68,9 @@
         End If
         Dim ojb As CMaoGuData
         For Each ojb In arr03G101La
-            ' Unlike Get03G101Lae, grade 1 is not exempt from the PuTongGJ test here. The default
-            ' grade 1 rows carry only iPuTongGJ 1, so a grade 1 lookup with any other PuTongGJ
-            ' returns 0.
-            If iGrade = ojb.iGrade And iHNT <= ojb.iTopHNT And iHNT >= ojb.iDownHNT And Dia <= ojb.iTopDia And Dia >= ojb.iDownDia And PuTongGJ = ojb.iPuTongGJ Then
+            ' As in Get03G101Lae, grade 1 skips the PuTongGJ test: the default grade 1 rows carry
+            ' only iPuTongGJ 1, so a grade 1 lookup with PuTongGJ 0 would otherwise return 0.
+            If iGrade = ojb.iGrade And iHNT <= ojb.iTopHNT And iHNT >= ojb.iDownHNT And Dia <= ojb.iTopDia And Dia >= ojb.iDownDia And (iGrade = 1 Or PuTongGJ = ojb.iPuTongGJ) Then
                 Return ojb.iMaoGu
             End If
         Next
