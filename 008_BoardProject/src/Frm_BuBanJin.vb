@@ -107,8 +107,9 @@ Partial Public Class Frm_BuBanJin
     Private Function GetBuBanJinPara() As Boolean
         ' Loads the INI only while arrBuBanJinPara is empty, so later calls keep the in-memory
         ' sets. File layout: the first line holds the record count, then one "|"-separated line
-        ' per set with nine fields. A new empty file gives a count of 0. Any read or parse error
-        ' is swallowed, and sets added before the error stay loaded.
+        ' per set with nine fields and the two adjustment lengths, which older files lack. A new
+        ' empty file gives a count of 0. Any read or parse error is swallowed, and sets added
+        ' before the error stay loaded.
         Try
             Dim barPara As cls_BuBanJinPara
             If arrBuBanJinPara.Count <= 0 Then
@@ -132,6 +133,10 @@ Partial Public Class Frm_BuBanJin
                     barPara.sDiJinShenRuChang = vBBJArray(6)
                     barPara.sLWanZhe = vBBJArray(7)
                     barPara.sRWanZhe = vBBJArray(8)
+                    If vBBJArray.Length > 10 Then
+                        barPara.sLTiaoZhenLen = vBBJArray(9)
+                        barPara.sRTiaoZhenLen = vBBJArray(10)
+                    End If
                     arrBuBanJinPara.Add(barPara.sParaName, barPara)
                     barPara = Nothing
                 Next
@@ -152,8 +157,7 @@ Partial Public Class Frm_BuBanJin
     ''' <summary>
     ''' Mode 2 never touches the file. Records are written in the same field order GetBuBanJinPara
     ''' reads them: numbering, name, support distance, type, average flag, top-bar anchorage,
-    ''' bottom-bar extension, left bend, right bend. The two adjustment lengths are not part of the
-    ''' record.
+    ''' bottom-bar extension, left bend, right bend, left and right adjustment lengths.
     ''' </summary>
     Private Sub WriteFile()
         If iShowMode = 2 Then
@@ -175,7 +179,9 @@ Partial Public Class Frm_BuBanJin
                 sText = sText & barPara.sMianJinMaoGu & "|"
                 sText = sText & barPara.sDiJinShenRuChang & "|"
                 sText = sText & barPara.sLWanZhe & "|"
-                sText = sText & barPara.sRWanZhe
+                sText = sText & barPara.sRWanZhe & "|"
+                sText = sText & barPara.sLTiaoZhenLen & "|"
+                sText = sText & barPara.sRTiaoZhenLen
                 aStreamWriter.WriteLine(sText)
 
             Next

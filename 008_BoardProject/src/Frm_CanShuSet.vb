@@ -62,9 +62,10 @@ Public Class Frm_CanShuSet
                 For iTempCount = 1 To iCount
                     tmpStr = sr.ReadLine
                     ' Fields are split on "|" and taken by position, so this order must match
-                    ' WriteBBJFile exactly: 9 fields, with the set name at index 1. A short line
-                    ' or a missing line (ReadLine gives Nothing) throws, and the catch ends the
-                    ' load with the sets read so far kept.
+                    ' WriteBBJFile exactly: 9 fields, with the set name at index 1, then the two
+                    ' adjustment lengths, which older files lack. A short line or a missing line
+                    ' (ReadLine gives Nothing) throws, and the catch ends the load with the sets
+                    ' read so far kept.
                     tmparr = tmpStr.Split("|")
 
                     Newcls = New cls_BuBanJinPara
@@ -77,6 +78,10 @@ Public Class Frm_CanShuSet
                     Newcls.sDiJinShenRuChang = tmparr(6)
                     Newcls.sLWanZhe = tmparr(7)
                     Newcls.sRWanZhe = tmparr(8)
+                    If tmparr.Length > 10 Then
+                        Newcls.sLTiaoZhenLen = tmparr(9)
+                        Newcls.sRTiaoZhenLen = tmparr(10)
+                    End If
                     arrBuBanJinPara.Add(Newcls.sParaName, Newcls)
                     Newcls = Nothing
                 Next
@@ -298,7 +303,7 @@ Public Class Frm_CanShuSet
         End Try
     End Sub
     ''' <summary>
-    ''' Writes a count line, then one line per set with 9 "|"-separated fields. GetBuBanJinPara
+    ''' Writes a count line, then one line per set with 11 "|"-separated fields. GetBuBanJinPara
     ''' reads them by position, so the order here is the file format. A failed write is caught and
     ''' shown in a message box.
     ''' </summary>
@@ -324,7 +329,9 @@ Public Class Frm_CanShuSet
                 tmpstr = tmpstr & cls.sDiJinShenRuChang & "|"
 
                 tmpstr = tmpstr & cls.sLWanZhe & "|"
-                tmpstr = tmpstr & cls.sRWanZhe
+                tmpstr = tmpstr & cls.sRWanZhe & "|"
+                tmpstr = tmpstr & cls.sLTiaoZhenLen & "|"
+                tmpstr = tmpstr & cls.sRTiaoZhenLen
                 tmpStreamWrite.WriteLine(tmpstr)
             Next
             tmpStreamWrite.Close()
@@ -461,8 +468,6 @@ Public Class Frm_CanShuSet
                     tmpbbj.sDiJinShenRuChang = .GetData(DiJinShenRuChangRow, 1)
                 Case PingJunRow
                     tmpbbj.bPingJun = .GetData(PingJunRow, 1)
-                ' The adjustment lengths are kept on the object, but WriteBBJFile and the loader
-                ' carry only 9 fields, which do not include them.
                 Case LTiaoZhenLenRow
                     tmpbbj.sLTiaoZhenLen = .GetData(LTiaoZhenLenRow, 1)
                 Case RTiaoZhenLenRow
