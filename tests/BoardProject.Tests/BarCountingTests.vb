@@ -74,28 +74,31 @@ Public Class BarCountingTests
 
     <Fact>
     Public Sub SupportBar_RunFromALineToAnArc_IsPlacedAndCountsTheSameAgain()
-        ' 支座拉通 from a straight support to a half circle: 44 bars across, distribution bars
-        ' beyond both supports (4 of them along the 9000 straight one), and no more at a second
-        ' count.
-        Dim b As BoardControl = NewBoard()
-        Command(b, "直线")
-        Press(b, 300, 150) : Press(b, 300, 450) : Press(b, 300, 450, MouseButtons.Right)
-        Command(b, "弧线")
-        Press(b, 700, 300) : Press(b, 700, 450) : Press(b, 700, 150)
-        Command(b, "板支座")
-        Press(b, 298, 300) : Press(b, 302, 300) : Press(b, 847, 300) : Press(b, 851, 300)
-        Command(b, "支座筋")
-        Dim f As Form = Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single()
-        CType(f.Controls.Find("rbLT", True)(0), RadioButton).Checked = True
-        Press(b, 300, 300) : Press(b, 849, 300)
-        CType(f.Controls.Find("rbZZ", True)(0), RadioButton).Checked = True
-        Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
-        zzj.CountGangJin() : zzj.CountFenBuJin()
-        Dim first As Integer = zzj.arrSteels.Count
-        zzj.CountGangJin() : zzj.CountFenBuJin()
-        Assert.Equal(44, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 0))
-        Assert.Equal(4, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2 AndAlso s.GetGangJinLen() = 9000))
-        Assert.Equal(first, zzj.arrSteels.Count)
+        ' 支座拉通 from a straight support to a half circle, then the same mirrored (the half circle
+        ' on the left): 44 bars across, distribution bars beyond both supports (4 of them along the
+        ' 9000 straight one), and no more at a second count.
+        For Each m As Integer In {1, -1}
+            Dim x As Func(Of Integer, Integer) = Function(v) If(m = 1, v, 1150 - v)
+            Dim b As BoardControl = NewBoard()
+            Command(b, "直线")
+            Press(b, x(300), 150) : Press(b, x(300), 450) : Press(b, x(300), 450, MouseButtons.Right)
+            Command(b, "弧线")
+            Press(b, x(700), 300) : Press(b, x(700), 300 + 150 * m) : Press(b, x(700), 300 - 150 * m)
+            Command(b, "板支座")
+            Press(b, x(300) - 2, 300) : Press(b, x(300) + 2, 300) : Press(b, x(849) - 2, 300) : Press(b, x(849) + 2, 300)
+            Command(b, "支座筋")
+            Dim f As Form = Application.OpenForms.OfType(Of Frm_ZhiZuoJin)().Single()
+            CType(f.Controls.Find("rbLT", True)(0), RadioButton).Checked = True
+            Press(b, x(300), 300) : Press(b, x(849), 300)
+            CType(f.Controls.Find("rbZZ", True)(0), RadioButton).Checked = True
+            Dim zzj As cls_ZhiZuoJin = b.arrGangJins.OfType(Of cls_ZhiZuoJin)().Single()
+            zzj.CountGangJin() : zzj.CountFenBuJin()
+            Dim first As Integer = zzj.arrSteels.Count
+            zzj.CountGangJin() : zzj.CountFenBuJin()
+            Assert.Equal(44, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 0))
+            Assert.Equal(4, zzj.arrSteels.Cast(Of DrawSteelClass)().Count(Function(s) s.iTDtype = 2 AndAlso s.GetGangJinLen() = 9000))
+            Assert.Equal(first, zzj.arrSteels.Count)
+        Next
     End Sub
 
     <Fact>
@@ -122,10 +125,12 @@ Public Class BarCountingTests
     End Sub
 
     <Fact>
-    Public Sub Anchorage_DoesNotGrowWithStrongerConcrete()
+    Public Sub Anchorage_DoesNotGrowWithStrongerConcrete_AndHasCoatedGrade1()
         ' Coated grade 3 and 4 bars up to 25 mm at seismic grade 1: C25 needs less than C20.
         For Each grade As Integer In {3, 4}
             Assert.True(cls_Base.clsMaoGu.Get03G101Lae(grade, 20, 25, 1, 0) < cls_Base.clsMaoGu.Get03G101Lae(grade, 20, 20, 1, 0))
         Next
+        ' Grade 1 has one row for coated and plain bars, as the seismic table reads it: 31d at C20.
+        Assert.Equal(31, cls_Base.clsMaoGu.Get03G101La(1, 20, 20, 0))
     End Sub
 End Class

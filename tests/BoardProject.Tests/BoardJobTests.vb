@@ -181,6 +181,26 @@ Public Class BoardJobTests
                                                              f.Close()
                                                          End Sub)
         Assert.Equal(Not lab, cls_Base.bShowGangJinLab)
+        ' A slab-bar set's left adjustment length (row 8), set there or in the slab-bar form, is
+        ' read back there after a restart; each read puts back the empty length.
+        Dim read As Object = Nothing
+        Dim setLeftAdjust As Action(Of Form, String) = Sub(f, v)
+                                                            Dim cfg As C1.Win.C1FlexGrid.C1FlexGrid = f.Controls.Find("cfg_BuBanJin", True)(0)
+                                                            read = cfg.GetData(8, 1)
+                                                            cfg.SetData(8, 1, v)
+                                                            Raise(cfg, "OnAfterEdit", New C1.Win.C1FlexGrid.RowColEventArgs(8, 1))
+                                                            f.Close()
+                                                        End Sub
+        Dim sets As Hashtable = GetType(BoardControl).Assembly.GetType("BoardProject.Mdu_Data").GetField("arrBuBanJinPara").GetValue(Nothing)
+        WithDialog(Sub() ToolButton(b, "tbarcanshuset"), Sub(f) setLeftAdjust(f, "300"))
+        sets.Clear()
+        WithDialog(Sub() ToolButton(b, "tbarcanshuset"), Sub(f) setLeftAdjust(f, ""))
+        Assert.Equal("300", read & "")
+        Command(b, "布板筋")
+        setLeftAdjust(Application.OpenForms.OfType(Of Frm_BuBanJin)().Single(), "500")
+        sets.Clear()
+        WithDialog(Sub() ToolButton(b, "tbarcanshuset"), Sub(f) setLeftAdjust(f, ""))
+        Assert.Equal("500", read & "")
     End Sub
 
     <Fact>
@@ -244,6 +264,16 @@ Public Class BoardJobTests
         Press(b, 420, 300) : Press(b, 330, 330) : Press(b, 372, 258)
         Dim v As PointF = CType(b.arrTuYuans.OfType(Of cls_Polygon)().Single().arrLines(0), LINESEG).s
         Assert.Equal(2500.4, cls_Base.DistPtoP(l.s, v) / b.sgBiLiChi, 1)
+        ' So does a line's or a rectangle's first point, typed at 1200.4 on the piece before it.
+        For Each tool As String In {"直线", "矩形"}
+            Command(b, tool)
+            Raise(b.Controls("picDrawBoard"), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 320, 288, 0))
+            pos.Text = "1200.4"
+            Raise(pos, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Press(b, 450, 450) : Press(b, 450, 450, MouseButtons.Right)
+        Next
+        Assert.Equal(1200.4, cls_Base.DistPtoP(l.s, CType(b.arrTuYuans.OfType(Of cls_Line)().Last().arrLines(0), LINESEG).s) / b.sgBiLiChi, 1)
+        Assert.Equal(1200.4, cls_Base.DistPtoP(l.s, b.arrTuYuans.OfType(Of cls_Rectangle)().Single().mRectStartP) / b.sgBiLiChi, 1)
         Command(b, "两点夹角弧")
         WithDialog(Sub()
                        Press(b, 500, 400)
@@ -260,11 +290,12 @@ Public Class BoardJobTests
         Dim b As BoardControl = TwoSlabs()
         Command(b, "圆形洞口")
         Dim dlg As Form = Application.OpenForms.OfType(Of Frm_CircleHollow)().Single()
-        dlg.Controls.Find("txtHollowR", True)(0).Text = "500"
+        dlg.Controls.Find("txtHollowR", True)(0).Text = "500.5"
         dlg.Controls.Find("txtDx", True)(0).Text = "1000"
         dlg.Controls.Find("txtDy", True)(0).Text = "1000"
         Press(b, 200, 440)
         Dim h As cls_CirlceHollow = b.arrHollows.OfType(Of cls_CirlceHollow)().Single()
+        Assert.Equal(500.5F, h.HolloWr)
         ToolButton(b, "tbarshowlab")
         WithDialog(Sub() Press(b, 233, 407), Sub(f) CType(Find(f, "确定"), Button).PerformClick())
         ToolButton(b, "tbarshowlab")
